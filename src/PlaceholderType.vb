@@ -1,0 +1,6 @@
+''' <summary>
+''' Has no members and cannot be inherited.
+''' </summary>
+Public NotInheritable Class PlaceholderType
+
+End Class
