@@ -48,6 +48,19 @@ Partial Public NotInheritable Class Watermarker
         LowerRight = 90
     End Enum
     ''' <summary>
+    ''' The effect drawn with a text watermark; a value that names none of these draws plain text.
+    ''' </summary>
+    Public Enum TextEffect
+        Normal = 0
+        Shadow = 1
+        Outline = 2
+        Embossed = 3
+        Six = 6
+        Fake3D = 7
+        Fake3D2 = 8
+        Fake3Dreverse = 9
+    End Enum
+    ''' <summary>
     ''' Returns the stamp's top-left in photo pixels for a preset position, then adds the offsets.
     ''' Centre positions halve the spare room in floating point and round half to even on the
     ''' Integer assignment. A 200 x 50 stamp centred on 800 x 600 gives (300, 275); spare room of

@@ -12,9 +12,6 @@ Partial Public Class WatermarkImage_MainForm
 
 #End Region
 
-    <DllImport("kernel32.dll", EntryPoint:="GetShortPathName", SetLastError:=True)>
-    Private Shared Function GetShortPathName(ByVal longPath As String, ByVal shortPath As StringBuilder, ByVal bufferSize As Integer) As Integer
-    End Function
     
 #Region "WORKING WITH XML BASED FUNCTION"
     

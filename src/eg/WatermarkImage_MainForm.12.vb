@@ -9,11 +9,6 @@ Namespace eg
 Partial Public Class WatermarkImage_MainForm
     Inherits System.Windows.Forms.Form
 
-    <DllImport("kernel32.dll", EntryPoint:="GetShortPathName", SetLastError:=True)> _
-    Private Shared Function GetShortPathName(ByVal lpszLongPath As String, _
-    ByVal lpszShortPath As StringBuilder, _
-    ByVal cchBuffer As Integer) As Integer
-    End Function
 
 
     Private Sub OnFormLoad(ByVal sender As System.Object, ByVal e As System.EventArgs)

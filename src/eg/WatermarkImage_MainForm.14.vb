@@ -15,14 +15,6 @@ Partial Public Class WatermarkImage_MainForm
 
 #Region "Get short path"
 
-    ''' <summary>
-    ''' With SetLastError, the Win32 error code can be read through Marshal.GetLastWin32Error after
-    ''' a failed call. The return value is the length written, or the buffer size needed when the
-    ''' buffer is too small.
-    ''' </summary>
-    <DllImport("kernel32.dll", EntryPoint:="GetShortPathName", SetLastError:=True)> _
-Private Shared Function GetShortPathName(ByVal longPath As String, ByVal shortPath As StringBuilder, ByVal bufferSize As Integer) As Integer
-    End Function
 
 
 #End Region

@@ -7,13 +7,6 @@ Namespace eg
 Partial Public Class WatermarkImage_MainForm
     Inherits Form
 
-    ''' <summary>
-    ''' Returns the length written. If the buffer is too small it returns the size needed, and it
-    ''' returns 0 on failure. SetLastError allows Marshal.GetLastWin32Error to be read afterwards.
-    ''' </summary>
-    <DllImport("kernel32.dll", EntryPoint:="GetShortPathName", SetLastError:=True)>
-    Private Shared Function GetShortPathName(path As String, buffer As StringBuilder, bufferLength As Integer) As Integer
-    End Function
 
     ''' <summary>
     ''' The five radio states are saved first, then labels, enabled states and controls are updated.

@@ -5,9 +5,6 @@ Namespace eg
 Partial Public Class WatermarkImage_MainForm
     Inherits Form
 
-    <DllImport("kernel32.dll", EntryPoint:="GetShortPathName", SetLastError:=True)> _
-    Private Shared Function GetShortPathName(ByVal path As String, ByVal shortPath As System.Text.StringBuilder, ByVal shortPathLength As Integer) As Integer
-    End Function
 
     ''' <summary>
     ''' get the default output file format wanted for a file name, based upon outputProfileKey

@@ -13,7 +13,6 @@ Partial Public Class WatermarkImage_MainForm
 
     Public Watermark As New SELLAVEXWatermark
 
-    Private Declare Function GetShortPathName Lib "kernel32.dll" Alias "GetShortPathName" (longPath As [String], shortPath As StringBuilder, bufferSize As Integer) As Integer
 
     Private _currentCulture As String = String.Empty
     Private _hasCheckedExpiry As Boolean = False

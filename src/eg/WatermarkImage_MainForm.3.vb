@@ -7,8 +7,6 @@ Namespace eg
         Inherits System.Windows.Forms.Form
 
 #Region " API Declares"
-        Private Declare Function GetShortPathName Lib "kernel32.dll" Alias "GetShortPathName" ( _
-         ByVal lpszLongPath As String, ByVal lpszShortPath As StringBuilder, ByVal cchBuffer As Integer) As Integer
 #End Region
 
 #Region " Class level variables "

@@ -13,10 +13,6 @@ Namespace eg
 Partial Public Class WatermarkImage_MainForm
     Inherits Form
 
-    <DllImport("kernel32.dll", EntryPoint:="GetShortPathName", SetLastError:=True)>
-    Private Shared Function GetShortPathName(ByVal lpszLongPath As String,
-                    ByVal lpszShortPath As System.Text.StringBuilder, ByVal cchBuffer As Integer) As Integer
-    End Function
 
 #Region "UnMerged"
 #Region "Unmerged"

@@ -207,18 +207,6 @@ Partial Public Class WatermarkImage_MainForm
 
 #Region "   Windows API   "
 
-    ''' <summary>
-    ''' SetLastError lets Marshal.GetLastWin32Error report a failure. The buffer size is in
-    ''' characters. A result of 0 means failure, and a result larger than the buffer is the size
-    ''' needed.
-    ''' </summary>
-    <System.Runtime.InteropServices.DllImport("kernel32.dll", SetLastError:=True,
-         EntryPoint:="GetShortPathName")>
-    Private Shared Function GetShortPathName(
-        ByVal pFileName As String,
-        ByVal pShortPath As System.Text.StringBuilder,
-        ByVal pShortPathBufferSize As Integer) As Integer
-    End Function
 
 #End Region
 

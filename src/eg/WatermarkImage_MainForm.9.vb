@@ -10,14 +10,6 @@ Partial Public Class WatermarkImage_MainForm
 
 #Region " Private Methods "
 
-    ''' <summary>
-    ''' Win32 call that fills the buffer with the short form of a path. It returns the length
-    ''' written, or the size needed when the buffer is too small, or 0 on failure. SetLastError lets
-    ''' Marshal.GetLastWin32Error read the failure code.
-    ''' </summary>
-    <System.Runtime.InteropServices.DllImport("kernel32.dll", EntryPoint:="GetShortPathName", SetLastError:=True)> _
-    Private Shared Function GetShortPathName(ByVal p_FileName As String, ByVal p_ShortName As Text.StringBuilder, ByVal p_nShortLen As Integer) As Integer
-    End Function
 #End Region
 
     ''' <summary>

@@ -11,9 +11,6 @@ Partial Public Class WatermarkImage_MainForm
 
 #Region "Methods/Subs"
 
-    Private Declare Function GetShortPathName Lib "kernel32.dll" _
-        (ByVal lpszLongPath As String, ByVal _
-        lpszShortPath As StringBuilder, ByVal cchBuffer As Integer) As Integer
 
     ''' <summary>
     ''' Validates every enabled watermark and folder entry, shows the first fault found and disables
