@@ -186,17 +186,17 @@ Public NotInheritable Class ImageTools
                 If orientation <> 1 Then
                     Select Case orientation
                         Case 2
-                            image.RotateFlip(RotateFlipType.Rotate180FlipX)
+                            image.RotateFlip(RotateFlipType.RotateNoneFlipX)
                         Case 3
                             image.RotateFlip(RotateFlipType.Rotate180FlipNone)
                         Case 4
-                            image.RotateFlip(RotateFlipType.RotateNoneFlipX)
+                            image.RotateFlip(RotateFlipType.Rotate180FlipX)
                         Case 5
-                            image.RotateFlip(RotateFlipType.Rotate270FlipX)
+                            image.RotateFlip(RotateFlipType.Rotate90FlipX)
                         Case 6
                             image.RotateFlip(RotateFlipType.Rotate90FlipNone)
                         Case 7
-                            image.RotateFlip(RotateFlipType.Rotate90FlipX)
+                            image.RotateFlip(RotateFlipType.Rotate270FlipX)
                         Case 8
                             image.RotateFlip(RotateFlipType.Rotate270FlipNone)
                     End Select

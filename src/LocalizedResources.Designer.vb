@@ -15,7 +15,7 @@ Friend NotInheritable Class LocalizedResources
 
     Friend Shared Function GetResourceManager() As Global.System.Resources.ResourceManager
         If Object.ReferenceEquals(resourceMan, Nothing) Then
-            Dim temp As Global.System.Resources.ResourceManager = New Global.System.Resources.ResourceManager(StringDecoder.ResolveString(513146884), GetType(LocalizedResources).Assembly)
+            Dim temp As Global.System.Resources.ResourceManager = New PlaceholderResourceManager(StringDecoder.ResolveString(513146884), GetType(LocalizedResources).Assembly)
             resourceMan = temp
         End If
         Return resourceMan
@@ -123,7 +123,7 @@ Friend NotInheritable Class LocalizedResources
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513150764), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringBfi() As String
+    Friend Shared Function bfi() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513150679), resourceCulture)
     End Function
 
@@ -272,79 +272,79 @@ Friend NotInheritable Class LocalizedResources
         Return CType(obj, System.Drawing.Bitmap)
     End Function
 
-    Friend Shared Function GetStringBfj() As String
+    Friend Shared Function bfj() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513150455), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringBfk() As String
+    Friend Shared Function bfk() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513150361), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringBfl() As String
+    Friend Shared Function bfl() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513150396), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringBfm() As String
+    Friend Shared Function bfm() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513150373), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringBfn() As String
+    Friend Shared Function bfn() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513150282), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringBfo() As String
+    Friend Shared Function bfo() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513150316), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringBfp() As String
+    Friend Shared Function bfp() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513150228), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringBfq() As String
+    Friend Shared Function bfq() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513150262), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringBfr() As String
+    Friend Shared Function bfr() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513150173), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringBfs() As String
+    Friend Shared Function bfs() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513150147), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringBft() As String
+    Friend Shared Function bft() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513150182), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringBfu() As String
+    Friend Shared Function bfu() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513150088), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringBfv() As String
+    Friend Shared Function bfv() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513150126), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringBfw() As String
+    Friend Shared Function bfw() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513150031), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringBfx() As String
+    Friend Shared Function bfx() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513150070), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringBfy() As String
+    Friend Shared Function bfy() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513149976), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringBfz() As String
+    Friend Shared Function bfz() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513150013), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringBga() As String
+    Friend Shared Function bga() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513149917), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringBgb() As String
+    Friend Shared Function bgb() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513149889), resourceCulture)
     End Function
 
@@ -356,15 +356,15 @@ Friend NotInheritable Class LocalizedResources
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513149885), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringBge() As String
+    Friend Shared Function bge() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513149785), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringBgf() As String
+    Friend Shared Function bgf() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513149823), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringBgg() As String
+    Friend Shared Function bgg() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513149723), resourceCulture)
     End Function
 
@@ -372,7 +372,7 @@ Friend NotInheritable Class LocalizedResources
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513149755), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringBgi() As String
+    Friend Shared Function bgi() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513149729), resourceCulture)
     End Function
 
@@ -380,15 +380,15 @@ Friend NotInheritable Class LocalizedResources
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513149642), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringBgk() As String
+    Friend Shared Function bgk() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513149679), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringBgl() As String
+    Friend Shared Function bgl() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513149577), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringBgm() As String
+    Friend Shared Function bgm() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513149610), resourceCulture)
     End Function
 
@@ -447,43 +447,43 @@ Friend NotInheritable Class LocalizedResources
         Return CType(obj, System.Drawing.Bitmap)
     End Function
 
-    Friend Shared Function GetStringBgn() As String
+    Friend Shared Function bgn() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513149400), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringBgo() As String
+    Friend Shared Function bgo() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513149386), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringBgp() As String
+    Friend Shared Function bgp() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513149418), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringBgq() As String
+    Friend Shared Function bgq() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513149327), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringBgr() As String
+    Friend Shared Function bgr() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513149371), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringBgs() As String
+    Friend Shared Function bgs() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513149345), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringBgt() As String
+    Friend Shared Function bgt() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513149263), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringBgu() As String
+    Friend Shared Function bgu() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513149294), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringBgv() As String
+    Friend Shared Function bgv() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513149204), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringBgw() As String
+    Friend Shared Function bgw() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513149186), resourceCulture)
     End Function
 
@@ -491,23 +491,23 @@ Friend NotInheritable Class LocalizedResources
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513149220), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringBgy() As String
+    Friend Shared Function bgy() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513149133), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringBgz() As String
+    Friend Shared Function bgz() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513149174), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringBha() As String
+    Friend Shared Function bha() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513149086), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringBhb() As String
+    Friend Shared Function bhb() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513149060), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringBhc() As String
+    Friend Shared Function bhc() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513149100), resourceCulture)
     End Function
 
@@ -519,51 +519,51 @@ Friend NotInheritable Class LocalizedResources
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513149024), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringBhf() As String
+    Friend Shared Function bhf() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513148932), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringBhg() As String
+    Friend Shared Function bhg() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513148968), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringBhh() As String
+    Friend Shared Function bhh() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513161156), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringBhi() As String
+    Friend Shared Function bhi() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513161189), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringBhj() As String
+    Friend Shared Function bhj() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513161093), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringBhk() As String
+    Friend Shared Function bhk() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513161134), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringBhl() As String
+    Friend Shared Function bhl() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513161041), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringBhm() As String
+    Friend Shared Function bhm() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513161068), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringEl() As String
+    Friend Shared Function el() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513160973), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringEm() As String
+    Friend Shared Function em() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513161004), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringEn() As String
+    Friend Shared Function en() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513160918), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringEo() As String
+    Friend Shared Function eo() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513160937), resourceCulture)
     End Function
 
@@ -597,7 +597,7 @@ Friend NotInheritable Class LocalizedResources
         Return CType(obj, System.Drawing.Bitmap)
     End Function
 
-    Friend Shared Function GetStringBhr() As String
+    Friend Shared Function bhr() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513152336), resourceCulture)
     End Function
 
@@ -740,11 +740,11 @@ Friend NotInheritable Class LocalizedResources
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513160436), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringBid() As String
+    Friend Shared Function bid() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513160346), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringBie() As String
+    Friend Shared Function bie() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513160376), resourceCulture)
     End Function
 
@@ -760,15 +760,15 @@ Friend NotInheritable Class LocalizedResources
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513160295), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringBii() As String
+    Friend Shared Function bii() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513160200), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringBij() As String
+    Friend Shared Function bij() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513160228), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringBik() As String
+    Friend Shared Function bik() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513160189), resourceCulture)
     End Function
 
@@ -792,7 +792,7 @@ Friend NotInheritable Class LocalizedResources
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513160045), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringFo() As String
+    Friend Shared Function fo() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513159956), resourceCulture)
     End Function
 
@@ -836,7 +836,7 @@ Friend NotInheritable Class LocalizedResources
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513159758), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringFz() As String
+    Friend Shared Function fz() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513159801), resourceCulture)
     End Function
 
@@ -852,11 +852,11 @@ Friend NotInheritable Class LocalizedResources
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513159736), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringGd() As String
+    Friend Shared Function gd() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513159641), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringGe() As String
+    Friend Shared Function ge() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513159670), resourceCulture)
     End Function
 
@@ -883,15 +883,15 @@ Friend NotInheritable Class LocalizedResources
         Return CType(obj, System.Drawing.Bitmap)
     End Function
 
-    Friend Shared Function GetStringGh() As String
+    Friend Shared Function gh() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513159488), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringGi() As String
+    Friend Shared Function gi() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513159527), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringGj() As String
+    Friend Shared Function gj() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513159430), resourceCulture)
     End Function
 
@@ -922,7 +922,7 @@ Friend NotInheritable Class LocalizedResources
         Return CType(obj, System.Drawing.Bitmap)
     End Function
 
-    Friend Shared Function GetStringGn() As String
+    Friend Shared Function gn() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513159260), resourceCulture)
     End Function
 
@@ -970,19 +970,19 @@ Friend NotInheritable Class LocalizedResources
         Return CType(obj, System.Drawing.Bitmap)
     End Function
 
-    Friend Shared Function GetStringGp() As String
+    Friend Shared Function gp() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513163227), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringGq() As String
+    Friend Shared Function gq() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513163202), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringGr() As String
+    Friend Shared Function gr() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513163247), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringGs() As String
+    Friend Shared Function gs() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513163161), resourceCulture)
     End Function
 
@@ -990,7 +990,7 @@ Friend NotInheritable Class LocalizedResources
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513163136), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringGu() As String
+    Friend Shared Function gu() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513163191), resourceCulture)
     End Function
 
@@ -1059,31 +1059,31 @@ Friend NotInheritable Class LocalizedResources
         Return CType(obj, System.Drawing.Bitmap)
     End Function
 
-    Friend Shared Function GetStringGv() As String
+    Friend Shared Function gv() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513163055), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringGw() As String
+    Friend Shared Function gw() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513162962), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringGx() As String
+    Friend Shared Function gx() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513163000), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringGy() As String
+    Friend Shared Function gy() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513162979), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringGz() As String
+    Friend Shared Function gz() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513162887), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringHa() As String
+    Friend Shared Function ha() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513162917), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringHb() As String
+    Friend Shared Function hb() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513162828), resourceCulture)
     End Function
 
@@ -1091,39 +1091,39 @@ Friend NotInheritable Class LocalizedResources
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513162864), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringHd() As String
+    Friend Shared Function hd() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513162782), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringHe() As String
+    Friend Shared Function he() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513162753), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringHf() As String
+    Friend Shared Function hf() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513162789), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringHg() As String
+    Friend Shared Function hg() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513162701), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringHh() As String
+    Friend Shared Function hh() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513162741), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringHi() As String
+    Friend Shared Function hi() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513162648), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringHj() As String
+    Friend Shared Function hj() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513162687), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringHk() As String
+    Friend Shared Function hk() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513162584), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringHl() As String
+    Friend Shared Function hl() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513162617), resourceCulture)
     End Function
 
@@ -1237,7 +1237,7 @@ Friend NotInheritable Class LocalizedResources
         Return CType(obj, System.Drawing.Bitmap)
     End Function
 
-    Friend Shared Function GetBitmapBkj() As System.Drawing.Bitmap
+    Friend Shared Function bkj() As System.Drawing.Bitmap
         Dim obj As Object = GetResourceManager().GetObject(StringDecoder.ResolveString(513162294), resourceCulture)
         Return CType(obj, System.Drawing.Bitmap)
     End Function
@@ -1346,19 +1346,19 @@ Friend NotInheritable Class LocalizedResources
         Return CType(obj, System.Drawing.Bitmap)
     End Function
 
-    Friend Shared Function GetStringBkp() As String
+    Friend Shared Function bkp() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513161996), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringBkq() As String
+    Friend Shared Function bkq() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513162041), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringBkr() As String
+    Friend Shared Function bkr() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513161949), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringBks() As String
+    Friend Shared Function bks() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513161931), resourceCulture)
     End Function
 
@@ -1366,15 +1366,15 @@ Friend NotInheritable Class LocalizedResources
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513161973), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringBku() As String
+    Friend Shared Function bku() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513161885), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringBkv() As String
+    Friend Shared Function bkv() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513161856), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringBkw() As String
+    Friend Shared Function bkw() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513161897), resourceCulture)
     End Function
 
@@ -1382,15 +1382,15 @@ Friend NotInheritable Class LocalizedResources
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513161804), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringBky() As String
+    Friend Shared Function bky() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513161837), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringBkz() As String
+    Friend Shared Function bkz() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513161732), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringBla() As String
+    Friend Shared Function bla() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513161778), resourceCulture)
     End Function
 
@@ -1414,79 +1414,79 @@ Friend NotInheritable Class LocalizedResources
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513161652), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringIe() As String
+    Friend Shared Function ie() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513161564), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringIg() As String
+    Friend Shared Function ig() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513161598), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringIh() As String
+    Friend Shared Function ih() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513161499), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringIi() As String
+    Friend Shared Function ii() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513161474), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringIj() As String
+    Friend Shared Function ij() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513161438), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringIk() As String
+    Friend Shared Function ik() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513161468), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringIl() As String
+    Friend Shared Function il() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513161441), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringIm() As String
+    Friend Shared Function im() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513161347), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringIo() As String
+    Friend Shared Function io() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513161308), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringIp() As String
+    Friend Shared Function ip() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513161282), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringIq() As String
+    Friend Shared Function iq() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513161318), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringIr() As String
+    Friend Shared Function ir() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513161231), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringIt() As String
+    Friend Shared Function it() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513161265), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringIu() As String
+    Friend Shared Function iu() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513161251), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringIv() As String
+    Friend Shared Function iv() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513157062), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringIw() As String
+    Friend Shared Function iw() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513157095), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringIx() As String
+    Friend Shared Function ix() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513157002), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringIy() As String
+    Friend Shared Function iy() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513157043), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringIz() As String
+    Friend Shared Function iz() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513156955), resourceCulture)
     End Function
 
@@ -1494,7 +1494,7 @@ Friend NotInheritable Class LocalizedResources
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513156990), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringJb() As String
+    Friend Shared Function jb() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513156894), resourceCulture)
     End Function
 
@@ -1502,7 +1502,7 @@ Friend NotInheritable Class LocalizedResources
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513156866), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringJd() As String
+    Friend Shared Function jd() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513156904), resourceCulture)
     End Function
 
@@ -1510,23 +1510,23 @@ Friend NotInheritable Class LocalizedResources
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513156818), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringJf() As String
+    Friend Shared Function jf() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513156859), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringJg() As String
+    Friend Shared Function jg() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513156767), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringJh() As String
+    Friend Shared Function jh() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513156740), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringJi() As String
+    Friend Shared Function ji() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513156773), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringJj() As String
+    Friend Shared Function jj() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513156677), resourceCulture)
     End Function
 
@@ -1569,15 +1569,15 @@ Friend NotInheritable Class LocalizedResources
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513156499), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringJq() As String
+    Friend Shared Function jq() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513156538), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringJr() As String
+    Friend Shared Function jr() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513156442), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringJs() As String
+    Friend Shared Function js() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513156477), resourceCulture)
     End Function
 
@@ -1586,19 +1586,19 @@ Friend NotInheritable Class LocalizedResources
         Return CType(obj, System.Drawing.Bitmap)
     End Function
 
-    Friend Shared Function GetStringJt() As String
+    Friend Shared Function jt() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513156377), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringJu() As String
+    Friend Shared Function ju() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513156363), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringJv() As String
+    Friend Shared Function jv() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513156399), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringJw() As String
+    Friend Shared Function jw() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513156300), resourceCulture)
     End Function
 
@@ -1657,47 +1657,47 @@ Friend NotInheritable Class LocalizedResources
         Return CType(obj, System.Drawing.Bitmap)
     End Function
 
-    Friend Shared Function GetStringJx() As String
+    Friend Shared Function jx() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513156165), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringJy() As String
+    Friend Shared Function jy() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513156207), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringJz() As String
+    Friend Shared Function jz() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513156119), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringKa() As String
+    Friend Shared Function ka() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513156103), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringKb() As String
+    Friend Shared Function kb() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513156140), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringKc() As String
+    Friend Shared Function kc() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513156056), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringKd() As String
+    Friend Shared Function kd() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513156037), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringKe() As String
+    Friend Shared Function ke() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513156082), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringKf() As String
+    Friend Shared Function kf() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513155993), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringKg() As String
+    Friend Shared Function kg() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513155977), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringKh() As String
+    Friend Shared Function kh() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513156023), resourceCulture)
     End Function
 
@@ -1705,15 +1705,15 @@ Friend NotInheritable Class LocalizedResources
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513155928), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringKj() As String
+    Friend Shared Function kj() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513155967), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringKk() As String
+    Friend Shared Function kk() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513155945), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringKl() As String
+    Friend Shared Function kl() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513155863), resourceCulture)
     End Function
 
@@ -1752,55 +1752,55 @@ Friend NotInheritable Class LocalizedResources
         Return CType(obj, System.Drawing.Bitmap)
     End Function
 
-    Friend Shared Function GetStringKm() As String
+    Friend Shared Function km() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513155832), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringKn() As String
+    Friend Shared Function kn() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513155810), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringKo() As String
+    Friend Shared Function ko() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513155771), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringKp() As String
+    Friend Shared Function kp() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513155667), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringKq() As String
+    Friend Shared Function kq() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513155693), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringKr() As String
+    Friend Shared Function kr() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513155593), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringKs() As String
+    Friend Shared Function ks() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513155616), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringKt() As String
+    Friend Shared Function kt() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513155582), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringKu() As String
+    Friend Shared Function ku() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513155479), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringKv() As String
+    Friend Shared Function kv() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513155503), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringKw() As String
+    Friend Shared Function kw() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513155398), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringKx() As String
+    Friend Shared Function kx() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513155358), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringKy() As String
+    Friend Shared Function ky() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513155381), resourceCulture)
     End Function
 
@@ -1808,7 +1808,7 @@ Friend NotInheritable Class LocalizedResources
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513148815), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringLa() As String
+    Friend Shared Function la() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513147379), resourceCulture)
     End Function
 
@@ -1940,7 +1940,7 @@ Friend NotInheritable Class LocalizedResources
         Return CType(obj, System.Drawing.Bitmap)
     End Function
 
-    Friend Shared Function GetStringLd() As String
+    Friend Shared Function ld() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513159121), resourceCulture)
     End Function
 
@@ -2039,11 +2039,11 @@ Friend NotInheritable Class LocalizedResources
         Return CType(obj, System.Drawing.Bitmap)
     End Function
 
-    Friend Shared Function GetStringLj() As String
+    Friend Shared Function lj() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513158905), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringLk() As String
+    Friend Shared Function lk() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513158805), resourceCulture)
     End Function
 
@@ -2059,15 +2059,15 @@ Friend NotInheritable Class LocalizedResources
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513158724), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringLo() As String
+    Friend Shared Function lo() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513158769), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringLp() As String
+    Friend Shared Function lp() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513158671), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringLq() As String
+    Friend Shared Function lq() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513158695), resourceCulture)
     End Function
 
@@ -2083,15 +2083,15 @@ Friend NotInheritable Class LocalizedResources
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513158627), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringLu() As String
+    Friend Shared Function lu() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513158536), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringLv() As String
+    Friend Shared Function lv() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513158572), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringLw() As String
+    Friend Shared Function lw() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513158485), resourceCulture)
     End Function
 
@@ -2107,35 +2107,35 @@ Friend NotInheritable Class LocalizedResources
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513158422), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringMa() As String
+    Friend Shared Function ma() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513148632), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringMb() As String
+    Friend Shared Function mb() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513148750), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringMc() As String
+    Friend Shared Function mc() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513148570), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringMd() As String
+    Friend Shared Function md() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513153277), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringMe() As String
+    Friend Shared Function [me]() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513153051), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringMf() As String
+    Friend Shared Function mf() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513148531), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringMg() As String
+    Friend Shared Function mg() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513158403), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringMh() As String
+    Friend Shared Function mh() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513148895), resourceCulture)
     End Function
 
@@ -2158,11 +2158,11 @@ Friend NotInheritable Class LocalizedResources
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513158337), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringMj() As String
+    Friend Shared Function mj() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513158378), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringMk() As String
+    Friend Shared Function mk() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513158289), resourceCulture)
     End Function
 
@@ -2190,7 +2190,7 @@ Friend NotInheritable Class LocalizedResources
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513158111), resourceCulture)
     End Function
 
-    Friend Shared Function GetBitmapBnq() As System.Drawing.Bitmap
+    Friend Shared Function bnq() As System.Drawing.Bitmap
         Dim obj As Object = GetResourceManager().GetObject(StringDecoder.ResolveString(513158081), resourceCulture)
         Return CType(obj, System.Drawing.Bitmap)
     End Function
@@ -2314,7 +2314,7 @@ Friend NotInheritable Class LocalizedResources
         Return CType(obj, System.Drawing.Bitmap)
     End Function
 
-    Friend Shared Function GetStringMs() As String
+    Friend Shared Function ms() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513157876), resourceCulture)
     End Function
 
@@ -2330,7 +2330,7 @@ Friend NotInheritable Class LocalizedResources
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513157715), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringMw() As String
+    Friend Shared Function mw() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513157747), resourceCulture)
     End Function
 
@@ -2361,15 +2361,15 @@ Friend NotInheritable Class LocalizedResources
         Return CType(obj, System.Drawing.Bitmap)
     End Function
 
-    Friend Shared Function GetStringNa() As String
+    Friend Shared Function na() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513157506), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringNb() As String
+    Friend Shared Function nb() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513157540), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringNc() As String
+    Friend Shared Function nc() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513157457), resourceCulture)
     End Function
 
@@ -2428,11 +2428,11 @@ Friend NotInheritable Class LocalizedResources
         Return CType(obj, System.Drawing.Bitmap)
     End Function
 
-    Friend Shared Function GetStringNd() As String
+    Friend Shared Function nd() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513157331), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringNe() As String
+    Friend Shared Function ne() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513157357), resourceCulture)
     End Function
 
@@ -2522,7 +2522,7 @@ Friend NotInheritable Class LocalizedResources
         Return CType(obj, System.Drawing.Bitmap)
     End Function
 
-    Friend Shared Function GetStringNj() As String
+    Friend Shared Function nj() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513169305), resourceCulture)
     End Function
 
@@ -2628,11 +2628,11 @@ Friend NotInheritable Class LocalizedResources
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513168948), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringNs() As String
+    Friend Shared Function ns() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513168854), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringNt() As String
+    Friend Shared Function nt() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513168894), resourceCulture)
     End Function
 
@@ -2640,11 +2640,11 @@ Friend NotInheritable Class LocalizedResources
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513168867), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringNv() As String
+    Friend Shared Function nv() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513168768), resourceCulture)
     End Function
 
-    Friend Shared Function GetStringNw() As String
+    Friend Shared Function nw() As String
         Return GetResourceManager().GetString(StringDecoder.ResolveString(513168809), resourceCulture)
     End Function
 
@@ -2676,5 +2676,353 @@ Friend NotInheritable Class LocalizedResources
     Friend Shared Function GetBitmapBqj() As System.Drawing.Bitmap
         Dim obj As Object = GetResourceManager().GetObject(StringDecoder.ResolveString(513168744), resourceCulture)
         Return CType(obj, System.Drawing.Bitmap)
+    End Function
+
+    Friend Shared Function arrow_green_down() As System.Drawing.Bitmap
+        Return CType(GetResourceManager().GetObject("arrow_green_down", resourceCulture), System.Drawing.Bitmap)
+    End Function
+
+    Friend Shared Function arrow_green_right() As System.Drawing.Bitmap
+        Return CType(GetResourceManager().GetObject("arrow_green_right", resourceCulture), System.Drawing.Bitmap)
+    End Function
+
+    Friend Shared Function BlankImage() As System.Drawing.Bitmap
+        Return CType(GetResourceManager().GetObject("BlankImage", resourceCulture), System.Drawing.Bitmap)
+    End Function
+
+    Friend Shared Function BuyLinkLicence145USDText() As String
+        Return GetResourceManager().GetString("BuyLinkLicence145USDText", resourceCulture)
+    End Function
+
+    Friend Shared Function BuyLinkLicence288USDText() As String
+        Return GetResourceManager().GetString("BuyLinkLicence288USDText", resourceCulture)
+    End Function
+
+    Friend Shared Function BuyLinkLicence576USDText() As String
+        Return GetResourceManager().GetString("BuyLinkLicence576USDText", resourceCulture)
+    End Function
+
+    Friend Shared Function CheckForUpdates() As String
+        Return GetResourceManager().GetString("CheckForUpdates", resourceCulture)
+    End Function
+
+    Friend Shared Function CheckForUpdatesHint() As String
+        Return GetResourceManager().GetString("CheckForUpdatesHint", resourceCulture)
+    End Function
+
+    Friend Shared Function DuplicateBranchMessage() As String
+        Return GetResourceManager().GetString("DuplicateBranchMessage", resourceCulture)
+    End Function
+
+    Friend Shared Function DuplicateBranchTitle() As String
+        Return GetResourceManager().GetString("DuplicateBranchTitle", resourceCulture)
+    End Function
+
+    Friend Shared Function EmptyListMessage() As String
+        Return GetResourceManager().GetString("EmptyListMessage", resourceCulture)
+    End Function
+
+    Friend Shared Function ErrorCaption() As String
+        Return GetResourceManager().GetString("ErrorCaption", resourceCulture)
+    End Function
+
+    Friend Shared Function ExpiredNoText() As String
+        Return GetResourceManager().GetString("ExpiredNoText", resourceCulture)
+    End Function
+
+    Friend Shared Function FolderWatermarkNoneChecked() As String
+        Return GetResourceManager().GetString("FolderWatermarkNoneChecked", resourceCulture)
+    End Function
+
+    Friend Shared Function FolderWatermarksWithErrors() As String
+        Return GetResourceManager().GetString("FolderWatermarksWithErrors", resourceCulture)
+    End Function
+
+    Friend Shared Function FolderWatermarkTypeMissing() As String
+        Return GetResourceManager().GetString("FolderWatermarkTypeMissing", resourceCulture)
+    End Function
+
+    Friend Shared Function FtpHostName() As String
+        Return GetResourceManager().GetString("FtpHostName", resourceCulture)
+    End Function
+
+    Friend Shared Function FtpInitialRemoteDirectory() As String
+        Return GetResourceManager().GetString("FtpInitialRemoteDirectory", resourceCulture)
+    End Function
+
+    Friend Shared Function FtpPassword() As String
+        Return GetResourceManager().GetString("FtpPassword", resourceCulture)
+    End Function
+
+    Friend Shared Function FtpPort() As String
+        Return GetResourceManager().GetString("FtpPort", resourceCulture)
+    End Function
+
+    Friend Shared Function FtpUserName() As String
+        Return GetResourceManager().GetString("FtpUserName", resourceCulture)
+    End Function
+
+    Friend Shared Function FtpUseSecureConnection() As String
+        Return GetResourceManager().GetString("FtpUseSecureConnection", resourceCulture)
+    End Function
+
+    Friend Shared Function ImageMissing() As System.Drawing.Bitmap
+        Return CType(GetResourceManager().GetObject("ImageMissing", resourceCulture), System.Drawing.Bitmap)
+    End Function
+
+    Friend Shared Function ImagesListEmpty() As String
+        Return GetResourceManager().GetString("ImagesListEmpty", resourceCulture)
+    End Function
+
+    Friend Shared Function ImageWatermarkNeedsFile() As String
+        Return GetResourceManager().GetString("ImageWatermarkNeedsFile", resourceCulture)
+    End Function
+
+    Friend Shared Function lcAddBorder() As String
+        Return GetResourceManager().GetString("lcAddBorder", resourceCulture)
+    End Function
+
+    Friend Shared Function LicenceAddedMessage() As String
+        Return GetResourceManager().GetString("LicenceAddedMessage", resourceCulture)
+    End Function
+
+    Friend Shared Function LicenceFailedMessage() As String
+        Return GetResourceManager().GetString("LicenceFailedMessage", resourceCulture)
+    End Function
+
+    Friend Shared Function LicenceNotSetText() As String
+        Return GetResourceManager().GetString("LicenceNotSetText", resourceCulture)
+    End Function
+
+    Friend Shared Function LicenceSetText() As String
+        Return GetResourceManager().GetString("LicenceSetText", resourceCulture)
+    End Function
+
+    Friend Shared Function MissingValueMessage() As String
+        Return GetResourceManager().GetString("MissingValueMessage", resourceCulture)
+    End Function
+
+    Friend Shared Function MoreInfo() As String
+        Return GetResourceManager().GetString("MoreInfo", resourceCulture)
+    End Function
+
+    Friend Shared Function MoreInfoMarked() As String
+        Return GetResourceManager().GetString("MoreInfoMarked", resourceCulture)
+    End Function
+
+    Friend Shared Function NewBranchPrompt() As String
+        Return GetResourceManager().GetString("NewBranchPrompt", resourceCulture)
+    End Function
+
+    Friend Shared Function NewBranchTitle() As String
+        Return GetResourceManager().GetString("NewBranchTitle", resourceCulture)
+    End Function
+
+    Friend Shared Function NoOptionSelectedMessage() As String
+        Return GetResourceManager().GetString("NoOptionSelectedMessage", resourceCulture)
+    End Function
+
+    Friend Shared Function pic_not_found() As System.Drawing.Bitmap
+        Return CType(GetResourceManager().GetObject("pic_not_found", resourceCulture), System.Drawing.Bitmap)
+    End Function
+
+    Friend Shared Function ReadyText() As String
+        Return GetResourceManager().GetString("ReadyText", resourceCulture)
+    End Function
+
+    Friend Shared Function RegisteredMenuImage() As System.Drawing.Bitmap
+        Return CType(GetResourceManager().GetObject("RegisteredMenuImage", resourceCulture), System.Drawing.Bitmap)
+    End Function
+
+    Friend Shared Function RegisteredMenuText() As String
+        Return GetResourceManager().GetString("RegisteredMenuText", resourceCulture)
+    End Function
+
+    Friend Shared Function RemoveFolderWatermarkQuestion() As String
+        Return GetResourceManager().GetString("RemoveFolderWatermarkQuestion", resourceCulture)
+    End Function
+
+    Friend Shared Function RemoveFolderWatermarkTitle() As String
+        Return GetResourceManager().GetString("RemoveFolderWatermarkTitle", resourceCulture)
+    End Function
+
+    Friend Shared Function RemoveWatermarkQuestion() As String
+        Return GetResourceManager().GetString("RemoveWatermarkQuestion", resourceCulture)
+    End Function
+
+    Friend Shared Function RemoveWatermarkTitle() As String
+        Return GetResourceManager().GetString("RemoveWatermarkTitle", resourceCulture)
+    End Function
+
+    Friend Shared Function SaveSetupErrorText() As String
+        Return GetResourceManager().GetString("SaveSetupErrorText", resourceCulture)
+    End Function
+
+    Friend Shared Function SetupFileMissingPrefix() As String
+        Return GetResourceManager().GetString("SetupFileMissingPrefix", resourceCulture)
+    End Function
+
+    Friend Shared Function SetupFileMissingSuffix() As String
+        Return GetResourceManager().GetString("SetupFileMissingSuffix", resourceCulture)
+    End Function
+
+    Friend Shared Function SetupVersionWarningCaption() As String
+        Return GetResourceManager().GetString("SetupVersionWarningCaption", resourceCulture)
+    End Function
+
+    Friend Shared Function SetupVersionWarningText() As String
+        Return GetResourceManager().GetString("SetupVersionWarningText", resourceCulture)
+    End Function
+
+    Friend Shared Function StartedProcessingText() As String
+        Return GetResourceManager().GetString("StartedProcessingText", resourceCulture)
+    End Function
+
+    Friend Shared Function StatusOkIcon() As System.Drawing.Bitmap
+        Return CType(GetResourceManager().GetObject("StatusOkIcon", resourceCulture), System.Drawing.Bitmap)
+    End Function
+
+    Friend Shared Function StyleBottomLeftText() As String
+        Return GetResourceManager().GetString("StyleBottomLeftText", resourceCulture)
+    End Function
+
+    Friend Shared Function StyleBottomRightText() As String
+        Return GetResourceManager().GetString("StyleBottomRightText", resourceCulture)
+    End Function
+
+    Friend Shared Function StyleCenterText() As String
+        Return GetResourceManager().GetString("StyleCenterText", resourceCulture)
+    End Function
+
+    Friend Shared Function StylePercentText() As String
+        Return GetResourceManager().GetString("StylePercentText", resourceCulture)
+    End Function
+
+    Friend Shared Function StylePixelText() As String
+        Return GetResourceManager().GetString("StylePixelText", resourceCulture)
+    End Function
+
+    Friend Shared Function StyleStretchText() As String
+        Return GetResourceManager().GetString("StyleStretchText", resourceCulture)
+    End Function
+
+    Friend Shared Function StyleTiledText() As String
+        Return GetResourceManager().GetString("StyleTiledText", resourceCulture)
+    End Function
+
+    Friend Shared Function StyleTopLeftText() As String
+        Return GetResourceManager().GetString("StyleTopLeftText", resourceCulture)
+    End Function
+
+    Friend Shared Function StyleTopRightText() As String
+        Return GetResourceManager().GetString("StyleTopRightText", resourceCulture)
+    End Function
+
+    Friend Shared Function TextWatermarkNeedsText() As String
+        Return GetResourceManager().GetString("TextWatermarkNeedsText", resourceCulture)
+    End Function
+
+    Friend Shared Function UnregisteredMenuImage() As System.Drawing.Bitmap
+        Return CType(GetResourceManager().GetObject("UnregisteredMenuImage", resourceCulture), System.Drawing.Bitmap)
+    End Function
+
+    Friend Shared Function UnregisteredMenuText() As String
+        Return GetResourceManager().GetString("UnregisteredMenuText", resourceCulture)
+    End Function
+
+    Friend Shared Function UpgradeNoticeText() As String
+        Return GetResourceManager().GetString("UpgradeNoticeText", resourceCulture)
+    End Function
+
+    Friend Shared Function UpgradePromptLine1() As String
+        Return GetResourceManager().GetString("UpgradePromptLine1", resourceCulture)
+    End Function
+
+    Friend Shared Function UpgradePromptLine2() As String
+        Return GetResourceManager().GetString("UpgradePromptLine2", resourceCulture)
+    End Function
+
+    Friend Shared Function UpgradePromptLine3() As String
+        Return GetResourceManager().GetString("UpgradePromptLine3", resourceCulture)
+    End Function
+
+    Friend Shared Function UpgradePromptTitle() As String
+        Return GetResourceManager().GetString("UpgradePromptTitle", resourceCulture)
+    End Function
+
+    Friend Shared Function UploadSetupTitle() As String
+        Return GetResourceManager().GetString("UploadSetupTitle", resourceCulture)
+    End Function
+
+    Friend Shared Function Wasserzeichen() As System.Drawing.Bitmap
+        Return CType(GetResourceManager().GetObject("Wasserzeichen", resourceCulture), System.Drawing.Bitmap)
+    End Function
+
+    Friend Shared Function WatermarkAlreadyExists() As String
+        Return GetResourceManager().GetString("WatermarkAlreadyExists", resourceCulture)
+    End Function
+
+    Friend Shared Function WatermarkAlreadyExistsTitle() As String
+        Return GetResourceManager().GetString("WatermarkAlreadyExistsTitle", resourceCulture)
+    End Function
+
+    Friend Shared Function WatermarkFolderNotFound() As String
+        Return GetResourceManager().GetString("WatermarkFolderNotFound", resourceCulture)
+    End Function
+
+    Friend Shared Function WatermarkLockIcon() As System.Drawing.Bitmap
+        Return CType(GetResourceManager().GetObject("WatermarkLockIcon", resourceCulture), System.Drawing.Bitmap)
+    End Function
+
+    Friend Shared Function WatermarkNoneChecked() As String
+        Return GetResourceManager().GetString("WatermarkNoneChecked", resourceCulture)
+    End Function
+
+    Friend Shared Function WatermarkOverlayErrorText() As String
+        Return GetResourceManager().GetString("WatermarkOverlayErrorText", resourceCulture)
+    End Function
+
+    Friend Shared Function WatermarksWithErrors() As String
+        Return GetResourceManager().GetString("WatermarksWithErrors", resourceCulture)
+    End Function
+
+    Friend Shared Function WatermarkTypeMissing() As String
+        Return GetResourceManager().GetString("WatermarkTypeMissing", resourceCulture)
+    End Function
+
+    Friend Shared Function WizardCompleteText1() As String
+        Return GetResourceManager().GetString("WizardCompleteText1", resourceCulture)
+    End Function
+
+    Friend Shared Function WizardCompleteText2() As String
+        Return GetResourceManager().GetString("WizardCompleteText2", resourceCulture)
+    End Function
+
+    Friend Shared Function WizardCompleteText3() As String
+        Return GetResourceManager().GetString("WizardCompleteText3", resourceCulture)
+    End Function
+
+    Friend Shared Function WizardScreenshot1() As System.Drawing.Bitmap
+        Return CType(GetResourceManager().GetObject("WizardScreenshot1", resourceCulture), System.Drawing.Bitmap)
+    End Function
+
+    Friend Shared Function WizardScreenshot2() As System.Drawing.Bitmap
+        Return CType(GetResourceManager().GetObject("WizardScreenshot2", resourceCulture), System.Drawing.Bitmap)
+    End Function
+
+    Friend Shared Function WizardScreenshot3() As System.Drawing.Bitmap
+        Return CType(GetResourceManager().GetObject("WizardScreenshot3", resourceCulture), System.Drawing.Bitmap)
+    End Function
+
+    Friend Shared Function WordpressHostname() As String
+        Return GetResourceManager().GetString("WordpressHostname", resourceCulture)
+    End Function
+
+    Friend Shared Function WordpressPassword() As String
+        Return GetResourceManager().GetString("WordpressPassword", resourceCulture)
+    End Function
+
+    Friend Shared Function WordpressUsername() As String
+        Return GetResourceManager().GetString("WordpressUsername", resourceCulture)
     End Function
 End Class

@@ -1486,9 +1486,9 @@ Partial Public NotInheritable Class Watermarker
                                     Dim TotalBG_B As Int16 = colorBG.B
 
                                     Try
-                                        Dim GradientRed As Integer = ((p00.R * 1) + (p01.R * 2) + (p02.R * 1)) + ((p10.R * -1) + (p11.R * -2) + (p11.R * -1))
-                                        Dim GradientGreen As Integer = ((p00.G * 1) + (p01.G * 2) + (p02.G * 1)) + ((p10.G * -1) + (p11.G * -2) + (p11.G * -1))
-                                        Dim GradientBlue As Integer = ((p00.B * 1) + (p01.B * 2) + (p02.B * 1)) + ((p10.B * -1) + (p11.B * -2) + (p11.B * -1))
+                                        Dim GradientRed As Integer = ((p00.R * 1) + (p01.R * 2) + (p02.R * 1)) + ((p10.R * -1) + (p11.R * -2) + (p12.R * -1))
+                                        Dim GradientGreen As Integer = ((p00.G * 1) + (p01.G * 2) + (p02.G * 1)) + ((p10.G * -1) + (p11.G * -2) + (p12.G * -1))
+                                        Dim GradientBlue As Integer = ((p00.B * 1) + (p01.B * 2) + (p02.B * 1)) + ((p10.B * -1) + (p11.B * -2) + (p12.B * -1))
 
                                         ' The three channel gradients are averaged. Only the upper
                                         ' end is capped at 255, so a negative average moves the
@@ -1575,9 +1575,9 @@ Partial Public NotInheritable Class Watermarker
                                     Dim TotalBG_B As Int16 = colorBG.B
 
                                     Try
-                                        Dim GradientRed As Integer = ((p00.R * 1) + (p01.R * 2) + (p02.R * 1)) + ((p10.R * -1) + (p11.R * -2) + (p11.R * -1))
-                                        Dim GradientGreen As Integer = ((p00.G * 1) + (p01.G * 2) + (p02.G * 1)) + ((p10.G * -1) + (p11.G * -2) + (p11.G * -1))
-                                        Dim GradientBlue As Integer = ((p00.B * 1) + (p01.B * 2) + (p02.B * 1)) + ((p10.B * -1) + (p11.B * -2) + (p11.B * -1))
+                                        Dim GradientRed As Integer = ((p00.R * 1) + (p01.R * 2) + (p02.R * 1)) + ((p10.R * -1) + (p11.R * -2) + (p12.R * -1))
+                                        Dim GradientGreen As Integer = ((p00.G * 1) + (p01.G * 2) + (p02.G * 1)) + ((p10.G * -1) + (p11.G * -2) + (p12.G * -1))
+                                        Dim GradientBlue As Integer = ((p00.B * 1) + (p01.B * 2) + (p02.B * 1)) + ((p10.B * -1) + (p11.B * -2) + (p12.B * -1))
 
                                         Dim TotalBoth As Integer = GradientRed + GradientGreen + GradientBlue
                                         TotalBoth = TotalBoth / 3
@@ -1732,13 +1732,13 @@ Partial Public NotInheritable Class Watermarker
                                         ' multi weights the one-row difference and multi2 the
                                         ' two-row one; each product is rounded with CInt. In a
                                         ' flat area both parts are 0.
-                                        Dim TextGradientRed As Integer = CInt(multi * (((colorTop_Left.R * 1) + (colorTop_Mid.R * 2) + (colorTop_Right.R * 1)) + ((colorLow_Left.R * -1) + (colorLow_Mid.R * -2) + (colorLow_Mid.R * -1))))
-                                        Dim TextGradientGreen As Integer = CInt(multi * (((colorTop_Left.G * 1) + (colorTop_Mid.G * 2) + (colorTop_Right.G * 1)) + ((colorLow_Left.G * -1) + (colorLow_Mid.G * -2) + (colorLow_Mid.G * -1))))
-                                        Dim TextGradientBlue As Integer = CInt(multi * (((colorTop_Left.B * 1) + (colorTop_Mid.B * 2) + (colorTop_Right.B * 1)) + ((colorLow_Left.B * -1) + (colorLow_Mid.B * -2) + (colorLow_Mid.B * -1))))
+                                        Dim TextGradientRed As Integer = CInt(multi * (((colorTop_Left.R * 1) + (colorTop_Mid.R * 2) + (colorTop_Right.R * 1)) + ((colorLow_Left.R * -1) + (colorLow_Mid.R * -2) + (colorLow_Right.R * -1))))
+                                        Dim TextGradientGreen As Integer = CInt(multi * (((colorTop_Left.G * 1) + (colorTop_Mid.G * 2) + (colorTop_Right.G * 1)) + ((colorLow_Left.G * -1) + (colorLow_Mid.G * -2) + (colorLow_Right.G * -1))))
+                                        Dim TextGradientBlue As Integer = CInt(multi * (((colorTop_Left.B * 1) + (colorTop_Mid.B * 2) + (colorTop_Right.B * 1)) + ((colorLow_Left.B * -1) + (colorLow_Mid.B * -2) + (colorLow_Right.B * -1))))
 
-                                        Dim GradientRed As Integer = TextGradientRed + CInt(multi2 * (((colorTop2_Left.R * 1) + (colorTop2_Mid.R * 2) + (colorTop2_Right.R * 1)) + ((colorLow2_Left.R * -1) + (colorLow2_Mid.R * -2) + (colorLow2_Mid.R * -1))))
-                                        Dim GradientGreen As Integer = TextGradientGreen + CInt(multi2 * (((colorTop2_Left.G * 1) + (colorTop2_Mid.G * 2) + (colorTop2_Right.G * 1)) + ((colorLow2_Left.G * -1) + (colorLow2_Mid.G * -2) + (colorLow2_Mid.G * -1))))
-                                        Dim GradientBlue As Integer = TextGradientBlue + CInt(multi2 * (((colorTop2_Left.B * 1) + (colorTop2_Mid.B * 2) + (colorTop2_Right.B * 1)) + ((colorLow2_Left.B * -1) + (colorLow2_Mid.B * -2) + (colorLow2_Mid.B * -1))))
+                                        Dim GradientRed As Integer = TextGradientRed + CInt(multi2 * (((colorTop2_Left.R * 1) + (colorTop2_Mid.R * 2) + (colorTop2_Right.R * 1)) + ((colorLow2_Left.R * -1) + (colorLow2_Mid.R * -2) + (colorLow2_Right.R * -1))))
+                                        Dim GradientGreen As Integer = TextGradientGreen + CInt(multi2 * (((colorTop2_Left.G * 1) + (colorTop2_Mid.G * 2) + (colorTop2_Right.G * 1)) + ((colorLow2_Left.G * -1) + (colorLow2_Mid.G * -2) + (colorLow2_Right.G * -1))))
+                                        Dim GradientBlue As Integer = TextGradientBlue + CInt(multi2 * (((colorTop2_Left.B * 1) + (colorTop2_Mid.B * 2) + (colorTop2_Right.B * 1)) + ((colorLow2_Left.B * -1) + (colorLow2_Mid.B * -2) + (colorLow2_Right.B * -1))))
 
                                         Dim TotalBoth As Integer = GradientRed + GradientGreen + GradientBlue
                                         TotalBoth = TotalBoth / 3
@@ -1840,13 +1840,13 @@ Partial Public NotInheritable Class Watermarker
                                             multi2 = 0.1
                                         End If
 
-                                        Dim TextGradientRed As Integer = CInt(multi * (((colorTop_Left.R * 1) + (colorTop_Mid.R * 2) + (colorTop_Right.R * 1)) + ((colorLow_Left.R * -1) + (colorLow_Mid.R * -2) + (colorLow_Mid.R * -1))))
-                                        Dim TextGradientGreen As Integer = CInt(multi * (((colorTop_Left.G * 1) + (colorTop_Mid.G * 2) + (colorTop_Right.G * 1)) + ((colorLow_Left.G * -1) + (colorLow_Mid.G * -2) + (colorLow_Mid.G * -1))))
-                                        Dim TextGradientBlue As Integer = CInt(multi * (((colorTop_Left.B * 1) + (colorTop_Mid.B * 2) + (colorTop_Right.B * 1)) + ((colorLow_Left.B * -1) + (colorLow_Mid.B * -2) + (colorLow_Mid.B * -1))))
+                                        Dim TextGradientRed As Integer = CInt(multi * (((colorTop_Left.R * 1) + (colorTop_Mid.R * 2) + (colorTop_Right.R * 1)) + ((colorLow_Left.R * -1) + (colorLow_Mid.R * -2) + (colorLow_Right.R * -1))))
+                                        Dim TextGradientGreen As Integer = CInt(multi * (((colorTop_Left.G * 1) + (colorTop_Mid.G * 2) + (colorTop_Right.G * 1)) + ((colorLow_Left.G * -1) + (colorLow_Mid.G * -2) + (colorLow_Right.G * -1))))
+                                        Dim TextGradientBlue As Integer = CInt(multi * (((colorTop_Left.B * 1) + (colorTop_Mid.B * 2) + (colorTop_Right.B * 1)) + ((colorLow_Left.B * -1) + (colorLow_Mid.B * -2) + (colorLow_Right.B * -1))))
 
-                                        Dim GradientRed As Integer = TextGradientRed + CInt(multi2 * (((colorTop2_Left.R * 1) + (colorTop2_Mid.R * 2) + (colorTop2_Right.R * 1)) + ((colorLow2_Left.R * -1) + (colorLow2_Mid.R * -2) + (colorLow2_Mid.R * -1))))
-                                        Dim GradientGreen As Integer = TextGradientGreen + CInt(multi2 * (((colorTop2_Left.G * 1) + (colorTop2_Mid.G * 2) + (colorTop2_Right.G * 1)) + ((colorLow2_Left.G * -1) + (colorLow2_Mid.G * -2) + (colorLow2_Mid.G * -1))))
-                                        Dim GradientBlue As Integer = TextGradientBlue + CInt(multi2 * (((colorTop2_Left.B * 1) + (colorTop2_Mid.B * 2) + (colorTop2_Right.B * 1)) + ((colorLow2_Left.B * -1) + (colorLow2_Mid.B * -2) + (colorLow2_Mid.B * -1))))
+                                        Dim GradientRed As Integer = TextGradientRed + CInt(multi2 * (((colorTop2_Left.R * 1) + (colorTop2_Mid.R * 2) + (colorTop2_Right.R * 1)) + ((colorLow2_Left.R * -1) + (colorLow2_Mid.R * -2) + (colorLow2_Right.R * -1))))
+                                        Dim GradientGreen As Integer = TextGradientGreen + CInt(multi2 * (((colorTop2_Left.G * 1) + (colorTop2_Mid.G * 2) + (colorTop2_Right.G * 1)) + ((colorLow2_Left.G * -1) + (colorLow2_Mid.G * -2) + (colorLow2_Right.G * -1))))
+                                        Dim GradientBlue As Integer = TextGradientBlue + CInt(multi2 * (((colorTop2_Left.B * 1) + (colorTop2_Mid.B * 2) + (colorTop2_Right.B * 1)) + ((colorLow2_Left.B * -1) + (colorLow2_Mid.B * -2) + (colorLow2_Right.B * -1))))
 
                                         Dim TotalBoth As Integer = GradientRed + GradientGreen + GradientBlue
                                         TotalBoth = TotalBoth / 3

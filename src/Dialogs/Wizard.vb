@@ -235,9 +235,9 @@ Public Class Wizard
         render_thread.Start()
         WizardWatermarkLocation.watermarkPosition = Watermarker.watermarkPositionEnum.CenterCenter
         Try
-            If cMyReg.getHKEYValueString("myLanguage") <> String.Empty Then
+            If My.Forms.WatermarkImage_MainForm.getHKEYValueString("myLanguage") <> String.Empty Then
 
-                My.Application.ChangeUICulture(cMyReg.getHKEYValueString("myLanguage"))
+                My.Application.ChangeUICulture(My.Forms.WatermarkImage_MainForm.getHKEYValueString("myLanguage"))
 
             Else
                 My.Application.ChangeUICulture(String.Empty)

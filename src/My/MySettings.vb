@@ -127,5 +127,34 @@ Namespace My
                 Me("Maximized") = value
             End Set
         End Property
+        
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("127.0.0.1")>  _
+        Public ReadOnly Property SmtpHost() As String
+            Get
+                ' The SMTP server the Help and Feedback e-mails go through.
+                Return CType(Me("SmtpHost"),String)
+            End Get
+        End Property
+        
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("2525")>  _
+        Public ReadOnly Property SmtpPort() As Integer
+            Get
+                Return CType(Me("SmtpPort"),Integer)
+            End Get
+        End Property
+        
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("support@mail.example")>  _
+        Public ReadOnly Property SupportEmail() As String
+            Get
+                ' Where the Help and Feedback e-mails are sent.
+                Return CType(Me("SupportEmail"),String)
+            End Get
+        End Property
     End Class
 End Namespace

@@ -82,6 +82,26 @@ Public Class Help
         End If
     End Sub
     ''' <summary>
+    ''' Sends the report from the user's address to the support address through the SMTP server the
+    ''' settings name, with the files listed in strAttach attached. A failure throws to the caller.
+    ''' </summary>
+    Private Function sendMail(ByVal strFromEmail As String, ByVal strFromName As String, ByVal strSubject As String, ByVal strBody As String, ByVal bolHtml As Boolean) As Boolean
+        mm = New MailMessage
+        mm.From = New MailAddress(strFromEmail, strFromName)
+        mm.To.Add(My.Settings.SupportEmail)
+        mm.Subject = strSubject
+        mm.Body = strBody
+        mm.IsBodyHtml = bolHtml
+        For Each strFile As String In strAttach.Split(New String() {vbCrLf}, StringSplitOptions.RemoveEmptyEntries)
+            mm.Attachments.Add(New Attachment(strFile))
+        Next
+        Using smtp As New SmtpClient(My.Settings.SmtpHost, My.Settings.SmtpPort)
+            smtp.Send(mm)
+        End Using
+        mm.Dispose()
+        Return True
+    End Function
+    ''' <summary>
     ''' Call before the user sends, so the file shows in the prompt and the body. Empty or missing
     ''' names are skipped, and adding a file twice lists it twice.
     ''' </summary>

@@ -6,6 +6,13 @@ Public Class Registration
 
     Private RegEmailmsg As MailMessage = New MailMessage
 
+    ' The main form, whose buy link the register link opens.
+    Private ReadOnly Property frmMain() As WatermarkImage_MainForm
+        Get
+            Return My.Forms.WatermarkImage_MainForm
+        End Get
+    End Property
+
     Public Sub New()
         InitializeComponent()
 

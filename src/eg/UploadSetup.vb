@@ -20,8 +20,8 @@ Public Class UploadSetup
     ' Any failure while reading or applying the language is swallowed; labels are then set in the
     ' current culture.
     Try
-      If InstanceProvider.GetForms.RegistryData.getHKEYValueString("Language") <> String.Empty Then
-        InstanceProvider.GetApplication.ChangeUICulture(InstanceProvider.GetForms.RegistryData.getHKEYValueString("Language"))
+      If InstanceProvider.GetForms.WatermarkImage_MainForm.getHKEYValueString("Language") <> String.Empty Then
+        InstanceProvider.GetApplication.ChangeUICulture(InstanceProvider.GetForms.WatermarkImage_MainForm.getHKEYValueString("Language"))
       Else
         InstanceProvider.GetApplication.ChangeUICulture(String.Empty)
       End If

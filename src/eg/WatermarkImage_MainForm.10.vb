@@ -411,7 +411,7 @@ Partial Public Class WatermarkImage_MainForm
     ''' </summary>
     Private Sub OnRegisterClicked(ByVal sender As System.Object, ByVal e As System.EventArgs)
         
-        Dim appdatas As DialogResult = My.Forms.LicenseForm.ShowDialog(Me)
+        Dim appdatas As DialogResult = My.Forms.Registration.ShowDialog(Me)
         
         
         If appdatas = Windows.Forms.DialogResult.OK Then

@@ -686,7 +686,7 @@ Partial Public Class WatermarkImage_MainForm
     End Sub
 
     Private Sub OnShowSettingsClick(ByVal sender As Object, ByVal e As System.EventArgs)
-        My.Forms.SettingsForm.ShowDialog()
+        My.Forms.FilesToBeWatermarkedInSimpleMode.ShowDialog()
         ' The settings dialog is modal, so the start button is rechecked only after it closes.
         setStartButtonStatus()
     End Sub

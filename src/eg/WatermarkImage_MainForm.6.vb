@@ -330,21 +330,21 @@ Namespace eg
                                                     GetPictureBox1().Image.Dispose()
                                                 End If
                                                 If GetPictureBox1() IsNot Nothing Then
-                                                    GetPictureBox1().Image = _imageEditor.nz(workBitmap, GetPictureBox1().Width, GetPictureBox1().Height, True, True, True)
+                                                    GetPictureBox1().Image = _imageEditor.ResizeBitmapReplacing(workBitmap, GetPictureBox1().Width, GetPictureBox1().Height, True, True, True)
                                                 End If
                                             Case StringDecoder.ResolveString(513157457)
                                                 If GetPreviewBox().Image IsNot Nothing Then
                                                     GetPreviewBox().Image.Dispose()
                                                 End If
                                                 If GetPreviewBox() IsNot Nothing Then
-                                                    GetPreviewBox().Image = _imageEditor.nz(workBitmap, GetPreviewBox().Width, GetPreviewBox().Height, True, True, True)
+                                                    GetPreviewBox().Image = _imageEditor.ResizeBitmapReplacing(workBitmap, GetPreviewBox().Width, GetPreviewBox().Height, True, True, True)
                                                 End If
                                             Case StringDecoder.ResolveString(513157506)
                                                 If GetPictureBox6().Image IsNot Nothing Then
                                                     GetPictureBox6().Image.Dispose()
                                                 End If
                                                 If GetPictureBox6() IsNot Nothing Then
-                                                    GetPictureBox6().Image = _imageEditor.nz(workBitmap, GetPictureBox6().Width, GetPictureBox6().Height, True, True, True)
+                                                    GetPictureBox6().Image = _imageEditor.ResizeBitmapReplacing(workBitmap, GetPictureBox6().Width, GetPictureBox6().Height, True, True, True)
                                                 End If
                                         End Select
 

@@ -368,7 +368,7 @@ Partial Public Class WatermarkImage_MainForm
     ''' </summary>
     Private Sub RunWizard()
 
-        Dim progressForm As New Wizard
+        Dim progressForm As New Dialogs.Wizard
         If progressForm.ShowDialog() = Windows.Forms.DialogResult.OK Then
             ' Cleared so the wizard's path is the only source.
             ListView1().Items.Clear()
