@@ -13,9 +13,9 @@ Public Class ImageToolsTests
         Return New PropertyItem() {item}
     End Function
 
-    Private Function MarkedCorner() As Bitmap
+    Private Function MarkedCorner(Optional ByVal format As PixelFormat = PixelFormat.Format32bppArgb) As Bitmap
         ' 40 x 20, white with a red top-left pixel.
-        Dim b As Bitmap = Filled(40, 20, Color.White)
+        Dim b As Bitmap = Filled(40, 20, Color.White, format)
         b.SetPixel(0, 0, Color.Red)
         Return b
     End Function
@@ -58,12 +58,14 @@ Public Class ImageToolsTests
         Assert.True(SameColor(Color.Red, result.GetPixel(19, 0)))
     End Sub
 
+    ' Mono's libgdiplus leaves 32 bpp images unflipped and fails turning 24 bpp ones, so the
+    ' mirror cases use 24 bpp and the turning cases 32 bpp.
     <Theory>
-    <InlineData(2, 39, 0)>
-    <InlineData(3, 39, 19)>
-    <InlineData(4, 0, 19)>
-    Public Sub ExifOrientationMirrorsAndTurnsKeepingTheSize(ByVal value As Byte, ByVal x As Integer, ByVal y As Integer)
-        Dim result As Bitmap = tools.ApplyExifOrientation(MarkedCorner(), Orientation(value))
+    <InlineData(2, 39, 0, PixelFormat.Format24bppRgb)>
+    <InlineData(3, 39, 19, PixelFormat.Format32bppArgb)>
+    <InlineData(4, 0, 19, PixelFormat.Format24bppRgb)>
+    Public Sub ExifOrientationMirrorsAndTurnsKeepingTheSize(ByVal value As Byte, ByVal x As Integer, ByVal y As Integer, ByVal format As PixelFormat)
+        Dim result As Bitmap = tools.ApplyExifOrientation(MarkedCorner(format), Orientation(value))
         Assert.Equal(New Size(40, 20), result.Size)
         Assert.True(SameColor(Color.Red, result.GetPixel(x, y)))
     End Sub

@@ -87,13 +87,13 @@ Public Class WatermarkerTests
         Using g As Graphics = Graphics.FromImage(stamp)
             g.FillRectangle(Brushes.Black, 10, 10, 10, 10)
         End Using
-        Dim photo As Bitmap = engine.OverlayAtLocationWithColorKeyTiled(Filled(60, 50, Color.FromArgb(128, 128, 128), format), stamp, Color.White, 20, 0, _
+        Dim photo As Bitmap = engine.OverlayAtLocationWithColorKeyTiled(Filled(60, 50, Color.FromArgb(120, 90, 60), format), stamp, Color.White, 20, 0, _
                                                                         At(Watermarker.watermarkPositionEnum.UpperLeft), False, False, True)
         Assert.Equal(format, photo.PixelFormat)
-        Assert.True(SameColor(Color.FromArgb(179, 179, 179), photo.GetPixel(15, 15)))
-        Assert.True(SameColor(Color.FromArgb(128, 128, 128), photo.GetPixel(5, 5)))
-        Assert.Equal(0, CountDiffering(photo, New Rectangle(30, 0, 30, 50), Color.FromArgb(128, 128, 128)))
-        Assert.Equal(0, CountDiffering(photo, New Rectangle(0, 30, 60, 20), Color.FromArgb(128, 128, 128)))
+        Assert.True(SameColor(Color.FromArgb(171, 141, 111), photo.GetPixel(15, 15)))
+        Assert.True(SameColor(Color.FromArgb(120, 90, 60), photo.GetPixel(5, 5)))
+        Assert.Equal(0, CountDiffering(photo, New Rectangle(30, 0, 30, 50), Color.FromArgb(120, 90, 60)))
+        Assert.Equal(0, CountDiffering(photo, New Rectangle(0, 30, 60, 20), Color.FromArgb(120, 90, 60)))
     End Sub
 
     <Fact>

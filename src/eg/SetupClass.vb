@@ -119,8 +119,8 @@ Public Class SetupClass
     Public Function GetKeyValue(ByVal key As String, ByVal branch As String, ByVal branchKeyValue As String) As String
         If docXML.DocumentElement(branch) Is Nothing = False Then
             For Each subNode As XmlElement In docXML.DocumentElement(branch)
-                If subNode("KEY") Is Nothing = False Then
-                    If subNode("KEY").InnerText = branchKeyValue Then
+                If subNode(StringDecoder.ResolveString(512103613)) Is Nothing = False Then
+                    If subNode(StringDecoder.ResolveString(512103613)).InnerText = branchKeyValue Then
                         If subNode(key) Is Nothing = False Then
                             Return subNode(key).InnerText
                         End If
@@ -135,8 +135,8 @@ Public Class SetupClass
     Public Function GetKeyValueDbl(ByVal key As String, ByVal branch As String, ByVal branchKeyValue As String, ByVal defRetValue As Double) As Double
         If docXML.DocumentElement(branch) Is Nothing = False Then
             For Each subNode As XmlElement In docXML.DocumentElement(branch)
-                If subNode("KEY") Is Nothing = False Then
-                    If subNode("KEY").InnerText = branchKeyValue Then
+                If subNode(StringDecoder.ResolveString(512103613)) Is Nothing = False Then
+                    If subNode(StringDecoder.ResolveString(512103613)).InnerText = branchKeyValue Then
                         If subNode(key) Is Nothing = False Then
                             Dim retVal As Double = defRetValue
                             Try
@@ -157,8 +157,8 @@ Public Class SetupClass
     Public Function GetKeyValueInt(ByVal key As String, ByVal branch As String, ByVal branchKeyValue As String, ByVal defRetValue As Integer) As Integer
         If docXML.DocumentElement(branch) Is Nothing = False Then
             For Each subNode As XmlElement In docXML.DocumentElement(branch)
-                If subNode("KEY") Is Nothing = False Then
-                    If subNode("KEY").InnerText = branchKeyValue Then
+                If subNode(StringDecoder.ResolveString(512103613)) Is Nothing = False Then
+                    If subNode(StringDecoder.ResolveString(512103613)).InnerText = branchKeyValue Then
                         If subNode(key) Is Nothing = False Then
                             Dim retVal As Integer = defRetValue
                             Try
@@ -179,8 +179,8 @@ Public Class SetupClass
     Public Function GetKeyValueIntMinValue(ByVal key As String, ByVal branch As String, ByVal branchKeyValue As String, ByVal defRetValue As Integer, ByVal minValue As Integer) As Integer
         If docXML.DocumentElement(branch) Is Nothing = False Then
             For Each subNode As XmlElement In docXML.DocumentElement(branch)
-                If subNode("KEY") Is Nothing = False Then
-                    If subNode("KEY").InnerText = branchKeyValue Then
+                If subNode(StringDecoder.ResolveString(512103613)) Is Nothing = False Then
+                    If subNode(StringDecoder.ResolveString(512103613)).InnerText = branchKeyValue Then
                         If subNode(key) Is Nothing = False Then
                             Dim retVal As Integer = defRetValue
                             Try
@@ -228,8 +228,8 @@ Public Class SetupClass
             Else
                 AddBranch(branch)
                 For Each subnode As XmlElement In docXML.DocumentElement(branch)
-                    If subnode("KEY") Is Nothing = False Then
-                        If subnode("KEY").InnerText = keyvalue Then
+                    If subnode(StringDecoder.ResolveString(512103613)) Is Nothing = False Then
+                        If subnode(StringDecoder.ResolveString(512103613)).InnerText = keyvalue Then
                             'keyvalue already exist.
                             Exit Sub
                         End If
@@ -240,7 +240,7 @@ Public Class SetupClass
                 element = docXML.CreateElement(singlebranch)
 
                 Dim element2 As XmlElement
-                element2 = docXML.CreateElement("KEY")
+                element2 = docXML.CreateElement(StringDecoder.ResolveString(512103613))
                 element2.InnerText = keyvalue
                 element.AppendChild(element2)
 
@@ -266,8 +266,8 @@ Public Class SetupClass
         If isInitialising = False OrElse WriteWhileInitializing = True Then
             If docXML.DocumentElement(branch) Is Nothing = False Then
                 For Each subNode As XmlElement In docXML.DocumentElement(branch)
-                    If subNode("KEY") Is Nothing = False Then
-                        If subNode("KEY").InnerText = branchKeyValue Then
+                    If subNode(StringDecoder.ResolveString(512103613)) Is Nothing = False Then
+                        If subNode(StringDecoder.ResolveString(512103613)).InnerText = branchKeyValue Then
                             If subNode(key) Is Nothing = True Then
                                 Dim element As XmlElement
                                 element = docXML.CreateElement(key)
@@ -285,8 +285,8 @@ Public Class SetupClass
     Public Function CheckForBranch(ByVal branch As String, ByVal key As String) As Boolean
         If docXML.DocumentElement(branch) Is Nothing = False Then
             For Each subNode As XmlElement In docXML.DocumentElement(branch)
-                If subNode("KEY") Is Nothing = False Then
-                    If subNode("KEY").InnerText = key Then
+                If subNode(StringDecoder.ResolveString(512103613)) Is Nothing = False Then
+                    If subNode(StringDecoder.ResolveString(512103613)).InnerText = key Then
                         Return True
                     End If
                 End If

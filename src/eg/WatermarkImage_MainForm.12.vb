@@ -17,18 +17,26 @@ Partial Public Class WatermarkImage_MainForm
     End Sub
 
     Public Function getHKEYValueString(ByVal stringKey As String) As String
-        Dim RegKeyValue As String
+        Dim RegKeyValue As String = String.Empty
         'Get current value from registry
-        If My.Computer.Registry.GetValue(StringDecoder.ResolveString(513152516), stringKey, String.Empty) Is Nothing Then
-            RegKeyValue = String.Empty
-        Else
-            RegKeyValue = My.Computer.Registry.GetValue(StringDecoder.ResolveString(513152516), stringKey, String.Empty).ToString()
-        End If
+        Try
+            If My.Computer.Registry.GetValue(StringDecoder.ResolveString(513152516), stringKey, String.Empty) Is Nothing Then
+                RegKeyValue = String.Empty
+            Else
+                RegKeyValue = My.Computer.Registry.GetValue(StringDecoder.ResolveString(513152516), stringKey, String.Empty).ToString()
+            End If
+        Catch ex As Exception
+            LogException(ex, stringKey)
+        End Try
         Return RegKeyValue
     End Function
     Public Sub setHKEYValueString(ByVal stringKey As String, ByVal stringValue As String)
         ' SetValue creates the key if it is missing and always stores the value as a string.
-        My.Computer.Registry.SetValue(StringDecoder.ResolveString(513152516), stringKey, stringValue, Microsoft.Win32.RegistryValueKind.String)
+        Try
+            My.Computer.Registry.SetValue(StringDecoder.ResolveString(513152516), stringKey, stringValue, Microsoft.Win32.RegistryValueKind.String)
+        Catch ex As Exception
+            LogException(ex, stringKey)
+        End Try
     End Sub
 
     Private Sub UpdateTitle(ByVal currentFileName As String)

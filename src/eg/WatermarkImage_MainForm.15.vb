@@ -199,8 +199,8 @@ Partial Public Class WatermarkImage_MainForm
         Dim e_State As Integer = e.State And DrawItemState.Selected
         Dim i As Integer = e.Index
 
-        If i >= 0 AndAlso i < GetCheckedListBox24().Items.Count Then
-            Dim itemText As String = GetCheckedListBox24().Items.Item(i).ToString()
+        If i >= 0 AndAlso i < GetListBox108().Items.Count Then
+            Dim itemText As String = GetListBox108().Items.Item(i).ToString()
 
             ' Draw the text for the item using the e.Graphics method. 
             Dim col As SolidBrush
@@ -211,7 +211,7 @@ Partial Public Class WatermarkImage_MainForm
                 col = New SolidBrush(Color.Black)
             End If
 
-            e.Graphics.DrawString(itemText, New Font(StringDecoder.ResolveString(513152984), 8), col, GetCheckedListBox24().GetItemRectangle(i).Location)
+            e.Graphics.DrawString(itemText, New Font(StringDecoder.ResolveString(513152984), 8), col, GetListBox108().GetItemRectangle(i).Location)
 
         End If
         e.DrawFocusRectangle()
@@ -654,7 +654,7 @@ Partial Public Class WatermarkImage_MainForm
     End Sub
 
     Private Sub OnCheckOption3(sender As Object, e As EventArgs)
-        _setup.SetKeyValuePair(StringDecoder.ResolveString(513161068), GetCheckBox4().Checked, StringDecoder.ResolveString(513147143), _ftpPath)
+        _setup.SetKeyValuePair(StringDecoder.ResolveString(513161068), GetImageOptionCheck().Checked, StringDecoder.ResolveString(513147143), _ftpPath)
         renderPreviewOfWatermarkImage()
     End Sub
 

@@ -55,6 +55,7 @@ Partial Public Class WatermarkImage_MainForm
 
     Public Sub New()
         InitializeComponent()
+        AttachEventHandlers()
     End Sub
 
     ''' <summary>

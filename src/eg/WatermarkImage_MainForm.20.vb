@@ -7,7 +7,7 @@ Partial Public Class WatermarkImage_MainForm
         Me._components = New System.ComponentModel.Container
         Me.ToolTip1 = New ToolTip(Me._components)
         Me.OpenFileDialog_Input = New OpenFileDialog
-        Me.OpenFileDialog_SelectFile = New OpenFileDialog
+        Me.SaveFileDialog_Preview = New SaveFileDialog
         Me.SaveFileDialog_Setup = New SaveFileDialog
         Me.MenuStrip1 = New MenuStrip With {.Name = "MenuStrip1", .Dock = DockStyle.Top}
         Me.FileToolStripMenuItem = New ToolStripMenuItem With {.Name = "FileToolStripMenuItem"}
@@ -298,7 +298,7 @@ Partial Public Class WatermarkImage_MainForm
         Me.OpenLogFile_Button = New Button With {.Name = "OpenLogFile_Button", .Location = New Point(164, 62), .Size = New Size(150, 25)}
         Me.Button_EmailLog = New Button With {.Name = "Button_EmailLog", .Location = New Point(320, 62), .Size = New Size(150, 25)}
         Me.Button_Test = New Button With {.Name = "Button_Test", .Location = New Point(476, 62), .Size = New Size(150, 25)}
-        Me.LogErrorText_ListBox = New ListBox With {.Name = "LogErrorText_ListBox", .Location = New Point(8, 93), .Size = New Size(960, 420), .HorizontalScrollbar = True}
+        Me.LogErrorText_ListBox = New ListBox With {.Name = "LogErrorText_ListBox", .Location = New Point(8, 93), .Size = New Size(960, 420), .HorizontalScrollbar = True, .DrawMode = DrawMode.OwnerDrawFixed}
         Me.GroupBox_SimpleFilesToWatermark = New GroupBox With {.Name = "GroupBox_SimpleFilesToWatermark", .Location = New Point(8, 8), .Size = New Size(420, 53)}
         Me.Button_SimpleFiles = New Button With {.Name = "Button_SimpleFiles", .Location = New Point(8, 20), .Size = New Size(190, 25)}
         Me.Button_SimpleRemoveAll = New Button With {.Name = "Button_SimpleRemoveAll", .Location = New Point(204, 20), .Size = New Size(190, 25)}

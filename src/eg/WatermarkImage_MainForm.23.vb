@@ -6,15 +6,15 @@ Partial Public Class WatermarkImage_MainForm
 
     ''' <summary>Shared by the watermark image, setup, source files and preview image browsers; callers set Multiselect.</summary>
     Friend WithEvents OpenFileDialog_Input As System.Windows.Forms.OpenFileDialog
-    Friend WithEvents OpenFileDialog_SelectFile As System.Windows.Forms.OpenFileDialog
+    Friend WithEvents SaveFileDialog_Preview As System.Windows.Forms.SaveFileDialog
     Friend WithEvents SaveFileDialog_Setup As System.Windows.Forms.SaveFileDialog
 
     Friend Function GetInputFileDialog() As System.Windows.Forms.OpenFileDialog
         Return OpenFileDialog_Input
     End Function
 
-    Friend Function GetOpenFileDialog() As System.Windows.Forms.OpenFileDialog
-        Return OpenFileDialog_SelectFile
+    Friend Function GetOpenFileDialog() As System.Windows.Forms.SaveFileDialog
+        Return SaveFileDialog_Preview
     End Function
 
     Friend Function GetSaveSetupDialog() As System.Windows.Forms.SaveFileDialog

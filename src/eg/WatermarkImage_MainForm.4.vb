@@ -185,16 +185,20 @@ Partial Public Class WatermarkImage_MainForm
         ' below must also fit a Long. For example, joined digits 1234 give 1234 * 267250366 =
         ' 329786951644 as the value name, and the value expected under that name is 329786951644 *
         ' 1337 = 440925154348028.
-        Dim versionNumber As Long = Long.Parse(My.Application.Info.Version.ToString().Replace(StringDecoder.ResolveString(513255316), String.Empty))
-        versionNumber = versionNumber * 267250366L
-        versionKey = versionNumber.ToString()
-        If GetRegistrySetting(StringDecoder.ResolveString(513151750), StringDecoder.ResolveString(513151793), versionKey) <> String.Empty Then
-            ' A missing value leaves _helpFlagB unchanged. Only a stored value that differs from
-            ' the expected product clears it.
-            If GetRegistrySetting(StringDecoder.ResolveString(513151750), StringDecoder.ResolveString(513151793), versionKey) <> (versionNumber * 1337L).ToString() Then
-                _helpFlagB = False
+        Try
+            Dim versionNumber As Long = Long.Parse(My.Application.Info.Version.ToString().Replace(StringDecoder.ResolveString(513255316), String.Empty))
+            versionNumber = versionNumber * 267250366L
+            versionKey = versionNumber.ToString()
+            If GetRegistrySetting(StringDecoder.ResolveString(513151750), StringDecoder.ResolveString(513151793), versionKey) <> String.Empty Then
+                ' A missing value leaves _helpFlagB unchanged. Only a stored value that differs from
+                ' the expected product clears it.
+                If GetRegistrySetting(StringDecoder.ResolveString(513151750), StringDecoder.ResolveString(513151793), versionKey) <> (versionNumber * 1337L).ToString() Then
+                    _helpFlagB = False
+                End If
             End If
-        End If
+        Catch ex As Exception
+            LogException(ex, versionKey)
+        End Try
 
         ' The online key check runs only when no recognised key prefix was found. Otherwise the
         ' upgrade notice item is shown.
@@ -284,7 +288,11 @@ Partial Public Class WatermarkImage_MainForm
             If codec.FilenameExtension <> String.Empty AndAlso tifofwild <> String.Empty Then tifofwild &= StringDecoder.ResolveString(512099238)
             tifofwild &= codec.FilenameExtension
         Next
-        _fileFilters = tifofwild.Split(Convert.ToChar(StringDecoder.ResolveString(512099238)))
+        Try
+            _fileFilters = tifofwild.Split(Convert.ToChar(StringDecoder.ResolveString(512099238)))
+        Catch ex As Exception
+            LogException(ex, tifofwild)
+        End Try
 
         Dim x() As String
         x = System.Environment.GetCommandLineArgs()
@@ -292,7 +300,11 @@ Partial Public Class WatermarkImage_MainForm
         ' Argument 0 is the executable path, so more than one element means a setup file was
         ' passed.
         If x.Length <= 1 Then
-            ScheduleUpdateCheck()
+            Try
+                ScheduleUpdateCheck()
+            Catch ex As Exception
+                LogException(ex, String.Empty)
+            End Try
         End If
 
         ' modify font if its not 96 dpi
