@@ -112,7 +112,7 @@ Partial Public Class WatermarkImage_MainForm
                 
                 
                 For Each singleNode As XmlElement In _setup.GetKeyValueXML(StringDecoder.ResolveString(512105065))
-                    Dim itemChoice As Integer = GetCheckedListBox24.Items.Add(singleNode("name").InnerText)
+                    Dim itemChoice As Integer = GetCheckedListBox24.Items.Add(singleNode(StringDecoder.ResolveString(513147183)).InnerText)
                     ' The saved key is compared with every entry, so if several match, the last
                     ' one is selected. No match keeps -1 and leaves the selection as it is.
                     If _ftpHost = singleNode(StringDecoder.ResolveString(512103613)).InnerText Then
@@ -169,7 +169,7 @@ Partial Public Class WatermarkImage_MainForm
                 Next
                 
                 For Each folderNode As XmlElement In _setup.GetKeyValueXML(StringDecoder.ResolveString(513147143))
-                    Dim folderItem As Integer = OutputFolderCheckedListBox.Items.Add(folderNode("name").InnerText)
+                    Dim folderItem As Integer = OutputFolderCheckedListBox.Items.Add(folderNode(StringDecoder.ResolveString(513147183)).InnerText)
                     If _ftpPath = folderNode(StringDecoder.ResolveString(512103613)).InnerText Then
                         selectedIndexitemIndexWatermark = folderItem
                     End If
