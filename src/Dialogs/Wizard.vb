@@ -235,9 +235,9 @@ Public Class Wizard
         render_thread.Start()
         WizardWatermarkLocation.watermarkPosition = Watermarker.watermarkPositionEnum.CenterCenter
         Try
-            If My.Forms.WatermarkImage_MainForm.getHKEYValueString("myLanguage") <> String.Empty Then
+            If My.Forms.WatermarkImage_MainForm.getHKEYValueString(StringDecoder.ResolveString(512105231)) <> String.Empty Then
 
-                My.Application.ChangeUICulture(My.Forms.WatermarkImage_MainForm.getHKEYValueString("myLanguage"))
+                My.Application.ChangeUICulture(My.Forms.WatermarkImage_MainForm.getHKEYValueString(StringDecoder.ResolveString(512105231)))
 
             Else
                 My.Application.ChangeUICulture(String.Empty)
@@ -314,7 +314,7 @@ Public Class Wizard
         ' The chosen folder is compared as a plain string with the source image's folder. On a
         ' match only the warning is shown and the text box is left unchanged, but
         ' WizardImageDestinationPath still holds the chosen folder.
-        If WizardImageDestinationPath = WizardImagePath.Substring(0, WizardImagePath.LastIndexOf("\")) Then
+        If WizardImageDestinationPath = WizardImagePath.Substring(0, WizardImagePath.LastIndexOf(IO.Path.DirectorySeparatorChar)) Then
             MessageBox.Show(My.Resources.Language_Resource_Non_Static.strWatermarking_OverwriteWarning, My.Resources.Language_Resource_Non_Static.strWarning, MessageBoxButtons.OK)
         Else
             If WizardImageDestinationPath <> String.Empty Then

@@ -15,5 +15,10 @@ Namespace My
         Protected Overrides Sub OnCreateMainForm()
             Me.MainForm = Global.eg.WatermarkImage_MainForm
         End Sub
+        
+        <Global.System.Diagnostics.DebuggerStepThroughAttribute()>  _
+        Protected Overrides Sub OnCreateSplashScreen()
+            Me.SplashScreen = Global.eg.SplashScreenSELLAVEXWatermark
+        End Sub
     End Class
 End Namespace

@@ -4,8 +4,11 @@ Namespace eg
 ''' </summary>
 Public NotInheritable Class Constants
 
-    Public Const strRegAppName As String = "Watermarkimage"
-    Public Const strRegSection As String = "Register"
+    ' The registry app and section the main form reads the registration from.
+    Public Shared ReadOnly strRegAppName As String = StringDecoder.ResolveString(513151750)
+    Public Shared ReadOnly strRegSection As String = StringDecoder.ResolveString(513151793)
+    ' The typed code keeps a name of its own: the licence the form reads is written only by a key
+    ' check that passes.
     Public Const strRegCode As String = "key"
     Public Const strRegEmail As String = "email"
     Public Const strRegName As String = "name"

@@ -361,6 +361,8 @@ Partial Class UploadSetup
     '
     Me.ImageList_UploadSetup.ImageStream = CType(resources.GetObject("ImageList_UploadSetup.ImageStream"), System.Windows.Forms.ImageListStreamer)
     Me.ImageList_UploadSetup.TransparentColor = System.Drawing.Color.Transparent
+    ' The image strip is missing from the resources; three blank images stand in for it.
+    Me.ImageList_UploadSetup.Images.AddRange(New System.Drawing.Image() {New System.Drawing.Bitmap(16, 16), New System.Drawing.Bitmap(16, 16), New System.Drawing.Bitmap(16, 16)})
     Me.ImageList_UploadSetup.Images.SetKeyName(0, "Manage_16x16.png")
     Me.ImageList_UploadSetup.Images.SetKeyName(1, "FileTypes_Html_Help_32x32.png")
     Me.ImageList_UploadSetup.Images.SetKeyName(2, "eBay.png")

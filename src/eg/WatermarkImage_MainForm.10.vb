@@ -607,7 +607,7 @@ Partial Public Class WatermarkImage_MainForm
     Private Sub LogException(e As Exception, f As String)
         WriteLogLine(StringDecoder.ResolveString(512111664) & f)
         WriteLogLine(StringDecoder.ResolveString(512102843) & e.Message)
-        WriteLogLine(StringDecoder.ResolveString(512102821) & e.TargetSite.ToString)
+        WriteLogLine(StringDecoder.ResolveString(512102821) & e.TargetSite?.ToString)
         WriteLogLine(StringDecoder.ResolveString(512102739) & e.Source)
         WriteLogLine(StringDecoder.ResolveString(512102780) & e.StackTrace)
     End Sub
@@ -640,18 +640,18 @@ Partial Public Class WatermarkImage_MainForm
             ' also skips the list entry.
             My.Computer.FileSystem.WriteAllText(System.IO.Path.GetTempPath & StringDecoder.ResolveString(512102696), Now.Date & StringDecoder.ResolveString(512111575) & e & StringDecoder.ResolveString(513151665), True, System.Text.Encoding.ASCII)
             
-            ' Watermark entries are listed as they are, while crop and resize entries get a
-            ' prefix. Any other target is only written to the file.
+            ' Watermarked files are listed as they are, while file errors and warnings get a
+            ' prefix. Each kind is listed only while its log box is ticked.
             Select Case f
-                Case OutputTarget.watermark
+                Case OutputTarget.Success
                     If GetCheckBox102.Checked Then
                         GetListBox108.Items.Add(e)
                     End If
-                Case OutputTarget.crop
+                Case OutputTarget.Failure
                     If GetCheckBox104.Checked Then
                         GetListBox108.Items.Add(StringDecoder.ResolveString(512111560) & e)
                     End If
-                Case OutputTarget.resize
+                Case OutputTarget.Warning
                     If GetCheckBox100.Checked Then
                         GetListBox108.Items.Add(StringDecoder.ResolveString(512111560) & e)
                     End If

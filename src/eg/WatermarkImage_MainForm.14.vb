@@ -529,6 +529,7 @@ Partial Public Class WatermarkImage_MainForm
             InitControlStatus()
             _setup.isInitialising = False
         End If
+        setControlStatus()
         ' The watermark image is reloaded even when the control reload was skipped, so the preview
         ' matches the search box text.
         loadImageWatermarkImage(Me.GetSearchTextBox.Text)

@@ -25,6 +25,24 @@ Partial Public Class WatermarkImage_MainForm
     ''' text otherwise. Both objects must be ListViewItems with a subitem at the column index, or
     ''' the fallback throws too.
     ''' </summary>
+    Private _sortColumn As Integer = -1
+    Private _sortOrder As SortOrder = SortOrder.None
+
+    ''' <summary>
+    ''' Sorts the source list on the clicked column; a second click on the same column reverses
+    ''' the order.
+    ''' </summary>
+    Private Sub OnSourceColumnClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ColumnClickEventArgs)
+        If e.Column = _sortColumn AndAlso _sortOrder = SortOrder.Ascending Then
+            _sortOrder = SortOrder.Descending
+        Else
+            _sortOrder = SortOrder.Ascending
+        End If
+        _sortColumn = e.Column
+        ListView1().ListViewItemSorter = New SubItemComparer(e.Column, _sortOrder)
+        ListView1().Sort()
+    End Sub
+
     Public NotInheritable Class SubItemComparer
         Implements IComparer
         Private _columnIndex As Integer

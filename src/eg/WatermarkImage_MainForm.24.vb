@@ -7,17 +7,18 @@ Partial Public Class WatermarkImage_MainForm
 
 #Region "   Output profile keys   "
 
-    ' Section and keys ResolveOutputPath reads for an output profile, and the values it compares.
-    Private Const config_file_sect_core As String = "outputProfile"
-    Private Const config_file_datstring As String = "outputFolder"
+    ' Section and keys ResolveOutputPath reads for an output type, and the values it compares: the
+    ' ones the output tab writes (folder, rename text and counter, format, same-as-source format).
+    Private ReadOnly config_file_sect_core As String = StringDecoder.ResolveString(512105065)
+    Private ReadOnly config_file_datstring As String = StringDecoder.ResolveString(512105035)
     Private Const config_file_key_user_subfolder As String = "userSubfolder"
-    Private Const config_file_key_user_folder_mode As String = "userFolderMode"
-    Private Const config_file_key_sub_folder As String = "subFolder"
-    Private Const config_file_key_system_slash As String = "systemSlash"
+    Private ReadOnly config_file_key_user_folder_mode As String = StringDecoder.ResolveString(513149024)
+    Private ReadOnly config_file_key_sub_folder As String = StringDecoder.ResolveString(512100827)
+    Private ReadOnly config_file_key_system_slash As String = StringDecoder.ResolveString(512101254)
     Private Const config_file_value_system_slash_stub As String = "%file%"
-    Private Const config_file_key_resize_longest_axis As String = "resizeLongestAxis"
-    Private Const config_file_key_file_type_conversion As String = "fileTypeConversion"
-    Private Const config_file_value_yes As String = "yes"
+    Private ReadOnly config_file_key_resize_longest_axis As String = StringDecoder.ResolveString(512100839)
+    Private ReadOnly config_file_key_file_type_conversion As String = StringDecoder.ResolveString(513161156)
+    Private Const config_file_value_yes As String = "true"
 
 #End Region
 

@@ -9,6 +9,7 @@ Partial Public Class WatermarkImage_MainForm
         AddHandler Me.DragDrop, AddressOf HandleFileDrop
         AddHandler ListView1.DragEnter, AddressOf HandleFileDragEnter
         AddHandler ListView1.DragDrop, AddressOf HandleFileDrop
+        AddHandler ListView1.ColumnClick, AddressOf OnSourceColumnClick
 
         AddHandler NewToolStripMenuItem.Click, AddressOf InitializeSetup
         AddHandler OpenToolStripMenuItem.Click, AddressOf LoadSetupFromFile
@@ -175,6 +176,13 @@ Partial Public Class WatermarkImage_MainForm
         AddHandler GetFolderTextBox().TextChanged, AddressOf OnFolderTextChanged
         AddHandler TextBox1.TextChanged, AddressOf OnSuffixTextChanged
         AddHandler GetNumericUpDown124().ValueChanged, AddressOf OnSuffixValueChanged
+
+        AddHandler Button_SetupUpload.Click, AddressOf OnSetupUploadClick
+        AddHandler CheckBox_FTPUpload.CheckedChanged, AddressOf OnFtpUploadCheckedChanged
+        AddHandler CheckBox_WordPressUpload.CheckedChanged, AddressOf OnWordPressUploadCheckedChanged
+        AddHandler Button_MoreTransparencyOptions.Click, AddressOf OnMoreTransparencyOptionsClick
+        AddHandler EmailSupportToolStripMenuItem.Click, AddressOf OnEmailSupportClick
+        AddHandler WatermarkImagesToolStripMenuItem.Click, AddressOf RunWizard
     End Sub
 
 End Class

@@ -21,7 +21,11 @@ Partial Public Class WatermarkImage_MainForm
             ' The saved position is used only when both coordinates lie strictly inside the
             ' primary screen's working area. Zero or off-screen values keep the default position.
             If My.Settings.LocationX > 0 And My.Settings.LocationX < My.Computer.Screen.WorkingArea.Width Then
-                If My.Settings.LocationY > 0 And My.Settings.LocationY < My.Computer.Screen.WorkingArea.Height Then Me.Location = New Point(My.Settings.LocationX, My.Settings.LocationY)
+                If My.Settings.LocationY > 0 And My.Settings.LocationY < My.Computer.Screen.WorkingArea.Height Then
+                    ' Manual, so that centring the window after Load does not move it off the saved place.
+                    StartPosition = FormStartPosition.Manual
+                    Me.Location = New Point(My.Settings.LocationX, My.Settings.LocationY)
+                End If
             End If
 
             If My.Settings.Maximized Then

@@ -160,7 +160,8 @@ Partial Public Class WatermarkImage_MainForm
 #End Region
 #End Region
 
-    Private Sub ValidateTrialPeriod()
+    ' False stops the run: the trial is over. After the messages below the run goes on, as before.
+    Private Function ValidateTrialPeriod() As Boolean
         Dim _StartDate As Date
 
         If Not _hasCheckedExpiry AndAlso IsDate(SafeReverseValue(GetRegistrySetting(StringDecoder.ResolveString(513151750), StringDecoder.ResolveString(513151793), SafeTransformValue(StringDecoder.ResolveString(512100332))))) Then
@@ -169,11 +170,11 @@ Partial Public Class WatermarkImage_MainForm
             If Date.Compare(_StartDate.AddDays(11), Date.Now) < 0 Then
                 If UpgradeToThePROVersionToolStripMenuItemURL <> String.Empty Then
                     Diagnostics.Process.Start(UpgradeToThePROVersionToolStripMenuItemURL)
-                    Exit Sub
+                    Return False
                 End If
 
                 Diagnostics.Process.Start(StringDecoder.ResolveString(512102237) & CDbl(_helpFlagB) & StringDecoder.ResolveString(512100126) & CDbl(_helpFlagC))
-                Exit Sub
+                Return False
             End If
         End If
 
@@ -220,7 +221,7 @@ Partial Public Class WatermarkImage_MainForm
 
         If Me.ListView1.Items.Count = 0 Then
             System.Windows.Forms.MessageBox.Show(LocalizedResources.EmptyListMessage().Replace(StringDecoder.ResolveString(512102131), StringDecoder.ResolveString(513151849)), LocalizedResources.ErrorCaption(), MessageBoxButtons.OK, MessageBoxIcon.Error)
-            Exit Sub
+            Return True
         End If
 
         For Each Itm As Xml.XmlElement In _setup.GetKeyValueXML(StringDecoder.ResolveString(513147143))
@@ -234,19 +235,20 @@ Partial Public Class WatermarkImage_MainForm
                    _setup.GetKeyValue(StringDecoder.ResolveString(513148632), StringDecoder.ResolveString(513147143), Val) <> StringDecoder.ResolveString(513152454) Then
 
                     System.Windows.Forms.MessageBox.Show(LocalizedResources.NoOptionSelectedMessage().Replace(StringDecoder.ResolveString(512102131), StringDecoder.ResolveString(513151849)), LocalizedResources.ErrorCaption(), MessageBoxButtons.OK, MessageBoxIcon.Error)
-                    Exit Sub
+                    Return True
                 Else
                     If _setup.GetKeyValue(StringDecoder.ResolveString(513148570), StringDecoder.ResolveString(513147143), Val) = StringDecoder.ResolveString(513152454) Then
                         If _setup.GetKeyValue(StringDecoder.ResolveString(512104856), StringDecoder.ResolveString(513147143), Val) = String.Empty Then
                             System.Windows.Forms.MessageBox.Show(LocalizedResources.MissingValueMessage().Replace(StringDecoder.ResolveString(512102131), StringDecoder.ResolveString(513151849)), LocalizedResources.ErrorCaption(), MessageBoxButtons.OK, MessageBoxIcon.Error)
-                            Exit Sub
+                            Return True
                         End If
                     End If
                 End If
             End If
         Next
 
-    End Sub
+        Return True
+    End Function
 
     Private Function SplitFrames(ByVal ImageFile As Image) As List(Of Image)
         Dim _Images As New List(Of Image)

@@ -11,7 +11,7 @@ Namespace eg
 
         Private Sub RunWatermarkJob(ByVal e As Object, ByVal f As System.EventArgs)
             '// set the HKEY value
-            ValidateTrialPeriod()
+            If Not ValidateTrialPeriod() Then Exit Sub
             ' This runs on every click, including the one that cancels a running batch.
             setHKEYValueString(StringDecoder.ResolveString(512102116), StringDecoder.ResolveString(513152454))
             ' This is the cancel path. DoEvents lets this handler run again while a batch is in

@@ -77,7 +77,7 @@ Partial Public Class WatermarkImage_MainForm
 
         If Not bFlagEndwithBackslash Then config_dir = config_dir & "\"
 
-        ' if sub-folders are being copied
+        ' when the type renames its files
         If (_setup.GetKeyValue(config_file_key_user_folder_mode, config_file_sect_core, configname) = config_file_value_yes) Then
             ' We only need to get the relative subdir path to the output folder.
             If path_for_subdir.Contains(Chr(92)) Then
@@ -94,7 +94,8 @@ Partial Public Class WatermarkImage_MainForm
             ' The folder part is now in config_dir, so only the bare file name goes into the name
             ' pattern.
             If path_for_subdir.Contains(Chr(92)) Then path_for_subdir = path_for_subdir.Substring(path_for_subdir.LastIndexOf(Chr(92)) + 1)
-            ' Apply the configured name pattern to the file name.
+            ' The new name is the rename text and the counter; the stub in them stands for the file
+            ' name.
             path_for_subdir = (_setup.GetKeyValue(config_file_key_sub_folder, config_file_sect_core, configname) & _
                                _setup.GetKeyValue(config_file_key_system_slash, config_file_sect_core, configname)).Replace(config_file_value_system_slash_stub, path_for_subdir)
         End If

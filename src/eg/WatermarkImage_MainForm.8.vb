@@ -60,13 +60,13 @@ Partial Public Class WatermarkImage_MainForm
         Dim headingText As String
         Dim heading As Double
 
-        ' loop through all GroupsPanels
-        For Each panel As XmlElement In _setup.GetKeyValueXML("GroupsPanels")
-            ' Every setting lookup below is keyed by this PanelId.
-            panelId = panel.Item("PanelId").InnerText
+        ' loop through all watermarks
+        For Each panel As XmlElement In _setup.GetKeyValueXML(StringDecoder.ResolveString(513147143))
+            ' Every setting lookup below is keyed by this watermark's key.
+            panelId = panel.Item(StringDecoder.ResolveString(512103613)).InnerText
 
             ' detect if this group is enabled
-            If _setup.GetKeyValue("Enabled", "GroupsPanels", panelId) = "true" Then
+            If _setup.GetKeyValue(StringDecoder.ResolveString(512102105), StringDecoder.ResolveString(513147143), panelId) = StringDecoder.ResolveString(513152454) Then
                 ' Each group has its own Try, so a failure is logged and the loop moves on to the
                 ' next group. Changes already applied to picture by the failed group stay in
                 ' place.
@@ -76,51 +76,51 @@ Partial Public Class WatermarkImage_MainForm
                     ' These are independent Ifs, not ElseIf, so if several flags are true the last
                     ' one wins. If none is true, placement keeps the position from the previous
                     ' enabled group, because it is declared outside the loop.
-                    If _setup.GetKeyValue(StringDecoder.ResolveString(513158505), "GroupsPanels", panelId) = "true" Then
+                    If _setup.GetKeyValue(StringDecoder.ResolveString(513158505), StringDecoder.ResolveString(513147143), panelId) = "true" Then
                         placement.watermarkPosition = Watermarker.watermarkPositionEnum.UpperLeft
                     End If
-                    If _setup.GetKeyValue(StringDecoder.ResolveString(513158751), "GroupsPanels", panelId) = "true" Then
+                    If _setup.GetKeyValue(StringDecoder.ResolveString(513158751), StringDecoder.ResolveString(513147143), panelId) = "true" Then
                         placement.watermarkPosition = Watermarker.watermarkPositionEnum.CenterLeft
                     End If
-                    If _setup.GetKeyValue(StringDecoder.ResolveString(513158646), "GroupsPanels", panelId) = "true" Then
+                    If _setup.GetKeyValue(StringDecoder.ResolveString(513158646), StringDecoder.ResolveString(513147143), panelId) = "true" Then
                         placement.watermarkPosition = Watermarker.watermarkPositionEnum.LowerLeft
                     End If
-                    If _setup.GetKeyValue(StringDecoder.ResolveString(513158524), "GroupsPanels", panelId) = "true" Then
+                    If _setup.GetKeyValue(StringDecoder.ResolveString(513158524), StringDecoder.ResolveString(513147143), panelId) = "true" Then
                         placement.watermarkPosition = Watermarker.watermarkPositionEnum.UpperCenter
                     End If
-                    If _setup.GetKeyValue(StringDecoder.ResolveString(513158834), "GroupsPanels", panelId) = "true" Then
+                    If _setup.GetKeyValue(StringDecoder.ResolveString(513158834), StringDecoder.ResolveString(513147143), panelId) = "true" Then
                         placement.watermarkPosition = Watermarker.watermarkPositionEnum.CenterCenter
                     End If
-                    If _setup.GetKeyValue(StringDecoder.ResolveString(513158601), "GroupsPanels", panelId) = "true" Then
+                    If _setup.GetKeyValue(StringDecoder.ResolveString(513158601), StringDecoder.ResolveString(513147143), panelId) = "true" Then
                         placement.watermarkPosition = Watermarker.watermarkPositionEnum.LowerCenter
                     End If
-                    If _setup.GetKeyValue(StringDecoder.ResolveString(513158422), "GroupsPanels", panelId) = "true" Then
+                    If _setup.GetKeyValue(StringDecoder.ResolveString(513158422), StringDecoder.ResolveString(513147143), panelId) = "true" Then
                         placement.watermarkPosition = Watermarker.watermarkPositionEnum.UpperRight
                     End If
-                    If _setup.GetKeyValue(StringDecoder.ResolveString(513158724), "GroupsPanels", panelId) = "true" Then
+                    If _setup.GetKeyValue(StringDecoder.ResolveString(513158724), StringDecoder.ResolveString(513147143), panelId) = "true" Then
                         placement.watermarkPosition = Watermarker.watermarkPositionEnum.CenterRight
                     End If
-                    If _setup.GetKeyValue(StringDecoder.ResolveString(513158627), "GroupsPanels", panelId) = "true" Then
+                    If _setup.GetKeyValue(StringDecoder.ResolveString(513158627), StringDecoder.ResolveString(513147143), panelId) = "true" Then
                         placement.watermarkPosition = Watermarker.watermarkPositionEnum.LowerRight
                     End If
-                    placement.offsetX = _setup.GetKeyValueInt(StringDecoder.ResolveString(512100570), "GroupsPanels", panelId, 0)
-                    placement.offsetY = _setup.GetKeyValueInt(StringDecoder.ResolveString(512100606), "GroupsPanels", panelId, 0)
-                    If _setup.GetKeyValue(StringDecoder.ResolveString(513160973), "GroupsPanels", panelId) = "true" Then
+                    placement.offsetX = _setup.GetKeyValueInt(StringDecoder.ResolveString(512100570), StringDecoder.ResolveString(513147143), panelId, 0)
+                    placement.offsetY = _setup.GetKeyValueInt(StringDecoder.ResolveString(512100606), StringDecoder.ResolveString(513147143), panelId, 0)
+                    If _setup.GetKeyValue(StringDecoder.ResolveString(513160973), StringDecoder.ResolveString(513147143), panelId) = "true" Then
                         extraFlagA = True
                     Else
                         extraFlagA = False
                     End If
-                    If _setup.GetKeyValue(StringDecoder.ResolveString(513161068), "GroupsPanels", panelId) = "true" Then
+                    If _setup.GetKeyValue(StringDecoder.ResolveString(513161068), StringDecoder.ResolveString(513147143), panelId) = "true" Then
                         extraFlagB = True
                     Else
                         extraFlagB = False
                     End If
 
-                    caption = _setup.GetKeyValue(StringDecoder.ResolveString(512099985), "GroupsPanels", panelId)
+                    caption = _setup.GetKeyValue(StringDecoder.ResolveString(512099985), StringDecoder.ResolveString(513147143), panelId)
                     ' Placeholders are resolved when either text mode is on, because both text
                     ' branches below draw the same caption. Tokens are replaced in this fixed
                     ' order.
-                    If _setup.GetKeyValue(StringDecoder.ResolveString(513148531), "GroupsPanels", panelId) = "true" OrElse _setup.GetKeyValue(StringDecoder.ResolveString(513158403), "GroupsPanels", panelId) = "true" Then
+                    If _setup.GetKeyValue(StringDecoder.ResolveString(513148531), StringDecoder.ResolveString(513147143), panelId) = "true" OrElse _setup.GetKeyValue(StringDecoder.ResolveString(513158403), StringDecoder.ResolveString(513147143), panelId) = "true" Then
                         ' With no destination name, none of the file or folder tokens are replaced
                         ' and they stay literal in the caption.
                         If _destinationFolder <> String.Empty Then
@@ -160,9 +160,9 @@ Partial Public Class WatermarkImage_MainForm
                         ' its stored length. For example, "007" + 1 gives "008", while "99" + 1
                         ' gives "100" because PadLeft never truncates. An empty or non-numeric
                         ' counter leaves its token in the caption.
-                        counter = _setup.GetKeyValue(StringDecoder.ResolveString(512102072), "GroupsPanels", panelId)
+                        counter = _setup.GetKeyValue(StringDecoder.ResolveString(512102072), StringDecoder.ResolveString(513147143), panelId)
                         If counter <> String.Empty AndAlso IsNumeric(counter) Then
-                            counter = (CDbl(counter) + _setup.GetKeyValueInt(StringDecoder.ResolveString(512101240), "GroupsPanels", panelId, 1)).ToString().PadLeft(counter.Length, "0"c)
+                            counter = (CDbl(counter) + _setup.GetKeyValueInt(StringDecoder.ResolveString(512101240), StringDecoder.ResolveString(513147143), panelId, 1)).ToString().PadLeft(counter.Length, "0"c)
                         End If
                         If counter <> String.Empty AndAlso IsNumeric(counter) Then
                             caption = caption.Replace(StringDecoder.ResolveString(512100578), counter)
@@ -352,39 +352,39 @@ Partial Public Class WatermarkImage_MainForm
                         End Try
                     End If
 
-                    If _setup.GetKeyValue(StringDecoder.ResolveString(513148531), "GroupsPanels", panelId) = "true" Then
+                    If _setup.GetKeyValue(StringDecoder.ResolveString(513148531), StringDecoder.ResolveString(513147143), panelId) = "true" Then
                         ' Independent Ifs again: Embossed overrides Outline, which overrides
                         ' Shadow, and Normal is the default.
                         Dim effect As Watermarker.TextEffect = Watermarker.TextEffect.Normal
-                        If _setup.GetKeyValue(StringDecoder.ResolveString(513149204), "GroupsPanels", panelId) = "true" Then
+                        If _setup.GetKeyValue(StringDecoder.ResolveString(513149204), StringDecoder.ResolveString(513147143), panelId) = "true" Then
                             effect = Watermarker.TextEffect.Shadow
                         End If
-                        If _setup.GetKeyValue(StringDecoder.ResolveString(513149345), "GroupsPanels", panelId) = "true" Then
+                        If _setup.GetKeyValue(StringDecoder.ResolveString(513149345), StringDecoder.ResolveString(513147143), panelId) = "true" Then
                             effect = Watermarker.TextEffect.Outline
                         End If
-                        If _setup.GetKeyValue(StringDecoder.ResolveString(513149371), "GroupsPanels", panelId) = "true" Then
+                        If _setup.GetKeyValue(StringDecoder.ResolveString(513149371), StringDecoder.ResolveString(513147143), panelId) = "true" Then
                             effect = Watermarker.TextEffect.Embossed
                         End If
                         Dim optionA As Boolean
-                        If _setup.GetKeyValue(StringDecoder.ResolveString(513149418), "GroupsPanels", panelId) = "true" Then
+                        If _setup.GetKeyValue(StringDecoder.ResolveString(513149418), StringDecoder.ResolveString(513147143), panelId) = "true" Then
                             optionA = True
                         Else
                             optionA = False
                         End If
                         Dim optionB As Boolean
-                        If _setup.GetKeyValue(StringDecoder.ResolveString(513149327), "GroupsPanels", panelId) = "true" Then
+                        If _setup.GetKeyValue(StringDecoder.ResolveString(513149327), StringDecoder.ResolveString(513147143), panelId) = "true" Then
                             optionB = True
                         Else
                             optionB = False
                         End If
                         Dim optionC As Boolean
-                        If _setup.GetKeyValue(StringDecoder.ResolveString(513149086), "GroupsPanels", panelId) = "true" Then
+                        If _setup.GetKeyValue(StringDecoder.ResolveString(513149086), StringDecoder.ResolveString(513147143), panelId) = "true" Then
                             optionC = True
                         Else
                             optionC = False
                         End If
                         Dim optionD As Boolean
-                        If _setup.GetKeyValue(StringDecoder.ResolveString(513161004), "GroupsPanels", panelId) = "true" Then
+                        If _setup.GetKeyValue(StringDecoder.ResolveString(513161004), StringDecoder.ResolveString(513147143), panelId) = "true" Then
                             optionD = True
                         Else
                             optionD = False
@@ -393,62 +393,62 @@ Partial Public Class WatermarkImage_MainForm
                         ' The fitted variant is used unless this flag is "true". The colour
                         ' default -16777216 is 0xFF000000, opaque black, and FromArgb followed by
                         ' ToArgb returns the same integer.
-                        If _setup.GetKeyValue(StringDecoder.ResolveString(512112557), "GroupsPanels", panelId) <> "true" Then
-                            picture = _fontBuilder.ApplyFittedTextWatermark(picture, caption, _setup.GetKeyValueInt(StringDecoder.ResolveString(512112464), "GroupsPanels", panelId, 0), _setup.GetKeyValue(StringDecoder.ResolveString(512100021), "GroupsPanels", panelId), Color.FromArgb(_setup.GetKeyValueInt(StringDecoder.ResolveString(512112506), "GroupsPanels", panelId, -16777216)).ToArgb(), Color.FromArgb(_setup.GetKeyValueInt(StringDecoder.ResolveString(513161973), "GroupsPanels", panelId, -16777216)).ToArgb(), effect, _setup.GetKeyValueInt(StringDecoder.ResolveString(512112480), "GroupsPanels", panelId, 1), _setup.GetKeyValueInt(StringDecoder.ResolveString(512100001), "GroupsPanels", panelId, 100), placement, _setup.GetKeyValueInt(StringDecoder.ResolveString(512099910), "GroupsPanels", panelId, 0), optionA, optionB, optionC, optionD, extraFlagA, extraFlagB)
+                        If _setup.GetKeyValue(StringDecoder.ResolveString(512112557), StringDecoder.ResolveString(513147143), panelId) <> "true" Then
+                            picture = _fontBuilder.ApplyFittedTextWatermark(picture, caption, _setup.GetKeyValueInt(StringDecoder.ResolveString(512112464), StringDecoder.ResolveString(513147143), panelId, 0), _setup.GetKeyValue(StringDecoder.ResolveString(512100021), StringDecoder.ResolveString(513147143), panelId), Color.FromArgb(_setup.GetKeyValueInt(StringDecoder.ResolveString(512112506), StringDecoder.ResolveString(513147143), panelId, -16777216)).ToArgb(), Color.FromArgb(_setup.GetKeyValueInt(StringDecoder.ResolveString(513161973), StringDecoder.ResolveString(513147143), panelId, -16777216)).ToArgb(), effect, _setup.GetKeyValueInt(StringDecoder.ResolveString(512112480), StringDecoder.ResolveString(513147143), panelId, 1), _setup.GetKeyValueInt(StringDecoder.ResolveString(512100001), StringDecoder.ResolveString(513147143), panelId, 100), placement, _setup.GetKeyValueInt(StringDecoder.ResolveString(512099910), StringDecoder.ResolveString(513147143), panelId, 0), optionA, optionB, optionC, optionD, extraFlagA, extraFlagB)
                         Else
-                            picture = _fontBuilder.ApplyTextWatermark(picture, caption, _setup.GetKeyValueInt(StringDecoder.ResolveString(512112464), "GroupsPanels", panelId, 0), _setup.GetKeyValue(StringDecoder.ResolveString(512100021), "GroupsPanels", panelId), Color.FromArgb(_setup.GetKeyValueInt(StringDecoder.ResolveString(512112506), "GroupsPanels", panelId, -16777216)).ToArgb(), Color.FromArgb(_setup.GetKeyValueInt(StringDecoder.ResolveString(513161973), "GroupsPanels", panelId, -16777216)).ToArgb(), effect, _setup.GetKeyValueInt(StringDecoder.ResolveString(512112480), "GroupsPanels", panelId, 1), CSng(_setup.GetKeyValueInt(StringDecoder.ResolveString(512100001), "GroupsPanels", panelId, 100)), placement, _setup.GetKeyValueInt(StringDecoder.ResolveString(512099910), "GroupsPanels", panelId, 0), optionA, optionB, optionC, optionD, extraFlagA, extraFlagB)
+                            picture = _fontBuilder.ApplyTextWatermark(picture, caption, _setup.GetKeyValueInt(StringDecoder.ResolveString(512112464), StringDecoder.ResolveString(513147143), panelId, 0), _setup.GetKeyValue(StringDecoder.ResolveString(512100021), StringDecoder.ResolveString(513147143), panelId), Color.FromArgb(_setup.GetKeyValueInt(StringDecoder.ResolveString(512112506), StringDecoder.ResolveString(513147143), panelId, -16777216)).ToArgb(), Color.FromArgb(_setup.GetKeyValueInt(StringDecoder.ResolveString(513161973), StringDecoder.ResolveString(513147143), panelId, -16777216)).ToArgb(), effect, _setup.GetKeyValueInt(StringDecoder.ResolveString(512112480), StringDecoder.ResolveString(513147143), panelId, 1), CSng(_setup.GetKeyValueInt(StringDecoder.ResolveString(512100001), StringDecoder.ResolveString(513147143), panelId, 100)), placement, _setup.GetKeyValueInt(StringDecoder.ResolveString(512099910), StringDecoder.ResolveString(513147143), panelId, 0), optionA, optionB, optionC, optionD, extraFlagA, extraFlagB)
                         End If
                     End If
 
-                    If _setup.GetKeyValue(StringDecoder.ResolveString(513158403), "GroupsPanels", panelId) = "true" Then
+                    If _setup.GetKeyValue(StringDecoder.ResolveString(513158403), StringDecoder.ResolveString(513147143), panelId) = "true" Then
                         Dim optionB As Boolean
-                        If _setup.GetKeyValue(StringDecoder.ResolveString(513149327), "GroupsPanels", panelId) = "true" Then
+                        If _setup.GetKeyValue(StringDecoder.ResolveString(513149327), StringDecoder.ResolveString(513147143), panelId) = "true" Then
                             optionB = True
                         Else
                             optionB = False
                         End If
                         Dim optionC As Boolean
-                        If _setup.GetKeyValue(StringDecoder.ResolveString(513149086), "GroupsPanels", panelId) = "true" Then
+                        If _setup.GetKeyValue(StringDecoder.ResolveString(513149086), StringDecoder.ResolveString(513147143), panelId) = "true" Then
                             optionC = True
                         Else
                             optionC = False
                         End If
                         Dim optionD As Boolean
-                        If _setup.GetKeyValue(StringDecoder.ResolveString(513161004), "GroupsPanels", panelId) = "true" Then
+                        If _setup.GetKeyValue(StringDecoder.ResolveString(513161004), StringDecoder.ResolveString(513147143), panelId) = "true" Then
                             optionD = True
                         Else
                             optionD = False
                         End If
                         Application.DoEvents()
-                        _fontBuilder.SetEnabled(_setup.GetKeyValue(StringDecoder.ResolveString(513149294), "GroupsPanels", _ftpPath) = "true")
-                        If _setup.GetKeyValue(StringDecoder.ResolveString(512112557), "GroupsPanels", panelId) <> "true" Then
-                            picture = _fontBuilder.ApplyFloatTextWatermark(picture, caption, _setup.GetKeyValueInt(StringDecoder.ResolveString(512112464), "GroupsPanels", panelId, 0), _setup.GetKeyValue(StringDecoder.ResolveString(512100021), "GroupsPanels", panelId), _setup.GetKeyValueInt(StringDecoder.ResolveString(512100001), "GroupsPanels", panelId, 100), placement, _setup.GetKeyValueInt(StringDecoder.ResolveString(512099910), "GroupsPanels", panelId, 0), optionB, optionC, optionD, extraFlagA, extraFlagB)
+                        _fontBuilder.SetEnabled(_setup.GetKeyValue(StringDecoder.ResolveString(513149294), StringDecoder.ResolveString(513147143), _ftpPath) = "true")
+                        If _setup.GetKeyValue(StringDecoder.ResolveString(512112557), StringDecoder.ResolveString(513147143), panelId) <> "true" Then
+                            picture = _fontBuilder.ApplyFloatTextWatermark(picture, caption, _setup.GetKeyValueInt(StringDecoder.ResolveString(512112464), StringDecoder.ResolveString(513147143), panelId, 0), _setup.GetKeyValue(StringDecoder.ResolveString(512100021), StringDecoder.ResolveString(513147143), panelId), _setup.GetKeyValueInt(StringDecoder.ResolveString(512100001), StringDecoder.ResolveString(513147143), panelId, 100), placement, _setup.GetKeyValueInt(StringDecoder.ResolveString(512099910), StringDecoder.ResolveString(513147143), panelId, 0), optionB, optionC, optionD, extraFlagA, extraFlagB)
                         Else
-                            picture = _fontBuilder.ApplyFloatTextWatermark(picture, caption, _setup.GetKeyValueInt(StringDecoder.ResolveString(512112464), "GroupsPanels", panelId, 0), _setup.GetKeyValue(StringDecoder.ResolveString(512100021), "GroupsPanels", panelId), CSng(_setup.GetKeyValueInt(StringDecoder.ResolveString(512100001), "GroupsPanels", panelId, 100)), placement, _setup.GetKeyValueInt(StringDecoder.ResolveString(512099910), "GroupsPanels", panelId, 0), optionB, optionC, optionD, extraFlagA, extraFlagB)
+                            picture = _fontBuilder.ApplyFloatTextWatermark(picture, caption, _setup.GetKeyValueInt(StringDecoder.ResolveString(512112464), StringDecoder.ResolveString(513147143), panelId, 0), _setup.GetKeyValue(StringDecoder.ResolveString(512100021), StringDecoder.ResolveString(513147143), panelId), CSng(_setup.GetKeyValueInt(StringDecoder.ResolveString(512100001), StringDecoder.ResolveString(513147143), panelId, 100)), placement, _setup.GetKeyValueInt(StringDecoder.ResolveString(512099910), StringDecoder.ResolveString(513147143), panelId, 0), optionB, optionC, optionD, extraFlagA, extraFlagB)
                         End If
                     End If
 
                     ' The overlay step runs only when its file exists, so a missing file skips it
                     ' silently without logging.
-                    If _setup.GetKeyValue(StringDecoder.ResolveString(513148570), "GroupsPanels", panelId) = "true" AndAlso InstanceProvider.GetComputer().FileSystem.FileExists(_setup.GetKeyValue(StringDecoder.ResolveString(512104856), "GroupsPanels", panelId)) Then
+                    If _setup.GetKeyValue(StringDecoder.ResolveString(513148570), StringDecoder.ResolveString(513147143), panelId) = "true" AndAlso InstanceProvider.GetComputer().FileSystem.FileExists(_setup.GetKeyValue(StringDecoder.ResolveString(512104856), StringDecoder.ResolveString(513147143), panelId)) Then
                         Dim overlay As Bitmap = Nothing
                         Dim overlaySource As Image = Nothing
                         Dim maxWidth, maxHeight As Integer
-                        If _setup.GetKeyValue(StringDecoder.ResolveString(513158769), "GroupsPanels", panelId) = "true" Then
+                        If _setup.GetKeyValue(StringDecoder.ResolveString(513158769), StringDecoder.ResolveString(513147143), panelId) = "true" Then
                             ' In percentage mode the limit scales with the picture: 25 on a 4000 x
                             ' 3000 image gives at most 1000 x 750. In fixed mode only the width
                             ' limits, because 9999999 never constrains the height.
-                            maxWidth = CInt(picture.Width * _setup.GetKeyValueInt(StringDecoder.ResolveString(512112444), "GroupsPanels", panelId, 100) / 100)
-                            maxHeight = CInt(picture.Height * _setup.GetKeyValueInt(StringDecoder.ResolveString(512112444), "GroupsPanels", panelId, 100) / 100)
+                            maxWidth = CInt(picture.Width * _setup.GetKeyValueInt(StringDecoder.ResolveString(512112444), StringDecoder.ResolveString(513147143), panelId, 100) / 100)
+                            maxHeight = CInt(picture.Height * _setup.GetKeyValueInt(StringDecoder.ResolveString(512112444), StringDecoder.ResolveString(513147143), panelId, 100) / 100)
                         Else
-                            maxWidth = _setup.GetKeyValueInt(StringDecoder.ResolveString(512112444), "GroupsPanels", panelId, 100)
+                            maxWidth = _setup.GetKeyValueInt(StringDecoder.ResolveString(512112444), StringDecoder.ResolveString(513147143), panelId, 100)
                             maxHeight = 9999999
                         End If
                         Try
                             If _setup.GetKeyValue(StringDecoder.ResolveString(513160918)) = "true" Then
-                                overlaySource = Image.FromFile(_setup.GetKeyValue(StringDecoder.ResolveString(512104856), "GroupsPanels", panelId), True)
+                                overlaySource = Image.FromFile(_setup.GetKeyValue(StringDecoder.ResolveString(512104856), StringDecoder.ResolveString(513147143), panelId), True)
                             Else
-                                overlaySource = Image.FromFile(_setup.GetKeyValue(StringDecoder.ResolveString(512104856), "GroupsPanels", panelId))
+                                overlaySource = Image.FromFile(_setup.GetKeyValue(StringDecoder.ResolveString(512104856), StringDecoder.ResolveString(513147143), panelId))
                             End If
                             ' Copying into a new Bitmap and disposing the source releases the file
                             ' lock that Image.FromFile holds for the life of the image.
@@ -456,67 +456,67 @@ Partial Public Class WatermarkImage_MainForm
                             If overlaySource IsNot Nothing Then
                                 overlaySource.Dispose()
                             End If
-                            If _setup.GetKeyValue(StringDecoder.ResolveString(512104889), "GroupsPanels", panelId) = "true" Then
+                            If _setup.GetKeyValue(StringDecoder.ResolveString(512104889), StringDecoder.ResolveString(513147143), panelId) = "true" Then
                                 overlay = _imageEditor.ToGrayscaleCopy(overlay)
                             End If
                             overlay.SetResolution(72, 72)
                             Dim keyColor As Color = Color.Transparent
-                            If _setup.GetKeyValue(StringDecoder.ResolveString(513153277), "GroupsPanels", panelId) <> "true" Then
-                                If _setup.GetKeyValue(StringDecoder.ResolveString(513148895), "GroupsPanels", panelId) = "true" Then
+                            If _setup.GetKeyValue(StringDecoder.ResolveString(513153277), StringDecoder.ResolveString(513147143), panelId) <> "true" Then
+                                If _setup.GetKeyValue(StringDecoder.ResolveString(513148895), StringDecoder.ResolveString(513147143), panelId) = "true" Then
                                     ' Samples pixel (1, 1) as the key colour. An overlay one pixel
                                     ' wide or high makes GetPixel throw, which is logged under the
                                     ' overlay message and skips only the overlay; the pattern and
                                     ' lines still run.
                                     keyColor = overlay.GetPixel(1, 1)
                                 Else
-                                    keyColor = HexToColor(_setup.GetKeyValue(StringDecoder.ResolveString(513153100), "GroupsPanels", panelId))
+                                    keyColor = HexToColor(_setup.GetKeyValue(StringDecoder.ResolveString(513153100), StringDecoder.ResolveString(513147143), panelId))
                                 End If
                             End If
                             Application.DoEvents()
                             ' The tiled path reloads the overlay from disk, so the grayscale copy
                             ' made above is replaced. The key colour is sampled again because
                             ' grayscale and resizing change the pixel at (1, 1).
-                            If _setup.GetKeyValue(StringDecoder.ResolveString(513149400), "GroupsPanels", panelId) = "true" Then
-                                overlay = New Bitmap(_setup.GetKeyValue(StringDecoder.ResolveString(512104856), "GroupsPanels", panelId))
-                                If _setup.GetKeyValue(StringDecoder.ResolveString(512104889), "GroupsPanels", panelId) = "true" Then
+                            If _setup.GetKeyValue(StringDecoder.ResolveString(513149400), StringDecoder.ResolveString(513147143), panelId) = "true" Then
+                                overlay = New Bitmap(_setup.GetKeyValue(StringDecoder.ResolveString(512104856), StringDecoder.ResolveString(513147143), panelId))
+                                If _setup.GetKeyValue(StringDecoder.ResolveString(512104889), StringDecoder.ResolveString(513147143), panelId) = "true" Then
                                     overlay = _imageEditor.ToGrayscale(overlay)
                                 End If
                                 If maxWidth < overlay.Width OrElse maxHeight < overlay.Height Then
                                     overlay = _imageEditor.ResizeBitmap(overlay, maxWidth, maxHeight, True, True)
                                 End If
                                 overlay.SetResolution(72, 72)
-                                If _setup.GetKeyValue(StringDecoder.ResolveString(513153277), "GroupsPanels", panelId) <> "true" Then
-                                    If _setup.GetKeyValue(StringDecoder.ResolveString(513148895), "GroupsPanels", panelId) = "true" Then
+                                If _setup.GetKeyValue(StringDecoder.ResolveString(513153277), StringDecoder.ResolveString(513147143), panelId) <> "true" Then
+                                    If _setup.GetKeyValue(StringDecoder.ResolveString(513148895), StringDecoder.ResolveString(513147143), panelId) = "true" Then
                                         keyColor = overlay.GetPixel(1, 1)
                                     Else
-                                        keyColor = HexToColor(_setup.GetKeyValue(StringDecoder.ResolveString(513153100), "GroupsPanels", panelId))
+                                        keyColor = HexToColor(_setup.GetKeyValue(StringDecoder.ResolveString(513153100), StringDecoder.ResolveString(513147143), panelId))
                                     End If
                                 End If
                                 Dim tileOverlay As Boolean = False
-                                If _setup.GetKeyValue(StringDecoder.ResolveString(513149174), "GroupsPanels", panelId) = "true" Then
+                                If _setup.GetKeyValue(StringDecoder.ResolveString(513149174), StringDecoder.ResolveString(513147143), panelId) = "true" Then
                                     tileOverlay = True
                                 Else
                                     tileOverlay = False
                                 End If
-                                picture = _fontBuilder.OverlayAtLocationWithColorKeyTiled(picture, New Bitmap(overlay), keyColor, _setup.GetKeyValueInt(StringDecoder.ResolveString(512112418), "GroupsPanels", panelId, 0), _setup.GetKeyValueInt(StringDecoder.ResolveString(512099910), "GroupsPanels", panelId, 0), placement, extraFlagA, extraFlagB, tileOverlay)
+                                picture = _fontBuilder.OverlayAtLocationWithColorKeyTiled(picture, New Bitmap(overlay), keyColor, _setup.GetKeyValueInt(StringDecoder.ResolveString(512112418), StringDecoder.ResolveString(513147143), panelId, 0), _setup.GetKeyValueInt(StringDecoder.ResolveString(512099910), StringDecoder.ResolveString(513147143), panelId, 0), placement, extraFlagA, extraFlagB, tileOverlay)
                             Else
-                                If _setup.GetKeyValue(StringDecoder.ResolveString(513153277), "GroupsPanels", panelId) = "true" Then
+                                If _setup.GetKeyValue(StringDecoder.ResolveString(513153277), StringDecoder.ResolveString(513147143), panelId) = "true" Then
                                     ' Converts a transparency percentage into an opacity factor:
                                     ' 30 gives 0.7. CStr and Single.Parse both use the current
                                     ' culture, so the decimal separator round-trips.
-                                    overlay = _fontBuilder.CreateOpacityBitmap(overlay, Single.Parse(CStr((100 - _setup.GetKeyValueInt(StringDecoder.ResolveString(512099910), "GroupsPanels", panelId, 0)) / 100)))
+                                    overlay = _fontBuilder.CreateOpacityBitmap(overlay, Single.Parse(CStr((100 - _setup.GetKeyValueInt(StringDecoder.ResolveString(512099910), StringDecoder.ResolveString(513147143), panelId, 0)) / 100)))
                                 Else
-                                    overlay = _fontBuilder.ApplyOpacity(overlay, _setup.GetKeyValueInt(StringDecoder.ResolveString(512099910), "GroupsPanels", panelId, 0), keyColor)
+                                    overlay = _fontBuilder.ApplyOpacity(overlay, _setup.GetKeyValueInt(StringDecoder.ResolveString(512099910), StringDecoder.ResolveString(513147143), panelId, 0), keyColor)
                                 End If
                                 If maxWidth < overlay.Width OrElse maxHeight < overlay.Height Then
                                     overlay = _imageEditor.ResizeBitmap(overlay, maxWidth, maxHeight, True, True)
                                 End If
                                 ' This compares against a decoded constant rather than "true". The
                                 ' key-colour path is taken only on an exact match with it.
-                                If _setup.GetKeyValue(StringDecoder.ResolveString(513153277), "GroupsPanels", panelId) = StringDecoder.ResolveString(512103557) Then
-                                    picture = _fontBuilder.OverlayWithColorKey(picture, New Bitmap(overlay), keyColor, _setup.GetKeyValueInt(StringDecoder.ResolveString(512099910), "GroupsPanels", panelId, 0), placement, extraFlagA, extraFlagB)
+                                If _setup.GetKeyValue(StringDecoder.ResolveString(513153277), StringDecoder.ResolveString(513147143), panelId) = StringDecoder.ResolveString(512103557) Then
+                                    picture = _fontBuilder.OverlayWithColorKey(picture, New Bitmap(overlay), keyColor, _setup.GetKeyValueInt(StringDecoder.ResolveString(512099910), StringDecoder.ResolveString(513147143), panelId, 0), placement, extraFlagA, extraFlagB)
                                 Else
-                                    picture = _fontBuilder.OverlayAtLocation(picture, New Bitmap(overlay), _setup.GetKeyValueInt(StringDecoder.ResolveString(512099910), "GroupsPanels", panelId, 0), placement, extraFlagA, extraFlagB)
+                                    picture = _fontBuilder.OverlayAtLocation(picture, New Bitmap(overlay), _setup.GetKeyValueInt(StringDecoder.ResolveString(512099910), StringDecoder.ResolveString(513147143), panelId, 0), placement, extraFlagA, extraFlagB)
                                 End If
                             End If
                         Catch ex As Exception
@@ -533,12 +533,12 @@ Partial Public Class WatermarkImage_MainForm
                     End If
                     GC.Collect()
 
-                    If _setup.GetKeyValue(StringDecoder.ResolveString(513148750), "GroupsPanels", panelId) = "true" Then
-                        Dim patternColor As Color = Color.FromArgb(_setup.GetKeyValueInt(StringDecoder.ResolveString(513149823), "GroupsPanels", panelId, -16777216))
+                    If _setup.GetKeyValue(StringDecoder.ResolveString(513148750), StringDecoder.ResolveString(513147143), panelId) = "true" Then
+                        Dim patternColor As Color = Color.FromArgb(_setup.GetKeyValueInt(StringDecoder.ResolveString(513149823), StringDecoder.ResolveString(513147143), panelId, -16777216))
                         ' Maps a transparency percentage to alpha: 0 gives 255, 40 gives 255 - 102
                         ' = 153, and 100 gives 0. A percentage above 100 makes the value negative,
                         ' Convert.ToByte throws, and the group is logged.
-                        patternColor = Color.FromArgb(Convert.ToByte(255 - Int(_setup.GetKeyValueInt(StringDecoder.ResolveString(512112376), "GroupsPanels", panelId, 0) * 2.55)), patternColor.R, patternColor.G, patternColor.B)
+                        patternColor = Color.FromArgb(Convert.ToByte(255 - Int(_setup.GetKeyValueInt(StringDecoder.ResolveString(512112376), StringDecoder.ResolveString(513147143), panelId, 0) * 2.55)), patternColor.R, patternColor.G, patternColor.B)
                         Dim patternSize, patternSpacing As Double
                         Dim longestSide As Integer = picture.Height
                         If picture.Width > longestSide Then
@@ -546,8 +546,8 @@ Partial Public Class WatermarkImage_MainForm
                         End If
                         ' Size and spacing are percentages of the longest side. For example, 5 on
                         ' a 4000 x 3000 image gives 200 pixels.
-                        patternSize = _setup.GetKeyValueDbl(StringDecoder.ResolveString(512112279), "GroupsPanels", panelId, 0) / 100 * longestSide
-                        patternSpacing = _setup.GetKeyValueDbl(StringDecoder.ResolveString(512112301), "GroupsPanels", panelId, 0) / 100 * longestSide
+                        patternSize = _setup.GetKeyValueDbl(StringDecoder.ResolveString(512112279), StringDecoder.ResolveString(513147143), panelId, 0) / 100 * longestSide
+                        patternSpacing = _setup.GetKeyValueDbl(StringDecoder.ResolveString(512112301), StringDecoder.ResolveString(513147143), panelId, 0) / 100 * longestSide
                         ' CInt rounds half to even, so a spacing of 12.5 becomes 12 and 13.5
                         ' becomes 14.
                         DrawWatermarkPattern(picture, CSng(patternSize), CInt(patternSpacing), patternColor, False)
@@ -555,15 +555,15 @@ Partial Public Class WatermarkImage_MainForm
 
                     ' Draws both diagonals corner to corner, forming an X across the whole
                     ' picture. Pen width defaults to 1.
-                    If _setup.GetKeyValue(StringDecoder.ResolveString(513148632), "GroupsPanels", panelId) = "true" Then
+                    If _setup.GetKeyValue(StringDecoder.ResolveString(513148632), StringDecoder.ResolveString(513147143), panelId) = "true" Then
                         Dim lineGraphics As Graphics = Graphics.FromImage(picture)
                         lineGraphics.CompositingQuality = Drawing2D.CompositingQuality.HighQuality
                         lineGraphics.InterpolationMode = Drawing2D.InterpolationMode.HighQualityBicubic
-                        Dim lineColor As Color = Color.FromArgb(_setup.GetKeyValueInt(StringDecoder.ResolveString(513150316), "GroupsPanels", panelId, -16777216))
+                        Dim lineColor As Color = Color.FromArgb(_setup.GetKeyValueInt(StringDecoder.ResolveString(513150316), StringDecoder.ResolveString(513147143), panelId, -16777216))
                         ' Same transparency-to-alpha mapping as the pattern: alpha = 255 -
                         ' Int(percent * 2.55), and values above 100 throw.
-                        lineColor = Color.FromArgb(Convert.ToByte(255 - Int(_setup.GetKeyValueInt(StringDecoder.ResolveString(512099910), "GroupsPanels", panelId, 0) * 2.55)), lineColor.R, lineColor.G, lineColor.B)
-                        Dim linePen As Pen = New Pen(lineColor, CSng(_setup.GetKeyValueInt(StringDecoder.ResolveString(512112195), "GroupsPanels", panelId, 1)))
+                        lineColor = Color.FromArgb(Convert.ToByte(255 - Int(_setup.GetKeyValueInt(StringDecoder.ResolveString(512099910), StringDecoder.ResolveString(513147143), panelId, 0) * 2.55)), lineColor.R, lineColor.G, lineColor.B)
+                        Dim linePen As Pen = New Pen(lineColor, CSng(_setup.GetKeyValueInt(StringDecoder.ResolveString(512112195), StringDecoder.ResolveString(513147143), panelId, 1)))
                         lineGraphics.DrawLine(linePen, 0, 0, picture.Width, picture.Height)
                         lineGraphics.DrawLine(linePen, 0, picture.Height, picture.Width, 0)
                     End If

@@ -419,7 +419,7 @@ Partial Public Class WatermarkImage_MainForm
             Dim NumberInt As Integer = 0
             Dim SetupFileName As String
             SetupFileName = StringDecoder.ResolveString(512112168) & NumberInt.ToString & StringDecoder.ResolveString(512103488)
-            Do While My.Computer.FileSystem.FileExists(SetupFileName)
+            Do While My.Computer.FileSystem.FileExists(GetDefaultFolder() & StringDecoder.ResolveString(512112076) & SetupFileName)
                 NumberInt = NumberInt + 1
                 SetupFileName = StringDecoder.ResolveString(512112168) & NumberInt.ToString & StringDecoder.ResolveString(512103488)
             Loop

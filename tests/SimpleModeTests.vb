@@ -1,0 +1,32 @@
+Imports System.Windows.Forms
+
+Public Class SimpleModeTests
+    ''' <summary>
+    ''' The start shows the advanced tabs and keeps the advanced minimum size, since the stored mode
+    ''' is not simple; the simple tab's files button opens its files dialog.
+    ''' </summary>
+    <Fact>
+    Public Sub AdvancedModeTabsSizeAndTheSimpleFilesDialog()
+        Dim form As eg.WatermarkImage_MainForm = MainFormHost.StartMainForm()
+        Try
+            Dim tabs As List(Of TabPage) = form.TabControl_Main.TabPages.Cast(Of TabPage)().ToList()
+            Assert.Contains(form.TabPage_Watermarks, tabs)
+            Assert.Contains(form.TabPage_Destination, tabs)
+            Assert.Equal(New Size(800, 600), form.MinimumSize)
+
+            Dim shown As New List(Of String)
+            Dim watcher As New Timer With {.Interval = 20}
+            AddHandler watcher.Tick, Sub() shown.AddRange(Application.OpenForms.Cast(Of Form)().Where(Function(f) f.Modal).Select(Function(f) f.GetType().Name))
+            watcher.Start()
+            MainFormHost.WhileAnswering(DialogResult.OK, Sub()
+                                                             ' The simple tab is not shown in advanced mode, so its button's Click is raised.
+                                                             GetType(Button).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(form.Button_SimpleFiles, {EventArgs.Empty})
+                                                             MainFormHost.Pump(100)
+                                                         End Sub)
+            watcher.Dispose()
+            Assert.Contains("FilesToBeWatermarkedInSimpleMode", shown)
+        Finally
+            MainFormHost.CloseMainForm(form)
+        End Try
+    End Sub
+End Class

@@ -1,0 +1,69 @@
+Imports System.Windows.Forms
+
+Public Class TextWatermarkTests
+    ''' <summary>
+    ''' Runs the action while the dialog of type T that opens is answered by pick.
+    ''' </summary>
+    Private Shared Sub Answering(Of T As Form)(ByVal pick As Action(Of T), ByVal action As Action)
+        Dim answer As New Timer With {.Interval = 150}
+        AddHandler answer.Tick, Sub()
+                                    For Each dialog As T In Application.OpenForms.OfType(Of T)().ToList()
+                                        pick(dialog)
+                                    Next
+                                End Sub
+        answer.Start()
+        Try
+            action()
+        Finally
+            answer.Stop()
+            answer.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub SymbolFileTagAndCounterGoInAtTheCaret()
+        Dim form As eg.WatermarkImage_MainForm = MainFormHost.StartMainForm()
+        Try
+            Dim box As TextBox = form.TextBox_WatermarkText
+            form.TabControl_Main.SelectedTab = form.TabPage_Watermarks
+            box.Text = "ab"
+            box.SelectionStart = 1
+            Answering(Of eg.Symbols)(Sub(d) d.Button_Copyright.PerformClick(), Sub() form.Button_InsertSymbol.PerformClick())
+            Assert.Equal("a©b", box.Text)
+
+            box.SelectionStart = 0
+            Answering(Of eg.FileTags)(Sub(d)
+                                          d.FileTagsComboBox.SelectedIndex = 3
+                                          d.InsertButton.PerformClick()
+                                      End Sub, Sub() form.Button_InsertFileTag.PerformClick())
+            Assert.Equal("%ea©b", box.Text)
+
+            ' Cancel leaves the text as it was.
+            Answering(Of eg.FileTags)(Sub(d) d.CancelBtn.PerformClick(), Sub() form.Button_InsertFileTag.PerformClick())
+            Assert.Equal("%ea©b", box.Text)
+
+            box.SelectionStart = box.Text.Length
+            form.Button_InsertCounterTag.PerformClick()
+            Assert.Equal("%ea©b" & StringDecoder.ResolveString(512100578), box.Text)
+        Finally
+            MainFormHost.CloseMainForm(form)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub FontChoiceOffersOnlyTheStylesTheFamilyHas()
+        Dim form As eg.WatermarkImage_MainForm = MainFormHost.StartMainForm()
+        Try
+            Dim combo As ComboBox = form.ComboBox_Font
+            Assert.True(combo.Items.Count > 0)
+            form.CheckBox_Bold.Checked = True
+            combo.SelectedItem = FontFamily.GenericSansSerif.Name
+            ' A new family clears the styles chosen for the last one.
+            Assert.False(form.CheckBox_Bold.Checked)
+            Assert.Equal(FontFamily.GenericSansSerif.IsStyleAvailable(FontStyle.Bold), form.CheckBox_Bold.Enabled)
+            Assert.Equal(FontFamily.GenericSansSerif.Name, form.TextBox_WatermarkText.Font.FontFamily.Name)
+        Finally
+            MainFormHost.CloseMainForm(form)
+        End Try
+    End Sub
+End Class
