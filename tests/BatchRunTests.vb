@@ -4,9 +4,7 @@ Imports System.Windows.Forms
 ''' <summary>
 ''' Job 8: the batch run from the main form's start button. The source and output folders are chosen
 ''' through the folder picker, which starts in My Pictures. The folder's files are found through the
-''' program's file filter, a hidden value, so the image is named after that value's token. The
-''' run's own check (and the start button's) compares the watermark's type flag with a hidden value
-''' where the form writes "true", so the tests give the flag that value, as the check expects.
+''' program's file filter, a hidden value, so the image is named after that value's token.
 ''' </summary>
 Public Class BatchRunTests
     Friend Shared ReadOnly SourceName As String = StringDecoder.ResolveString(512105270)
@@ -40,24 +38,16 @@ Public Class BatchRunTests
                                                          form.Button_DestinationDirSelect.PerformClick()
                                                          form.LogWatermarks_CheckBox.Checked = True
                                                          setOptions()
-                                                         SetTextTypeFlag(form, StringDecoder.ResolveString(513152454))
-                                                         form.button_start.Enabled = True
                                                          form.button_start.PerformClick()
                                                          MainFormHost.Pump()
                                                      End Sub)
     End Sub
 
-    Private Shared Sub SetTextTypeFlag(ByVal form As eg.WatermarkImage_MainForm, ByVal value As String)
-        Dim setup As eg.SetupClass = CType(GetType(eg.WatermarkImage_MainForm).GetField("_setup", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(form), eg.SetupClass)
-        setup.SetKeyValuePair(StringDecoder.ResolveString(513148531), value, StringDecoder.ResolveString(513147143), form.ListBox_WatermarkProfiles.Items(0).ToString())
-    End Sub
-
     ''' <summary>
     ''' Leaves the setup, which the next start reads again, as the form wrote it: no sources, no
-    ''' renaming, the type flag as the form writes it. Then closes the form.
+    ''' renaming. Then closes the form.
     ''' </summary>
     Friend Shared Sub CloseAfterRun(ByVal form As eg.WatermarkImage_MainForm)
-        SetTextTypeFlag(form, "true")
         SetRenaming(form, False)
         form.TabControl_Main.SelectedTab = form.TabPage_Source
         MainFormHost.Pump(100)

@@ -14,6 +14,7 @@ Module TestRunner
 
     Function Main() As Integer
         Using runner As AssemblyRunner = AssemblyRunner.WithoutAppDomain(Assembly.GetExecutingAssembly().Location)
+            runner.OnTestStarting = Sub(info) Console.WriteLine("[RUN] " & info.TestDisplayName)
             runner.OnTestPassed = Sub(info) Interlocked.Increment(_passed)
             runner.OnTestFailed = Sub(info)
                                                Interlocked.Increment(_failed)

@@ -28,22 +28,22 @@ Public Class TextWatermarkTests
             form.TabControl_Main.SelectedTab = form.TabPage_Watermarks
             box.Text = "ab"
             box.SelectionStart = 1
-            Answering(Of eg.Symbols)(Sub(d) d.Button_Copyright.PerformClick(), Sub() form.Button_InsertSymbol.PerformClick())
+            Answering(Of eg.Symbols)(Sub(d) d.Button_Copyright.PerformClick(), Sub() WatermarkListTests.Click(form.Button_InsertSymbol))
             Assert.Equal("a©b", box.Text)
 
             box.SelectionStart = 0
             Answering(Of eg.FileTags)(Sub(d)
                                           d.FileTagsComboBox.SelectedIndex = 3
                                           d.InsertButton.PerformClick()
-                                      End Sub, Sub() form.Button_InsertFileTag.PerformClick())
+                                      End Sub, Sub() WatermarkListTests.Click(form.Button_InsertFileTag))
             Assert.Equal("%ea©b", box.Text)
 
             ' Cancel leaves the text as it was.
-            Answering(Of eg.FileTags)(Sub(d) d.CancelBtn.PerformClick(), Sub() form.Button_InsertFileTag.PerformClick())
+            Answering(Of eg.FileTags)(Sub(d) d.CancelBtn.PerformClick(), Sub() WatermarkListTests.Click(form.Button_InsertFileTag))
             Assert.Equal("%ea©b", box.Text)
 
             box.SelectionStart = box.Text.Length
-            form.Button_InsertCounterTag.PerformClick()
+            WatermarkListTests.Click(form.Button_InsertCounterTag)
             Assert.Equal("%ea©b" & StringDecoder.ResolveString(512100578), box.Text)
         Finally
             MainFormHost.CloseMainForm(form)

@@ -1,8 +1,14 @@
 Imports System.Windows.Forms
 
 Public Class WatermarkListTests
+    ''' <summary>Raises Click as a click on the control does, whether or not its panel is shown.</summary>
+    Friend Shared Sub Click(ByVal control As Control)
+        control.GetType().GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(control, New Object() {EventArgs.Empty})
+    End Sub
+
     ''' <summary>
-    ''' Answers the kind dialog with the image kind and the name box that follows with the name.
+    ''' Answers the kind dialog with the image kind, the name box that follows with the name, and a
+    ''' message with OK.
     ''' </summary>
     Friend Shared Sub AddWatermarkThroughDialogs(ByVal form As eg.WatermarkImage_MainForm, ByVal name As String)
         Dim answer As New Timer With {.Interval = 150}
@@ -11,16 +17,19 @@ Public Class WatermarkListTests
                                         Dim kinds As eg.MoreOptions_Watermark = TryCast(window, eg.MoreOptions_Watermark)
                                         If kinds IsNot Nothing Then
                                             kinds.UseImageRadio.Checked = True
-                                            kinds.OkButton.PerformClick()
-                                        ElseIf window IsNot form AndAlso window.Modal Then
+                                            ' Later, so that this tick ends before the name box opens.
+                                            kinds.BeginInvoke(New Action(AddressOf kinds.OkButton.PerformClick))
+                                        ElseIf window.Modal AndAlso window.Controls.OfType(Of TextBox)().Any() Then
                                             window.Controls.OfType(Of TextBox)().First().Text = name
                                             window.Controls.OfType(Of Button)().First(Function(b) b.Text = "OK").PerformClick()
+                                        ElseIf window.Modal Then
+                                            window.DialogResult = DialogResult.OK
                                         End If
                                     Next
                                 End Sub
         answer.Start()
         Try
-            form.Button_WatermarkProfileAdd.PerformClick()
+            Click(form.Button_WatermarkProfileAdd)
             MainFormHost.Pump(200)
         Finally
             answer.Stop()
@@ -34,21 +43,22 @@ Public Class WatermarkListTests
         Try
             Dim list As CheckedListBox = form.ListBox_WatermarkProfiles
             form.TabControl_Main.SelectedTab = form.TabPage_Watermarks
+            Dim name As String = "Logo " & Guid.NewGuid().ToString("N").Substring(0, 6)
             Dim before As Integer = list.Items.Count
-            AddWatermarkThroughDialogs(form, "Logo")
+            AddWatermarkThroughDialogs(form, name)
             Assert.Equal(before + 1, list.Items.Count)
-            Assert.Equal("Logo", CStr(list.SelectedItem))
+            Assert.Equal(name, CStr(list.SelectedItem))
             Assert.True(list.GetItemChecked(list.SelectedIndex))
 
             ' The same name again only shows a message.
-            MainFormHost.WhileAnswering(DialogResult.OK, Sub() AddWatermarkThroughDialogs(form, "Logo"))
+            AddWatermarkThroughDialogs(form, name)
             Assert.Equal(before + 1, list.Items.Count)
 
             ' Answering No keeps it; Yes removes it and selects the first one left.
-            MainFormHost.WhileAnswering(DialogResult.No, Sub() form.Button_WatermarkProfileRemove.PerformClick())
-            Assert.Contains("Logo", list.Items.Cast(Of Object)().Select(Function(i) CStr(i)))
-            MainFormHost.WhileAnswering(DialogResult.Yes, Sub() form.Button_WatermarkProfileRemove.PerformClick())
-            Assert.DoesNotContain("Logo", list.Items.Cast(Of Object)().Select(Function(i) CStr(i)))
+            MainFormHost.WhileAnswering(DialogResult.No, Sub() Click(form.Button_WatermarkProfileRemove))
+            Assert.Contains(name, list.Items.Cast(Of Object)().Select(Function(i) CStr(i)))
+            MainFormHost.WhileAnswering(DialogResult.Yes, Sub() Click(form.Button_WatermarkProfileRemove))
+            Assert.DoesNotContain(name, list.Items.Cast(Of Object)().Select(Function(i) CStr(i)))
             Assert.Equal(0, list.SelectedIndex)
             Assert.True(list.GetItemChecked(0))
         Finally
@@ -64,13 +74,14 @@ Public Class WatermarkListTests
             form.TabControl_Main.SelectedTab = form.TabPage_Watermarks
             Dim first As Integer = list.SelectedIndex
             form.TextBox_WatermarkText.Text = "first text"
-            AddWatermarkThroughDialogs(form, "Logo")
+            Dim name As String = "Stamp " & Guid.NewGuid().ToString("N").Substring(0, 6)
+            AddWatermarkThroughDialogs(form, name)
             ' A new watermark starts with its name as its text.
-            Assert.Equal("Logo", form.TextBox_WatermarkText.Text)
+            Assert.Equal(name, form.TextBox_WatermarkText.Text)
             form.TextBox_WatermarkText.Text = "second text"
             list.SelectedIndex = first
             Assert.Equal("first text", form.TextBox_WatermarkText.Text)
-            list.SelectedItem = "Logo"
+            list.SelectedItem = name
             Assert.Equal("second text", form.TextBox_WatermarkText.Text)
         Finally
             MainFormHost.CloseMainForm(form)

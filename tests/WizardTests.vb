@@ -19,9 +19,8 @@ Public Class WizardTests
                                     Next
                                 End Sub
         filler.Start()
-        ' RunWizard has no menu item yet; it is reached the way its future caller will call it.
         MainFormHost.WhileAnswering(DialogResult.OK, Sub()
-                                                         GetType(eg.WatermarkImage_MainForm).GetMethod("RunWizard", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(form, Nothing)
+                                                         form.WatermarkImagesToolStripMenuItem.PerformClick()
                                                          MainFormHost.Pump(200)
                                                      End Sub)
         filler.Dispose()

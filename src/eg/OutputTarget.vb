@@ -1,13 +1,14 @@
 Namespace eg
     ''' <summary>
-    ''' The kind of a line in the run's log, which sets the icon and colour it is drawn with.
+    ''' The kind of a line in the run's log. The run writes Success, Warning and Failure; the log
+    ''' list (AddOutputEntry) knows the same kinds as watermark, resize and crop.
     ''' </summary>
     Public Enum OutputTarget
         Success
         Warning
         Failure
-        watermark
-        resize
-        crop
+        watermark = Success
+        resize = Warning
+        crop = Failure
     End Enum
 End Namespace

@@ -82,9 +82,9 @@ Public Class SetupClass
     Public Sub SetKeyValuePair(ByVal key As String, ByVal value As Boolean)
         If isInitialising = False OrElse WriteWhileInitializing = True Then
             If value = True Then
-                SetKeyValuePair(key, "true")
+                SetKeyValuePair(key, StringDecoder.ResolveString(513152454))
             Else
-                SetKeyValuePair(key, "false")
+                SetKeyValuePair(key, StringDecoder.ResolveString(512103557))
             End If
             dataChnd = True
         End If
@@ -254,9 +254,9 @@ Public Class SetupClass
     Public Sub SetKeyValuePair(ByVal key As String, ByVal value As Boolean, ByVal branch As String, ByVal branchKeyValue As String)
         If isInitialising = False OrElse WriteWhileInitializing = True Then
             If value = True Then
-                SetKeyValuePair(key, "true", branch, branchKeyValue)
+                SetKeyValuePair(key, StringDecoder.ResolveString(513152454), branch, branchKeyValue)
             Else
-                SetKeyValuePair(key, "false", branch, branchKeyValue)
+                SetKeyValuePair(key, StringDecoder.ResolveString(512103557), branch, branchKeyValue)
             End If
             dataChnd = True
         End If

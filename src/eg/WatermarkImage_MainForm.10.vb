@@ -640,18 +640,18 @@ Partial Public Class WatermarkImage_MainForm
             ' also skips the list entry.
             My.Computer.FileSystem.WriteAllText(System.IO.Path.GetTempPath & StringDecoder.ResolveString(512102696), Now.Date & StringDecoder.ResolveString(512111575) & e & StringDecoder.ResolveString(513151665), True, System.Text.Encoding.ASCII)
             
-            ' Watermarked files are listed as they are, while file errors and warnings get a
-            ' prefix. Each kind is listed only while its log box is ticked.
+            ' Watermark entries are listed as they are, while crop and resize entries get a
+            ' prefix. Any other target is only written to the file.
             Select Case f
-                Case OutputTarget.Success
+                Case OutputTarget.watermark
                     If GetCheckBox102.Checked Then
                         GetListBox108.Items.Add(e)
                     End If
-                Case OutputTarget.Failure
+                Case OutputTarget.crop
                     If GetCheckBox104.Checked Then
                         GetListBox108.Items.Add(StringDecoder.ResolveString(512111560) & e)
                     End If
-                Case OutputTarget.Warning
+                Case OutputTarget.resize
                     If GetCheckBox100.Checked Then
                         GetListBox108.Items.Add(StringDecoder.ResolveString(512111560) & e)
                     End If

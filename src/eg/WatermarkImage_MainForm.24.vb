@@ -18,7 +18,7 @@ Partial Public Class WatermarkImage_MainForm
     Private Const config_file_value_system_slash_stub As String = "%file%"
     Private ReadOnly config_file_key_resize_longest_axis As String = StringDecoder.ResolveString(512100839)
     Private ReadOnly config_file_key_file_type_conversion As String = StringDecoder.ResolveString(513161156)
-    Private Const config_file_value_yes As String = "true"
+    Private ReadOnly config_file_value_yes As String = StringDecoder.ResolveString(513152454)
 
 #End Region
 

@@ -703,12 +703,13 @@ next1:
 
                 My.Computer.FileSystem.WriteAllText(tempOutFileName, _logBuilder.ToString, False, System.Text.Encoding.ASCII)
 
-                ' Shell returns the process ID, which the loop below polls. The window is hidden,
-                ' so the only sign of progress is the timed bar.
-                Dim processId As Integer = Shell(tempOutFileCommand, AppWinStyle.Hide)
                 Dim preview_pp As Integer = 0
 
                 Try
+                    ' Shell returns the process ID, which the loop below polls. The window is
+                    ' hidden, so the only sign of progress is the timed bar. A script that cannot
+                    ' be started ends the wait like one that has exited.
+                    Dim processId As Integer = Shell(tempOutFileCommand, AppWinStyle.Hide)
                     ' GetProcessById never returns Nothing; once the script process has exited it
                     ' throws ArgumentException. The Catch below is therefore the normal way out of
                     ' this loop, and its exception is deliberately ignored.

@@ -76,41 +76,41 @@ Partial Public Class WatermarkImage_MainForm
                     ' These are independent Ifs, not ElseIf, so if several flags are true the last
                     ' one wins. If none is true, placement keeps the position from the previous
                     ' enabled group, because it is declared outside the loop.
-                    If _setup.GetKeyValue(StringDecoder.ResolveString(513158505), StringDecoder.ResolveString(513147143), panelId) = "true" Then
+                    If _setup.GetKeyValue(StringDecoder.ResolveString(513158505), StringDecoder.ResolveString(513147143), panelId) = StringDecoder.ResolveString(513152454) Then
                         placement.watermarkPosition = Watermarker.watermarkPositionEnum.UpperLeft
                     End If
-                    If _setup.GetKeyValue(StringDecoder.ResolveString(513158751), StringDecoder.ResolveString(513147143), panelId) = "true" Then
+                    If _setup.GetKeyValue(StringDecoder.ResolveString(513158751), StringDecoder.ResolveString(513147143), panelId) = StringDecoder.ResolveString(513152454) Then
                         placement.watermarkPosition = Watermarker.watermarkPositionEnum.CenterLeft
                     End If
-                    If _setup.GetKeyValue(StringDecoder.ResolveString(513158646), StringDecoder.ResolveString(513147143), panelId) = "true" Then
+                    If _setup.GetKeyValue(StringDecoder.ResolveString(513158646), StringDecoder.ResolveString(513147143), panelId) = StringDecoder.ResolveString(513152454) Then
                         placement.watermarkPosition = Watermarker.watermarkPositionEnum.LowerLeft
                     End If
-                    If _setup.GetKeyValue(StringDecoder.ResolveString(513158524), StringDecoder.ResolveString(513147143), panelId) = "true" Then
+                    If _setup.GetKeyValue(StringDecoder.ResolveString(513158524), StringDecoder.ResolveString(513147143), panelId) = StringDecoder.ResolveString(513152454) Then
                         placement.watermarkPosition = Watermarker.watermarkPositionEnum.UpperCenter
                     End If
-                    If _setup.GetKeyValue(StringDecoder.ResolveString(513158834), StringDecoder.ResolveString(513147143), panelId) = "true" Then
+                    If _setup.GetKeyValue(StringDecoder.ResolveString(513158834), StringDecoder.ResolveString(513147143), panelId) = StringDecoder.ResolveString(513152454) Then
                         placement.watermarkPosition = Watermarker.watermarkPositionEnum.CenterCenter
                     End If
-                    If _setup.GetKeyValue(StringDecoder.ResolveString(513158601), StringDecoder.ResolveString(513147143), panelId) = "true" Then
+                    If _setup.GetKeyValue(StringDecoder.ResolveString(513158601), StringDecoder.ResolveString(513147143), panelId) = StringDecoder.ResolveString(513152454) Then
                         placement.watermarkPosition = Watermarker.watermarkPositionEnum.LowerCenter
                     End If
-                    If _setup.GetKeyValue(StringDecoder.ResolveString(513158422), StringDecoder.ResolveString(513147143), panelId) = "true" Then
+                    If _setup.GetKeyValue(StringDecoder.ResolveString(513158422), StringDecoder.ResolveString(513147143), panelId) = StringDecoder.ResolveString(513152454) Then
                         placement.watermarkPosition = Watermarker.watermarkPositionEnum.UpperRight
                     End If
-                    If _setup.GetKeyValue(StringDecoder.ResolveString(513158724), StringDecoder.ResolveString(513147143), panelId) = "true" Then
+                    If _setup.GetKeyValue(StringDecoder.ResolveString(513158724), StringDecoder.ResolveString(513147143), panelId) = StringDecoder.ResolveString(513152454) Then
                         placement.watermarkPosition = Watermarker.watermarkPositionEnum.CenterRight
                     End If
-                    If _setup.GetKeyValue(StringDecoder.ResolveString(513158627), StringDecoder.ResolveString(513147143), panelId) = "true" Then
+                    If _setup.GetKeyValue(StringDecoder.ResolveString(513158627), StringDecoder.ResolveString(513147143), panelId) = StringDecoder.ResolveString(513152454) Then
                         placement.watermarkPosition = Watermarker.watermarkPositionEnum.LowerRight
                     End If
                     placement.offsetX = _setup.GetKeyValueInt(StringDecoder.ResolveString(512100570), StringDecoder.ResolveString(513147143), panelId, 0)
                     placement.offsetY = _setup.GetKeyValueInt(StringDecoder.ResolveString(512100606), StringDecoder.ResolveString(513147143), panelId, 0)
-                    If _setup.GetKeyValue(StringDecoder.ResolveString(513160973), StringDecoder.ResolveString(513147143), panelId) = "true" Then
+                    If _setup.GetKeyValue(StringDecoder.ResolveString(513160973), StringDecoder.ResolveString(513147143), panelId) = StringDecoder.ResolveString(513152454) Then
                         extraFlagA = True
                     Else
                         extraFlagA = False
                     End If
-                    If _setup.GetKeyValue(StringDecoder.ResolveString(513161068), StringDecoder.ResolveString(513147143), panelId) = "true" Then
+                    If _setup.GetKeyValue(StringDecoder.ResolveString(513161068), StringDecoder.ResolveString(513147143), panelId) = StringDecoder.ResolveString(513152454) Then
                         extraFlagB = True
                     Else
                         extraFlagB = False
@@ -120,7 +120,7 @@ Partial Public Class WatermarkImage_MainForm
                     ' Placeholders are resolved when either text mode is on, because both text
                     ' branches below draw the same caption. Tokens are replaced in this fixed
                     ' order.
-                    If _setup.GetKeyValue(StringDecoder.ResolveString(513148531), StringDecoder.ResolveString(513147143), panelId) = "true" OrElse _setup.GetKeyValue(StringDecoder.ResolveString(513158403), StringDecoder.ResolveString(513147143), panelId) = "true" Then
+                    If _setup.GetKeyValue(StringDecoder.ResolveString(513148531), StringDecoder.ResolveString(513147143), panelId) = StringDecoder.ResolveString(513152454) OrElse _setup.GetKeyValue(StringDecoder.ResolveString(513158403), StringDecoder.ResolveString(513147143), panelId) = StringDecoder.ResolveString(513152454) Then
                         ' With no destination name, none of the file or folder tokens are replaced
                         ' and they stay literal in the caption.
                         If _destinationFolder <> String.Empty Then
@@ -352,39 +352,39 @@ Partial Public Class WatermarkImage_MainForm
                         End Try
                     End If
 
-                    If _setup.GetKeyValue(StringDecoder.ResolveString(513148531), StringDecoder.ResolveString(513147143), panelId) = "true" Then
+                    If _setup.GetKeyValue(StringDecoder.ResolveString(513148531), StringDecoder.ResolveString(513147143), panelId) = StringDecoder.ResolveString(513152454) Then
                         ' Independent Ifs again: Embossed overrides Outline, which overrides
                         ' Shadow, and Normal is the default.
                         Dim effect As Watermarker.TextEffect = Watermarker.TextEffect.Normal
-                        If _setup.GetKeyValue(StringDecoder.ResolveString(513149204), StringDecoder.ResolveString(513147143), panelId) = "true" Then
+                        If _setup.GetKeyValue(StringDecoder.ResolveString(513149204), StringDecoder.ResolveString(513147143), panelId) = StringDecoder.ResolveString(513152454) Then
                             effect = Watermarker.TextEffect.Shadow
                         End If
-                        If _setup.GetKeyValue(StringDecoder.ResolveString(513149345), StringDecoder.ResolveString(513147143), panelId) = "true" Then
+                        If _setup.GetKeyValue(StringDecoder.ResolveString(513149345), StringDecoder.ResolveString(513147143), panelId) = StringDecoder.ResolveString(513152454) Then
                             effect = Watermarker.TextEffect.Outline
                         End If
-                        If _setup.GetKeyValue(StringDecoder.ResolveString(513149371), StringDecoder.ResolveString(513147143), panelId) = "true" Then
+                        If _setup.GetKeyValue(StringDecoder.ResolveString(513149371), StringDecoder.ResolveString(513147143), panelId) = StringDecoder.ResolveString(513152454) Then
                             effect = Watermarker.TextEffect.Embossed
                         End If
                         Dim optionA As Boolean
-                        If _setup.GetKeyValue(StringDecoder.ResolveString(513149418), StringDecoder.ResolveString(513147143), panelId) = "true" Then
+                        If _setup.GetKeyValue(StringDecoder.ResolveString(513149418), StringDecoder.ResolveString(513147143), panelId) = StringDecoder.ResolveString(513152454) Then
                             optionA = True
                         Else
                             optionA = False
                         End If
                         Dim optionB As Boolean
-                        If _setup.GetKeyValue(StringDecoder.ResolveString(513149327), StringDecoder.ResolveString(513147143), panelId) = "true" Then
+                        If _setup.GetKeyValue(StringDecoder.ResolveString(513149327), StringDecoder.ResolveString(513147143), panelId) = StringDecoder.ResolveString(513152454) Then
                             optionB = True
                         Else
                             optionB = False
                         End If
                         Dim optionC As Boolean
-                        If _setup.GetKeyValue(StringDecoder.ResolveString(513149086), StringDecoder.ResolveString(513147143), panelId) = "true" Then
+                        If _setup.GetKeyValue(StringDecoder.ResolveString(513149086), StringDecoder.ResolveString(513147143), panelId) = StringDecoder.ResolveString(513152454) Then
                             optionC = True
                         Else
                             optionC = False
                         End If
                         Dim optionD As Boolean
-                        If _setup.GetKeyValue(StringDecoder.ResolveString(513161004), StringDecoder.ResolveString(513147143), panelId) = "true" Then
+                        If _setup.GetKeyValue(StringDecoder.ResolveString(513161004), StringDecoder.ResolveString(513147143), panelId) = StringDecoder.ResolveString(513152454) Then
                             optionD = True
                         Else
                             optionD = False
@@ -393,35 +393,35 @@ Partial Public Class WatermarkImage_MainForm
                         ' The fitted variant is used unless this flag is "true". The colour
                         ' default -16777216 is 0xFF000000, opaque black, and FromArgb followed by
                         ' ToArgb returns the same integer.
-                        If _setup.GetKeyValue(StringDecoder.ResolveString(512112557), StringDecoder.ResolveString(513147143), panelId) <> "true" Then
+                        If _setup.GetKeyValue(StringDecoder.ResolveString(512112557), StringDecoder.ResolveString(513147143), panelId) <> StringDecoder.ResolveString(513152454) Then
                             picture = _fontBuilder.ApplyFittedTextWatermark(picture, caption, _setup.GetKeyValueInt(StringDecoder.ResolveString(512112464), StringDecoder.ResolveString(513147143), panelId, 0), _setup.GetKeyValue(StringDecoder.ResolveString(512100021), StringDecoder.ResolveString(513147143), panelId), Color.FromArgb(_setup.GetKeyValueInt(StringDecoder.ResolveString(512112506), StringDecoder.ResolveString(513147143), panelId, -16777216)).ToArgb(), Color.FromArgb(_setup.GetKeyValueInt(StringDecoder.ResolveString(513161973), StringDecoder.ResolveString(513147143), panelId, -16777216)).ToArgb(), effect, _setup.GetKeyValueInt(StringDecoder.ResolveString(512112480), StringDecoder.ResolveString(513147143), panelId, 1), _setup.GetKeyValueInt(StringDecoder.ResolveString(512100001), StringDecoder.ResolveString(513147143), panelId, 100), placement, _setup.GetKeyValueInt(StringDecoder.ResolveString(512099910), StringDecoder.ResolveString(513147143), panelId, 0), optionA, optionB, optionC, optionD, extraFlagA, extraFlagB)
                         Else
                             picture = _fontBuilder.ApplyTextWatermark(picture, caption, _setup.GetKeyValueInt(StringDecoder.ResolveString(512112464), StringDecoder.ResolveString(513147143), panelId, 0), _setup.GetKeyValue(StringDecoder.ResolveString(512100021), StringDecoder.ResolveString(513147143), panelId), Color.FromArgb(_setup.GetKeyValueInt(StringDecoder.ResolveString(512112506), StringDecoder.ResolveString(513147143), panelId, -16777216)).ToArgb(), Color.FromArgb(_setup.GetKeyValueInt(StringDecoder.ResolveString(513161973), StringDecoder.ResolveString(513147143), panelId, -16777216)).ToArgb(), effect, _setup.GetKeyValueInt(StringDecoder.ResolveString(512112480), StringDecoder.ResolveString(513147143), panelId, 1), CSng(_setup.GetKeyValueInt(StringDecoder.ResolveString(512100001), StringDecoder.ResolveString(513147143), panelId, 100)), placement, _setup.GetKeyValueInt(StringDecoder.ResolveString(512099910), StringDecoder.ResolveString(513147143), panelId, 0), optionA, optionB, optionC, optionD, extraFlagA, extraFlagB)
                         End If
                     End If
 
-                    If _setup.GetKeyValue(StringDecoder.ResolveString(513158403), StringDecoder.ResolveString(513147143), panelId) = "true" Then
+                    If _setup.GetKeyValue(StringDecoder.ResolveString(513158403), StringDecoder.ResolveString(513147143), panelId) = StringDecoder.ResolveString(513152454) Then
                         Dim optionB As Boolean
-                        If _setup.GetKeyValue(StringDecoder.ResolveString(513149327), StringDecoder.ResolveString(513147143), panelId) = "true" Then
+                        If _setup.GetKeyValue(StringDecoder.ResolveString(513149327), StringDecoder.ResolveString(513147143), panelId) = StringDecoder.ResolveString(513152454) Then
                             optionB = True
                         Else
                             optionB = False
                         End If
                         Dim optionC As Boolean
-                        If _setup.GetKeyValue(StringDecoder.ResolveString(513149086), StringDecoder.ResolveString(513147143), panelId) = "true" Then
+                        If _setup.GetKeyValue(StringDecoder.ResolveString(513149086), StringDecoder.ResolveString(513147143), panelId) = StringDecoder.ResolveString(513152454) Then
                             optionC = True
                         Else
                             optionC = False
                         End If
                         Dim optionD As Boolean
-                        If _setup.GetKeyValue(StringDecoder.ResolveString(513161004), StringDecoder.ResolveString(513147143), panelId) = "true" Then
+                        If _setup.GetKeyValue(StringDecoder.ResolveString(513161004), StringDecoder.ResolveString(513147143), panelId) = StringDecoder.ResolveString(513152454) Then
                             optionD = True
                         Else
                             optionD = False
                         End If
                         Application.DoEvents()
-                        _fontBuilder.SetEnabled(_setup.GetKeyValue(StringDecoder.ResolveString(513149294), StringDecoder.ResolveString(513147143), _ftpPath) = "true")
-                        If _setup.GetKeyValue(StringDecoder.ResolveString(512112557), StringDecoder.ResolveString(513147143), panelId) <> "true" Then
+                        _fontBuilder.SetEnabled(_setup.GetKeyValue(StringDecoder.ResolveString(513149294), StringDecoder.ResolveString(513147143), _ftpPath) = StringDecoder.ResolveString(513152454))
+                        If _setup.GetKeyValue(StringDecoder.ResolveString(512112557), StringDecoder.ResolveString(513147143), panelId) <> StringDecoder.ResolveString(513152454) Then
                             picture = _fontBuilder.ApplyFloatTextWatermark(picture, caption, _setup.GetKeyValueInt(StringDecoder.ResolveString(512112464), StringDecoder.ResolveString(513147143), panelId, 0), _setup.GetKeyValue(StringDecoder.ResolveString(512100021), StringDecoder.ResolveString(513147143), panelId), _setup.GetKeyValueInt(StringDecoder.ResolveString(512100001), StringDecoder.ResolveString(513147143), panelId, 100), placement, _setup.GetKeyValueInt(StringDecoder.ResolveString(512099910), StringDecoder.ResolveString(513147143), panelId, 0), optionB, optionC, optionD, extraFlagA, extraFlagB)
                         Else
                             picture = _fontBuilder.ApplyFloatTextWatermark(picture, caption, _setup.GetKeyValueInt(StringDecoder.ResolveString(512112464), StringDecoder.ResolveString(513147143), panelId, 0), _setup.GetKeyValue(StringDecoder.ResolveString(512100021), StringDecoder.ResolveString(513147143), panelId), CSng(_setup.GetKeyValueInt(StringDecoder.ResolveString(512100001), StringDecoder.ResolveString(513147143), panelId, 100)), placement, _setup.GetKeyValueInt(StringDecoder.ResolveString(512099910), StringDecoder.ResolveString(513147143), panelId, 0), optionB, optionC, optionD, extraFlagA, extraFlagB)
@@ -430,11 +430,11 @@ Partial Public Class WatermarkImage_MainForm
 
                     ' The overlay step runs only when its file exists, so a missing file skips it
                     ' silently without logging.
-                    If _setup.GetKeyValue(StringDecoder.ResolveString(513148570), StringDecoder.ResolveString(513147143), panelId) = "true" AndAlso InstanceProvider.GetComputer().FileSystem.FileExists(_setup.GetKeyValue(StringDecoder.ResolveString(512104856), StringDecoder.ResolveString(513147143), panelId)) Then
+                    If _setup.GetKeyValue(StringDecoder.ResolveString(513148570), StringDecoder.ResolveString(513147143), panelId) = StringDecoder.ResolveString(513152454) AndAlso InstanceProvider.GetComputer().FileSystem.FileExists(_setup.GetKeyValue(StringDecoder.ResolveString(512104856), StringDecoder.ResolveString(513147143), panelId)) Then
                         Dim overlay As Bitmap = Nothing
                         Dim overlaySource As Image = Nothing
                         Dim maxWidth, maxHeight As Integer
-                        If _setup.GetKeyValue(StringDecoder.ResolveString(513158769), StringDecoder.ResolveString(513147143), panelId) = "true" Then
+                        If _setup.GetKeyValue(StringDecoder.ResolveString(513158769), StringDecoder.ResolveString(513147143), panelId) = StringDecoder.ResolveString(513152454) Then
                             ' In percentage mode the limit scales with the picture: 25 on a 4000 x
                             ' 3000 image gives at most 1000 x 750. In fixed mode only the width
                             ' limits, because 9999999 never constrains the height.
@@ -445,7 +445,7 @@ Partial Public Class WatermarkImage_MainForm
                             maxHeight = 9999999
                         End If
                         Try
-                            If _setup.GetKeyValue(StringDecoder.ResolveString(513160918)) = "true" Then
+                            If _setup.GetKeyValue(StringDecoder.ResolveString(513160918)) = StringDecoder.ResolveString(513152454) Then
                                 overlaySource = Image.FromFile(_setup.GetKeyValue(StringDecoder.ResolveString(512104856), StringDecoder.ResolveString(513147143), panelId), True)
                             Else
                                 overlaySource = Image.FromFile(_setup.GetKeyValue(StringDecoder.ResolveString(512104856), StringDecoder.ResolveString(513147143), panelId))
@@ -456,13 +456,13 @@ Partial Public Class WatermarkImage_MainForm
                             If overlaySource IsNot Nothing Then
                                 overlaySource.Dispose()
                             End If
-                            If _setup.GetKeyValue(StringDecoder.ResolveString(512104889), StringDecoder.ResolveString(513147143), panelId) = "true" Then
+                            If _setup.GetKeyValue(StringDecoder.ResolveString(512104889), StringDecoder.ResolveString(513147143), panelId) = StringDecoder.ResolveString(513152454) Then
                                 overlay = _imageEditor.ToGrayscaleCopy(overlay)
                             End If
                             overlay.SetResolution(72, 72)
                             Dim keyColor As Color = Color.Transparent
-                            If _setup.GetKeyValue(StringDecoder.ResolveString(513153277), StringDecoder.ResolveString(513147143), panelId) <> "true" Then
-                                If _setup.GetKeyValue(StringDecoder.ResolveString(513148895), StringDecoder.ResolveString(513147143), panelId) = "true" Then
+                            If _setup.GetKeyValue(StringDecoder.ResolveString(513153277), StringDecoder.ResolveString(513147143), panelId) <> StringDecoder.ResolveString(513152454) Then
+                                If _setup.GetKeyValue(StringDecoder.ResolveString(513148895), StringDecoder.ResolveString(513147143), panelId) = StringDecoder.ResolveString(513152454) Then
                                     ' Samples pixel (1, 1) as the key colour. An overlay one pixel
                                     ' wide or high makes GetPixel throw, which is logged under the
                                     ' overlay message and skips only the overlay; the pattern and
@@ -476,31 +476,31 @@ Partial Public Class WatermarkImage_MainForm
                             ' The tiled path reloads the overlay from disk, so the grayscale copy
                             ' made above is replaced. The key colour is sampled again because
                             ' grayscale and resizing change the pixel at (1, 1).
-                            If _setup.GetKeyValue(StringDecoder.ResolveString(513149400), StringDecoder.ResolveString(513147143), panelId) = "true" Then
+                            If _setup.GetKeyValue(StringDecoder.ResolveString(513149400), StringDecoder.ResolveString(513147143), panelId) = StringDecoder.ResolveString(513152454) Then
                                 overlay = New Bitmap(_setup.GetKeyValue(StringDecoder.ResolveString(512104856), StringDecoder.ResolveString(513147143), panelId))
-                                If _setup.GetKeyValue(StringDecoder.ResolveString(512104889), StringDecoder.ResolveString(513147143), panelId) = "true" Then
+                                If _setup.GetKeyValue(StringDecoder.ResolveString(512104889), StringDecoder.ResolveString(513147143), panelId) = StringDecoder.ResolveString(513152454) Then
                                     overlay = _imageEditor.ToGrayscale(overlay)
                                 End If
                                 If maxWidth < overlay.Width OrElse maxHeight < overlay.Height Then
                                     overlay = _imageEditor.ResizeBitmap(overlay, maxWidth, maxHeight, True, True)
                                 End If
                                 overlay.SetResolution(72, 72)
-                                If _setup.GetKeyValue(StringDecoder.ResolveString(513153277), StringDecoder.ResolveString(513147143), panelId) <> "true" Then
-                                    If _setup.GetKeyValue(StringDecoder.ResolveString(513148895), StringDecoder.ResolveString(513147143), panelId) = "true" Then
+                                If _setup.GetKeyValue(StringDecoder.ResolveString(513153277), StringDecoder.ResolveString(513147143), panelId) <> StringDecoder.ResolveString(513152454) Then
+                                    If _setup.GetKeyValue(StringDecoder.ResolveString(513148895), StringDecoder.ResolveString(513147143), panelId) = StringDecoder.ResolveString(513152454) Then
                                         keyColor = overlay.GetPixel(1, 1)
                                     Else
                                         keyColor = HexToColor(_setup.GetKeyValue(StringDecoder.ResolveString(513153100), StringDecoder.ResolveString(513147143), panelId))
                                     End If
                                 End If
                                 Dim tileOverlay As Boolean = False
-                                If _setup.GetKeyValue(StringDecoder.ResolveString(513149174), StringDecoder.ResolveString(513147143), panelId) = "true" Then
+                                If _setup.GetKeyValue(StringDecoder.ResolveString(513149174), StringDecoder.ResolveString(513147143), panelId) = StringDecoder.ResolveString(513152454) Then
                                     tileOverlay = True
                                 Else
                                     tileOverlay = False
                                 End If
                                 picture = _fontBuilder.OverlayAtLocationWithColorKeyTiled(picture, New Bitmap(overlay), keyColor, _setup.GetKeyValueInt(StringDecoder.ResolveString(512112418), StringDecoder.ResolveString(513147143), panelId, 0), _setup.GetKeyValueInt(StringDecoder.ResolveString(512099910), StringDecoder.ResolveString(513147143), panelId, 0), placement, extraFlagA, extraFlagB, tileOverlay)
                             Else
-                                If _setup.GetKeyValue(StringDecoder.ResolveString(513153277), StringDecoder.ResolveString(513147143), panelId) = "true" Then
+                                If _setup.GetKeyValue(StringDecoder.ResolveString(513153277), StringDecoder.ResolveString(513147143), panelId) = StringDecoder.ResolveString(513152454) Then
                                     ' Converts a transparency percentage into an opacity factor:
                                     ' 30 gives 0.7. CStr and Single.Parse both use the current
                                     ' culture, so the decimal separator round-trips.
@@ -511,7 +511,7 @@ Partial Public Class WatermarkImage_MainForm
                                 If maxWidth < overlay.Width OrElse maxHeight < overlay.Height Then
                                     overlay = _imageEditor.ResizeBitmap(overlay, maxWidth, maxHeight, True, True)
                                 End If
-                                ' This compares against a decoded constant rather than "true". The
+                                ' This compares against the value stored for False, not True. The
                                 ' key-colour path is taken only on an exact match with it.
                                 If _setup.GetKeyValue(StringDecoder.ResolveString(513153277), StringDecoder.ResolveString(513147143), panelId) = StringDecoder.ResolveString(512103557) Then
                                     picture = _fontBuilder.OverlayWithColorKey(picture, New Bitmap(overlay), keyColor, _setup.GetKeyValueInt(StringDecoder.ResolveString(512099910), StringDecoder.ResolveString(513147143), panelId, 0), placement, extraFlagA, extraFlagB)
@@ -533,7 +533,7 @@ Partial Public Class WatermarkImage_MainForm
                     End If
                     GC.Collect()
 
-                    If _setup.GetKeyValue(StringDecoder.ResolveString(513148750), StringDecoder.ResolveString(513147143), panelId) = "true" Then
+                    If _setup.GetKeyValue(StringDecoder.ResolveString(513148750), StringDecoder.ResolveString(513147143), panelId) = StringDecoder.ResolveString(513152454) Then
                         Dim patternColor As Color = Color.FromArgb(_setup.GetKeyValueInt(StringDecoder.ResolveString(513149823), StringDecoder.ResolveString(513147143), panelId, -16777216))
                         ' Maps a transparency percentage to alpha: 0 gives 255, 40 gives 255 - 102
                         ' = 153, and 100 gives 0. A percentage above 100 makes the value negative,
@@ -555,7 +555,7 @@ Partial Public Class WatermarkImage_MainForm
 
                     ' Draws both diagonals corner to corner, forming an X across the whole
                     ' picture. Pen width defaults to 1.
-                    If _setup.GetKeyValue(StringDecoder.ResolveString(513148632), StringDecoder.ResolveString(513147143), panelId) = "true" Then
+                    If _setup.GetKeyValue(StringDecoder.ResolveString(513148632), StringDecoder.ResolveString(513147143), panelId) = StringDecoder.ResolveString(513152454) Then
                         Dim lineGraphics As Graphics = Graphics.FromImage(picture)
                         lineGraphics.CompositingQuality = Drawing2D.CompositingQuality.HighQuality
                         lineGraphics.InterpolationMode = Drawing2D.InterpolationMode.HighQualityBicubic
