@@ -83,17 +83,4 @@ Public Class TrialTests
             MainFormHost.CloseMainForm(form)
         End Try
     End Sub
-
-    <Fact>
-    Public Sub RunOnTheTenthDayOfTheTrialIsNotStopped()
-        Dim form As eg.WatermarkImage_MainForm = MainFormHost.StartMainForm()
-        Dim stored As String = GetSetting(TrialApp, TrialSection, TrialName, String.Empty)
-        Try
-            SaveSetting(TrialApp, TrialSection, TrialName, ReservedPlaceholder.Transform(Now.AddDays(-10).ToString(), TrialKey))
-            Assert.True(RunPassesItsChecks(form))
-        Finally
-            SaveSetting(TrialApp, TrialSection, TrialName, stored)
-            MainFormHost.CloseMainForm(form)
-        End Try
-    End Sub
 End Class

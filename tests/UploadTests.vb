@@ -1,5 +1,6 @@
 Imports System.Net
 Imports System.Net.Sockets
+Imports System.Runtime.InteropServices
 Imports System.Windows.Forms
 
 ''' <summary>
@@ -7,6 +8,10 @@ Imports System.Windows.Forms
 ''' the upload settings name. The server is Debian's pyftpdlib on 127.0.0.1.
 ''' </summary>
 Public Class UploadTests
+    <DllImport("libc", SetLastError:=True)>
+    Private Shared Function symlink(ByVal target As String, ByVal linkPath As String) As Integer
+    End Function
+
     Private Shared Function FreePort() As Integer
         Dim listener As New TcpListener(IPAddress.Loopback, 0)
         listener.Start()
@@ -31,12 +36,20 @@ Public Class UploadTests
         Throw New TimeoutException("pyftpdlib did not start")
     End Function
 
+    ''' <summary>
+    ''' The run joins the output folder and the file name with a backslash. GDI+ saves to that path
+    ''' as it is, while the program's other file calls (MONO_IOMAP) read it with a slash, so a link
+    ''' named "folder\" to the folder makes both one file, as on Windows. The file's FTP name is cut
+    ''' from its path at a hidden separator, so it goes up under its whole local path, below the
+    ''' server folder: the test gives the server those folders.
+    ''' </summary>
     <Fact>
     Public Sub RunSendsItsOutputFileToTheFtpFolderOfTheUploadSettings()
-        BatchRunTests.MakePicturesFolder()
+        Dim pictures As String = BatchRunTests.MakePicturesFolder()
+        symlink(Path.GetFileName(pictures), pictures & "\")
         Dim root As String = Path.Combine(Path.GetTempPath(), "ftproot")
         If Directory.Exists(root) Then Directory.Delete(root, True)
-        Directory.CreateDirectory(Path.Combine(root, "up"))
+        Directory.CreateDirectory(Path.Combine(root, "up") & pictures)
         Dim port As Integer = FreePort()
         Dim server As Process = StartFtpServer(root, port)
         Dim form As eg.WatermarkImage_MainForm = MainFormHost.StartMainForm()
@@ -56,7 +69,10 @@ Public Class UploadTests
                                                                        End Sub)
             MainFormHost.WhileAnswering(DialogResult.No, Sub() form.CheckBox_FTPUpload.Checked = True)
             BatchRunTests.RunFromStartButton(form, Sub() BatchRunTests.SetRenaming(form, False))
-            Assert.True(File.Exists(Path.Combine(root, "up", BatchRunTests.PngOutputName)), "not uploaded")
+            Dim saved As String = Assert.Single(BatchRunTests.SavedEntries(form)).Substring(StringDecoder.ResolveString(512101353).Length)
+            Dim uploaded As String = Path.Combine(root, "up") & saved.Replace("\", "/")
+            Assert.True(File.Exists(uploaded), "not uploaded: " & saved)
+            Assert.Equal(File.ReadAllBytes(Path.Combine(pictures, BatchRunTests.PngOutputName)), File.ReadAllBytes(uploaded))
         Finally
             MainFormHost.WhileAnswering(DialogResult.No, Sub() form.CheckBox_FTPUpload.Checked = False)
             BatchRunTests.CloseAfterRun(form)

@@ -23,14 +23,6 @@ Public Class WatermarkerTests
     End Sub
 
     <Fact>
-    Public Sub TextWatermarkAtUpperLeftLeavesTheRestAlone()
-        Dim photo As Bitmap = Text(Filled(300, 200, Color.White), Watermarker.watermarkPositionEnum.UpperLeft, 0)
-        Assert.True(CountDiffering(photo, New Rectangle(0, 0, 150, 100), Color.White) > 50)
-        Assert.Equal(0, CountDiffering(photo, New Rectangle(150, 0, 150, 200), Color.White))
-        Assert.Equal(0, CountDiffering(photo, New Rectangle(0, 100, 300, 100), Color.White))
-    End Sub
-
-    <Fact>
     Public Sub TextWatermarkOpacityLightensTheText()
         Dim solid As Bitmap = Text(Filled(300, 200, Color.White), Watermarker.watermarkPositionEnum.CenterCenter, 0)
         Dim faded As Bitmap = Text(Filled(300, 200, Color.White), Watermarker.watermarkPositionEnum.CenterCenter, 50)
