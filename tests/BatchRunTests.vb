@@ -7,6 +7,10 @@ Imports System.Windows.Forms
 ''' program's file filter, a hidden value, so the image is named after that value's token.
 ''' </summary>
 Public Class BatchRunTests
+    <Runtime.InteropServices.DllImport("libc", SetLastError:=True)>
+    Friend Shared Function symlink(ByVal target As String, ByVal linkPath As String) As Integer
+    End Function
+
     Friend Shared ReadOnly SourceName As String = StringDecoder.ResolveString(512105270)
     Friend Shared ReadOnly PngOutputName As String = SourceName & "." & StringDecoder.ResolveString(512100623)
 
@@ -20,6 +24,10 @@ Public Class BatchRunTests
             End Using
             source.Save(Path.Combine(pictures, SourceName), ImageFormat.Png)
         End Using
+        ' The program joins the output folder and the file name with a backslash, as Windows does.
+        ' MONO_IOMAP maps that for the program's own file calls but not for Image.Save, so the
+        ' folder is also reachable under that name.
+        symlink(Path.GetFileName(pictures), pictures & "\")
         Return pictures
     End Function
 

@@ -8,6 +8,10 @@ Public Class OutputTypesTests
     <Fact>
     Public Sub RenameTextAndCounterNameTheOutputFile()
         Dim pictures As String = BatchRunTests.MakePicturesFolder()
+        ' The name is split at backslashes, so on this platform the "/" after the rename text stays
+        ' and the file goes into a folder named after the output folder, backslash and that text.
+        Directory.CreateDirectory(Path.Combine(pictures, "wm_"))
+        BatchRunTests.symlink(Path.GetFileName(pictures) & "/wm_", pictures & "\wm_")
         Dim form As eg.WatermarkImage_MainForm = MainFormHost.StartMainForm()
         Try
             BatchRunTests.RunFromStartButton(form, Sub()
@@ -17,7 +21,6 @@ Public Class OutputTypesTests
                                                    End Sub)
             Assert.True(form.CheckBox_RenameOutput.Checked)
             Dim saved As String = Assert.Single(BatchRunTests.SavedEntries(form))
-            ' The name is split at backslashes, so on this platform the "/" before the file name stays.
             Assert.EndsWith("wm_/" & BatchRunTests.SourceName & "_007." & StringDecoder.ResolveString(512100623), saved)
         Finally
             BatchRunTests.CloseAfterRun(form)

@@ -1,6 +1,5 @@
 Imports System.Net
 Imports System.Net.Sockets
-Imports System.Runtime.InteropServices
 Imports System.Windows.Forms
 
 ''' <summary>
@@ -8,10 +7,6 @@ Imports System.Windows.Forms
 ''' the upload settings name. The server is Debian's pyftpdlib on 127.0.0.1.
 ''' </summary>
 Public Class UploadTests
-    <DllImport("libc", SetLastError:=True)>
-    Private Shared Function symlink(ByVal target As String, ByVal linkPath As String) As Integer
-    End Function
-
     Private Shared Function FreePort() As Integer
         Dim listener As New TcpListener(IPAddress.Loopback, 0)
         listener.Start()
@@ -46,7 +41,6 @@ Public Class UploadTests
     <Fact>
     Public Sub RunSendsItsOutputFileToTheFtpFolderOfTheUploadSettings()
         Dim pictures As String = BatchRunTests.MakePicturesFolder()
-        symlink(Path.GetFileName(pictures), pictures & "\")
         Dim root As String = Path.Combine(Path.GetTempPath(), "ftproot")
         If Directory.Exists(root) Then Directory.Delete(root, True)
         Directory.CreateDirectory(Path.Combine(root, "up") & pictures)

@@ -15,8 +15,8 @@ Partial Public Class WatermarkImage_MainForm
     ''' <remarks></remarks>
     Public Function getOutputFileFormat(ByRef foundfile As String, ByRef outputProfileKey As String) As Integer
         ' jpg, png, tiff, gif, bmp
-        Dim defaultOutput As Integer = _setup.GetKeyValueInt("defaultOutput", "outputProfile", outputProfileKey, 0)
-        If _setup.GetKeyValue("defaultOutput", "outputProfile", outputProfileKey) = "byFileExtensionConvertFromExtToExt" Then
+        Dim defaultOutput As Integer = _setup.GetKeyValueInt(StringDecoder.ResolveString(512100839), StringDecoder.ResolveString(512105065), outputProfileKey, 0)
+        If _setup.GetKeyValue(StringDecoder.ResolveString(512100839), StringDecoder.ResolveString(512105065), outputProfileKey) = "byFileExtensionConvertFromExtToExt" Then
             'Find out what the current file extension should be changed to based on current file extension
 
             Dim FileExtension As String = (foundfile.Substring(foundfile.LastIndexOf(".") + 1)).ToUpper
