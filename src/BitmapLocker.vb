@@ -40,13 +40,20 @@ Public NotInheritable Class BitmapLocker
     End Sub
 
     ''' <summary>
-    ''' Bytes are stored B, G, R (, A). An 8 bpp pixel is an index into the palette.
+    ''' Where the pixel's bytes start; a pixel outside the image throws, as Bitmap.GetPixel does.
     ''' </summary>
-    Public Function GetPixel(ByVal x As Integer, ByVal y As Integer) As Color
-        Dim i As Integer = y * rowStride + x * (pixelDepth \ 8)
+    Private Function ByteIndex(ByVal x As Integer, ByVal y As Integer) As Integer
         If x < 0 OrElse y < 0 OrElse x >= sourceBitmap.Width OrElse y >= sourceBitmap.Height Then
             Throw New ArgumentOutOfRangeException("x")
         End If
+        Return y * rowStride + x * (pixelDepth \ 8)
+    End Function
+
+    ''' <summary>
+    ''' Bytes are stored B, G, R (, A). An 8 bpp pixel is an index into the palette.
+    ''' </summary>
+    Public Function GetPixel(ByVal x As Integer, ByVal y As Integer) As Color
+        Dim i As Integer = ByteIndex(x, y)
         Select Case pixelDepth
             Case 32
                 Return Color.FromArgb(pixelBytes(i + 3), pixelBytes(i + 2), pixelBytes(i + 1), pixelBytes(i))
@@ -61,10 +68,7 @@ Public NotInheritable Class BitmapLocker
     ''' An 8 bpp pixel takes the palette entry nearest to the colour.
     ''' </summary>
     Public Sub SetPixel(ByVal x As Integer, ByVal y As Integer, ByVal value As Color)
-        Dim i As Integer = y * rowStride + x * (pixelDepth \ 8)
-        If x < 0 OrElse y < 0 OrElse x >= sourceBitmap.Width OrElse y >= sourceBitmap.Height Then
-            Throw New ArgumentOutOfRangeException("x")
-        End If
+        Dim i As Integer = ByteIndex(x, y)
         Select Case pixelDepth
             Case 32
                 pixelBytes(i) = value.B

@@ -7,8 +7,6 @@ Imports System.Windows.Forms
 ''' pumps its messages, and closes the dialogs that it opens by itself, such as the first-run notes.
 ''' </summary>
 Public Module MainFormHost
-    Private _answer As DialogResult = DialogResult.Cancel
-
     Public Function StartMainForm() As eg.WatermarkImage_MainForm
         Dim form As eg.WatermarkImage_MainForm = Nothing
         WhileAnswering(DialogResult.Cancel, Sub()
@@ -23,15 +21,28 @@ Public Module MainFormHost
     ''' Runs the action while every modal window that opens is closed with the given result.
     ''' </summary>
     Public Sub WhileAnswering(ByVal answer As DialogResult, ByVal action As Action)
-        Dim closer As New Timer With {.Interval = 150}
-        _answer = answer
-        AddHandler closer.Tick, AddressOf CloseModalWindows
-        closer.Start()
+        WhileWindowsOpen(Sub(window)
+                             If window.Modal Then window.DialogResult = answer
+                         End Sub, action)
+    End Sub
+
+    ''' <summary>
+    ''' Runs the action while a timer hands every open window to tick, every 150 ms; modal windows
+    ''' run their own message loop, so the timer reaches them too.
+    ''' </summary>
+    Public Sub WhileWindowsOpen(ByVal tick As Action(Of Form), ByVal action As Action)
+        Dim timer As New Timer With {.Interval = 150}
+        AddHandler timer.Tick, Sub()
+                                   For Each window As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                                       tick(window)
+                                   Next
+                               End Sub
+        timer.Start()
         Try
             action()
         Finally
-            closer.Stop()
-            closer.Dispose()
+            timer.Stop()
+            timer.Dispose()
         End Try
     End Sub
 
@@ -49,13 +60,5 @@ Public Module MainFormHost
                                             Pump(100)
                                         End Sub)
         form.Dispose()
-    End Sub
-
-    Private Sub CloseModalWindows(ByVal sender As Object, ByVal e As EventArgs)
-        For Each window As Form In Application.OpenForms.Cast(Of Form)().ToList()
-            If window.Modal Then
-                window.DialogResult = _answer
-            End If
-        Next
     End Sub
 End Module

@@ -15,26 +15,16 @@ Public Class RegistrationTests
     ''' </summary>
     Friend Shared Sub WhileFilling(Of T As Form)(ByVal fill As Action(Of T), ByVal action As Action)
         Dim filled As Boolean = False
-        Dim closer As New Timer With {.Interval = 150}
-        AddHandler closer.Tick, Sub()
-                                    For Each window As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                                        If TypeOf window Is T Then
-                                            If Not filled AndAlso window.Visible Then
-                                                filled = True
-                                                window.BeginInvoke(Sub() fill(CType(CObj(window), T)))
-                                            End If
-                                        ElseIf window.Modal Then
-                                            window.DialogResult = DialogResult.OK
-                                        End If
-                                    Next
-                                End Sub
-        closer.Start()
-        Try
-            action()
-        Finally
-            closer.Stop()
-            closer.Dispose()
-        End Try
+        MainFormHost.WhileWindowsOpen(Sub(window)
+                                          If TypeOf window Is T Then
+                                              If Not filled AndAlso window.Visible Then
+                                                  filled = True
+                                                  window.BeginInvoke(Sub() fill(CType(CObj(window), T)))
+                                              End If
+                                          ElseIf window.Modal Then
+                                              window.DialogResult = DialogResult.OK
+                                          End If
+                                      End Sub, action)
         Assert.True(filled, GetType(T).Name & " did not open")
     End Sub
 

@@ -5,19 +5,9 @@ Public Class TextWatermarkTests
     ''' Runs the action while the dialog of type T that opens is answered by pick.
     ''' </summary>
     Private Shared Sub Answering(Of T As Form)(ByVal pick As Action(Of T), ByVal action As Action)
-        Dim answer As New Timer With {.Interval = 150}
-        AddHandler answer.Tick, Sub()
-                                    For Each dialog As T In Application.OpenForms.OfType(Of T)().ToList()
-                                        pick(dialog)
-                                    Next
-                                End Sub
-        answer.Start()
-        Try
-            action()
-        Finally
-            answer.Stop()
-            answer.Dispose()
-        End Try
+        MainFormHost.WhileWindowsOpen(Sub(window)
+                                          If TypeOf window Is T Then pick(CType(CObj(window), T))
+                                      End Sub, action)
     End Sub
 
     <Fact>

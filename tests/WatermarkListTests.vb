@@ -11,30 +11,22 @@ Public Class WatermarkListTests
     ''' message with OK.
     ''' </summary>
     Friend Shared Sub AddWatermarkThroughDialogs(ByVal form As eg.WatermarkImage_MainForm, ByVal name As String)
-        Dim answer As New Timer With {.Interval = 150}
-        AddHandler answer.Tick, Sub()
-                                    For Each window As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                                        Dim kinds As eg.MoreOptions_Watermark = TryCast(window, eg.MoreOptions_Watermark)
-                                        If kinds IsNot Nothing Then
-                                            kinds.UseImageRadio.Checked = True
-                                            ' Later, so that this tick ends before the name box opens.
-                                            kinds.BeginInvoke(New Action(AddressOf kinds.OkButton.PerformClick))
-                                        ElseIf window.Modal AndAlso window.Controls.OfType(Of TextBox)().Any() Then
-                                            window.Controls.OfType(Of TextBox)().First().Text = name
-                                            window.Controls.OfType(Of Button)().First(Function(b) b.Text = "OK").PerformClick()
-                                        ElseIf window.Modal Then
-                                            window.DialogResult = DialogResult.OK
-                                        End If
-                                    Next
-                                End Sub
-        answer.Start()
-        Try
-            Click(form.Button_WatermarkProfileAdd)
-            MainFormHost.Pump(200)
-        Finally
-            answer.Stop()
-            answer.Dispose()
-        End Try
+        MainFormHost.WhileWindowsOpen(Sub(window)
+                                          Dim kinds As eg.MoreOptions_Watermark = TryCast(window, eg.MoreOptions_Watermark)
+                                          If kinds IsNot Nothing Then
+                                              kinds.UseImageRadio.Checked = True
+                                              ' Later, so that this tick ends before the name box opens.
+                                              kinds.BeginInvoke(New Action(AddressOf kinds.OkButton.PerformClick))
+                                          ElseIf window.Modal AndAlso window.Controls.OfType(Of TextBox)().Any() Then
+                                              window.Controls.OfType(Of TextBox)().First().Text = name
+                                              window.Controls.OfType(Of Button)().First(Function(b) b.Text = "OK").PerformClick()
+                                          ElseIf window.Modal Then
+                                              window.DialogResult = DialogResult.OK
+                                          End If
+                                      End Sub, Sub()
+                                                   Click(form.Button_WatermarkProfileAdd)
+                                                   MainFormHost.Pump(200)
+                                               End Sub)
     End Sub
 
     <Fact>
