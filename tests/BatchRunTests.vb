@@ -7,10 +7,6 @@ Imports System.Windows.Forms
 ''' program's file filter, a hidden value, so the image is named after that value's token.
 ''' </summary>
 Public Class BatchRunTests
-    <Runtime.InteropServices.DllImport("libc", SetLastError:=True)>
-    Friend Shared Function symlink(ByVal target As String, ByVal linkPath As String) As Integer
-    End Function
-
     Friend Shared ReadOnly SourceName As String = StringDecoder.ResolveString(512105270)
     Friend Shared ReadOnly PngOutputName As String = SourceName & "." & StringDecoder.ResolveString(512100623)
 
@@ -24,10 +20,6 @@ Public Class BatchRunTests
             End Using
             source.Save(Path.Combine(pictures, SourceName), ImageFormat.Png)
         End Using
-        ' The program joins the output folder and the file name with a backslash, as Windows does.
-        ' MONO_IOMAP maps that for the program's own file calls but not for Image.Save, so the
-        ' folder is also reachable under that name.
-        symlink(Path.GetFileName(pictures), pictures & "\")
         Return pictures
     End Function
 
@@ -76,6 +68,13 @@ Public Class BatchRunTests
         Return form.LogErrorText_ListBox.Items.Cast(Of String)().Where(Function(item) item.StartsWith(StringDecoder.ResolveString(512101353))).ToList()
     End Function
 
+    ''' <summary>Reads the file back as the 60 x 40 source image the run watermarked.</summary>
+    Friend Shared Sub AssertImageFile(ByVal fileName As String)
+        Using saved As Image = Image.FromFile(fileName)
+            Assert.Equal(New Size(60, 40), saved.Size)
+        End Using
+    End Sub
+
     <Fact>
     Public Sub StartButtonSavesEachSourceImageUnderTheOutputTypesFolderAndFormat()
         Dim pictures As String = MakePicturesFolder()
@@ -83,9 +82,9 @@ Public Class BatchRunTests
         Try
             RunFromStartButton(form, Sub() SetRenaming(form, False))
             Dim saved As String = Assert.Single(SavedEntries(form))
-            Assert.StartsWith(StringDecoder.ResolveString(512101353) & pictures, saved)
-            Assert.EndsWith("/" & PngOutputName, saved)
+            Assert.Equal(StringDecoder.ResolveString(512101353) & Path.Combine(pictures, PngOutputName), saved)
             Assert.Equal(1, form.ProgressBar_Main.Maximum)
+            AssertImageFile(Path.Combine(pictures, PngOutputName))
         Finally
             CloseAfterRun(form)
         End Try

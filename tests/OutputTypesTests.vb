@@ -8,10 +8,6 @@ Public Class OutputTypesTests
     <Fact>
     Public Sub RenameTextAndCounterNameTheOutputFile()
         Dim pictures As String = BatchRunTests.MakePicturesFolder()
-        ' The name is split at backslashes, so on this platform the "/" after the rename text stays
-        ' and the file goes into a folder named after the output folder, backslash and that text.
-        Directory.CreateDirectory(Path.Combine(pictures, "wm_"))
-        BatchRunTests.symlink(Path.GetFileName(pictures) & "/wm_", pictures & "\wm_")
         Dim form As eg.WatermarkImage_MainForm = MainFormHost.StartMainForm()
         Try
             BatchRunTests.RunFromStartButton(form, Sub()
@@ -20,8 +16,11 @@ Public Class OutputTypesTests
                                                        form.TextBox_NewFilenameCounter.Text = "007"
                                                    End Sub)
             Assert.True(form.CheckBox_RenameOutput.Checked)
-            Dim saved As String = Assert.Single(BatchRunTests.SavedEntries(form))
-            Assert.EndsWith("wm_/" & BatchRunTests.SourceName & "_007." & StringDecoder.ResolveString(512100623), saved)
+            ' The name is split at backslashes, so on this platform the "/" of the source's path
+            ' after the rename text stays, and the run makes a folder of that text.
+            Dim output As String = Path.Combine(pictures, "wm_", BatchRunTests.SourceName & "_007." & StringDecoder.ResolveString(512100623))
+            Assert.Equal(StringDecoder.ResolveString(512101353) & output, Assert.Single(BatchRunTests.SavedEntries(form)))
+            BatchRunTests.AssertImageFile(output)
         Finally
             BatchRunTests.CloseAfterRun(form)
         End Try

@@ -32,11 +32,8 @@ Public Class UploadTests
     End Function
 
     ''' <summary>
-    ''' The run joins the output folder and the file name with a backslash. GDI+ saves to that path
-    ''' as it is, while the program's other file calls (MONO_IOMAP) read it with a slash, so a link
-    ''' named "folder\" to the folder makes both one file, as on Windows. The file's FTP name is cut
-    ''' from its path at a hidden separator, so it goes up under its whole local path, below the
-    ''' server folder: the test gives the server those folders.
+    ''' The file's FTP name is cut from its path at a hidden separator, so it goes up under its
+    ''' whole local path, below the server folder: the test gives the server those folders.
     ''' </summary>
     <Fact>
     Public Sub RunSendsItsOutputFileToTheFtpFolderOfTheUploadSettings()
@@ -64,7 +61,7 @@ Public Class UploadTests
             MainFormHost.WhileAnswering(DialogResult.No, Sub() form.CheckBox_FTPUpload.Checked = True)
             BatchRunTests.RunFromStartButton(form, Sub() BatchRunTests.SetRenaming(form, False))
             Dim saved As String = Assert.Single(BatchRunTests.SavedEntries(form)).Substring(StringDecoder.ResolveString(512101353).Length)
-            Dim uploaded As String = Path.Combine(root, "up") & saved.Replace("\", "/")
+            Dim uploaded As String = Path.Combine(root, "up") & saved
             Assert.True(File.Exists(uploaded), "not uploaded: " & saved)
             Assert.Equal(File.ReadAllBytes(Path.Combine(pictures, BatchRunTests.PngOutputName)), File.ReadAllBytes(uploaded))
         Finally

@@ -25,15 +25,15 @@ Partial Public Class WatermarkImage_MainForm
 #Region "   File/dir name retrieval/creation functions   "
 
     ''' <summary>
-    ''' Returns the text before the last backslash, with no trailing backslash: "C:\in\a.jpg" gives
-    ''' "C:\in". A non-empty name must contain a backslash, or Substring gets a length of -1 and
-    ''' throws.
+    ''' Returns the text before the last separator of this platform, with no trailing separator:
+    ''' "C:\in\a.jpg" gives "C:\in". A non-empty name must contain one, or Substring gets a length
+    ''' of -1 and throws.
     ''' </summary>
     Private Function GetParentPath(ByVal file_or_folder_name As String) As String
         If file_or_folder_name = String.Empty Then
             Return String.Empty
         Else
-            Return file_or_folder_name.Substring(0, file_or_folder_name.LastIndexOf(Chr(92)))
+            Return file_or_folder_name.Substring(0, file_or_folder_name.LastIndexOf(Path.DirectorySeparatorChar))
         End If
     End Function
 
@@ -182,6 +182,9 @@ Partial Public Class WatermarkImage_MainForm
             final_folder_name = final_folder_name & "." & new_ext
         End If
 
+        ' Image.Save opens the path as it stands, so where the separator is not a backslash the path
+        ' takes this platform's, and GetFullPath folds the doubled one that the join leaves.
+        If Path.DirectorySeparatorChar <> "\"c Then final_folder_name = Path.GetFullPath(final_folder_name.Replace("\"c, Path.DirectorySeparatorChar))
         Return final_folder_name
 
     End Function
