@@ -6,7 +6,7 @@ Imports System.Windows.Forms
 ''' </summary>
 Public Class ScreensTests
     ''' <summary>The value the program's readers take as a checked flag.</summary>
-    Private Shared ReadOnly Checked As String = StringDecoder.ResolveString(513152454)
+    Friend Shared ReadOnly Checked As String = StringDecoder.ResolveString(513152454)
 
     Private Shared Function SetupOf(ByVal form As eg.WatermarkImage_MainForm) As eg.SetupClass
         Return CType(GetType(eg.WatermarkImage_MainForm).GetField("_setup", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(form), eg.SetupClass)
@@ -17,7 +17,7 @@ Public Class ScreensTests
         Return SetupOf(form).GetKeyValue(StringDecoder.ResolveString(id), StringDecoder.ResolveString(512105065), form.ListBox_OutputProfiles.SelectedItem.ToString())
     End Function
 
-    Private Shared Function WatermarkValue(ByVal form As eg.WatermarkImage_MainForm, ByVal id As Integer) As String
+    Friend Shared Function WatermarkValue(ByVal form As eg.WatermarkImage_MainForm, ByVal id As Integer) As String
         Return SetupOf(form).GetKeyValue(StringDecoder.ResolveString(id), StringDecoder.ResolveString(513147143), form.ListBox_WatermarkProfiles.SelectedItem.ToString())
     End Function
 

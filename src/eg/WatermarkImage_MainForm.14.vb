@@ -542,6 +542,33 @@ Partial Public Class WatermarkImage_MainForm
         Me.renderPreviewOfWatermarkImage()
     End Sub
 
+    Private Sub setWatermarkDented_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        _setup.SetKeyValuePair(StringDecoder.ResolveString(513149294), GetImageAsTileCheck.Checked, StringDecoder.ResolveString(513147143), _ftpPath)
+        Me.renderPreviewOfWatermarkImage()
+    End Sub
+
+    Private Sub setWatermarkImageGrayScale_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        _setup.SetKeyValuePair(StringDecoder.ResolveString(512104889), GetXYResizeCheck.Checked, StringDecoder.ResolveString(513147143), _ftpPath)
+        Me.renderPreviewOfWatermarkImage()
+    End Sub
+
+    ''' <summary>
+    ''' Both radios of the pair raise it, so each stores its own key.
+    ''' </summary>
+    Private Sub setWatermarkImageSizeUnit_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        _setup.SetKeyValuePair(StringDecoder.ResolveString(513158671), RadioButton1.Checked, StringDecoder.ResolveString(513147143), _ftpPath)
+        _setup.SetKeyValuePair(StringDecoder.ResolveString(513158769), RadioButton2.Checked, StringDecoder.ResolveString(513147143), _ftpPath)
+        Me.renderPreviewOfWatermarkImage()
+    End Sub
+
+    ''' <summary>
+    ''' One key for the pair: set for a size in points, unset for one in percent.
+    ''' </summary>
+    Private Sub setWatermarkTextSizeUnit_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        _setup.SetKeyValuePair(StringDecoder.ResolveString(512112557), RadioButton3.Checked, StringDecoder.ResolveString(513147143), _ftpPath)
+        Me.renderPreviewOfWatermarkImage()
+    End Sub
+
     ''' <summary>
     ''' The stored font is reapplied before the preview is redrawn, so the preview reflects the new
     ''' setting.

@@ -549,9 +549,9 @@ Partial Public Class WatermarkImage_MainForm
         Return CheckBox_Italic
     End Function
 
-    ''' <summary>Text bhm sorts after SourceIncludeSubDir, before Underlined (em).</summary>
+    ''' <summary>Text bhm, resource 513161068: the key of the vertical tile box (GetImageOptionCheck).</summary>
     Friend Function GetDeleteOnHostLabel() As System.Windows.Forms.CheckBox
-        Return CheckBox_TiledHorizontally
+        Return CheckBox_TiledVertically
     End Function
 
     ''' <summary>Text hi sorts among GroupBox texts.</summary>
