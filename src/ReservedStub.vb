@@ -10,12 +10,13 @@ Imports Microsoft.VisualBasic
 Public NotInheritable Class ReservedStub
 
     ''' <summary>
-    ''' Sends the message from the user's address to the support address, through the SMTP server
-    ''' the settings name (SmtpHost, SmtpPort). A failure throws to the caller.
+    ''' Sends the message from the user's address, or from the support address when the user gave
+    ''' none, to the support address, through the SMTP server the settings name (SmtpHost,
+    ''' SmtpPort). A failure throws to the caller.
     ''' </summary>
     Public Shared Sub SendEmail(ByVal fromEmail As String, ByVal fromName As String, ByVal subject As String, ByVal body As String, ByVal isHtml As Boolean)
         Using mail As New System.Net.Mail.MailMessage
-            mail.From = New System.Net.Mail.MailAddress(fromEmail, fromName)
+            mail.From = New System.Net.Mail.MailAddress(If(fromEmail = String.Empty, My.Settings.SupportEmail, fromEmail), fromName)
             mail.To.Add(My.Settings.SupportEmail)
             mail.Subject = subject
             mail.Body = body

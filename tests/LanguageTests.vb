@@ -2,23 +2,19 @@ Imports System.Windows.Forms
 
 Public Class LanguageTests
     ''' <summary>
-    ''' The language items in menu order, as the form has them attached.
-    ''' </summary>
-    Private Shared Function AttachedLanguageItems(ByVal form As eg.WatermarkImage_MainForm) As List(Of ToolStripMenuItem)
-        Return form.GetMenuItem04().DropDownItems.OfType(Of ToolStripMenuItem)().Where(Function(item) item IsNot form.GetArabicMenuItem()).ToList()
-    End Function
-
-    ''' <summary>
-    ''' Every language item stores its choice and runs LoadLanguage, which checks one item and
-    ''' relabels the window. The registry key path is hidden, so the stored choice cannot be read
-    ''' back and the default item is the one checked.
+    ''' Every language item shows its language, stores its choice and runs LoadLanguage, which
+    ''' checks one item and relabels the window. The registry key path is hidden, so the stored
+    ''' choice cannot be read back and the default item is the one checked.
     ''' </summary>
     <Fact>
     Public Sub EachLanguageItemRelabelsTheWindowAndChecksOneItem()
         Dim form As eg.WatermarkImage_MainForm = MainFormHost.StartMainForm()
         Try
-            Dim items As List(Of ToolStripMenuItem) = AttachedLanguageItems(form)
-            Assert.Equal(32, items.Count)
+            Dim items As List(Of ToolStripMenuItem) = form.GetMenuItem04().DropDownItems.OfType(Of ToolStripMenuItem)().ToList()
+            Assert.Equal(33, items.Count)
+            Assert.Equal("Language", form.GetMenuItem04().Text)
+            Assert.Equal("Arabic", form.GetArabicMenuItem().Text)
+            Assert.Equal(33, items.Select(Function(item) item.Text).Distinct().Count())
             Dim label As String = form.GetButton5().Text
             For Each item As ToolStripMenuItem In items
                 form.GetButton5().Text = "stale"
@@ -35,8 +31,7 @@ Public Class LanguageTests
     End Sub
 
     ''' <summary>
-    ''' LoadLanguage clears every item's check before it checks the one for the stored value, the
-    ''' Arabic item too, though no item handler stores its value.
+    ''' LoadLanguage clears every item's check before it checks the one for the stored value.
     ''' </summary>
     <Fact>
     Public Sub LoadLanguageLeavesOnlyTheStoredChoiceChecked()

@@ -132,8 +132,12 @@ Public Class MailTests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' The e-mail field is optional: left empty, the mail goes from the support address with the
+    ''' name typed.
+    ''' </summary>
     <Fact>
-    Public Sub FeedbackListsEachAddedFileWithItsText()
+    Public Sub FeedbackWithNoAddressListsEachAddedFileWithItsText()
         Dim receiver As New SmtpReceiver
         Dim listed As String = Path.Combine(Path.GetTempPath(), "feedback-setup.xml")
         File.WriteAllText(listed, "setup text")
@@ -142,10 +146,14 @@ Public Class MailTests
             dialog.addFileToMessage(listed)
             dialog.addFileToMessage(Path.Combine(Path.GetTempPath(), "missing-file.xml"))
             dialog.Show()
-            dialog.TextBoxHelpEmail.Text = "cy@mail.example"
+            dialog.TextBoxHelpName.Text = "Cy Example"
             dialog.TextBoxHelpProblem.Text = "Crash on save"
-            dialog.ButtonHelpSendEmail.PerformClick()
-            Dim body As String = BodyOf(receiver.Message())
+            MainFormHost.WhileAnswering(DialogResult.OK, Sub() dialog.ButtonHelpSendEmail.PerformClick())
+            Dim message As String = receiver.Message()
+            Dim from As String = message.Split(ChrW(10)).Single(Function(line) line.StartsWith("From:"))
+            Assert.Contains("Cy Example", from)
+            Assert.Contains(My.Settings.SupportEmail, from)
+            Dim body As String = BodyOf(message)
             Assert.Contains("Crash on save", body)
             Assert.Contains(listed, body)
             Assert.Contains("setup text", body)

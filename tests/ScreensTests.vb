@@ -80,6 +80,8 @@ Public Class ScreensTests
     Public Sub UploadCheckBoxesWriteTheFlagsTheRunReadsAndOfferTheUpgrade()
         Dim form As eg.WatermarkImage_MainForm = MainFormHost.StartMainForm()
         Try
+            form.TabControl_Main.SelectedTab = form.TabPage_Destination
+            MainFormHost.Pump(100)
             Dim titles As New List(Of String)
             Dim watcher As New Timer With {.Interval = 20}
             AddHandler watcher.Tick, Sub() titles.AddRange(Application.OpenForms.Cast(Of Form)().Where(Function(f) f.Modal).Select(Function(f) f.Text))
@@ -94,6 +96,14 @@ Public Class ScreensTests
             Assert.Contains(LocalizedResources.UpgradePromptTitle, titles)
             Assert.Equal(Checked, OutputValue(form, 513149133))
             Assert.Equal(Checked, OutputValue(form, 513160937))
+            ' The buy item offers the price of the edition the setup needs: pro for uploads,
+            ' extended for secure FTP, basic for none.
+            Assert.Equal(LocalizedResources.BuyLinkLicence288USDText, form.UpgradeToThePROVersionToolStripMenuItem.Text)
+            OpenUploadSetup(form, Sub(dialog)
+                                      dialog.CheckBox_FTPSecure.Checked = True
+                                      dialog.OK_Button.PerformClick()
+                                  End Sub)
+            Assert.Equal(LocalizedResources.BuyLinkLicence576USDText, form.UpgradeToThePROVersionToolStripMenuItem.Text)
             MainFormHost.WhileAnswering(DialogResult.No, Sub()
                                                              form.CheckBox_FTPUpload.Checked = False
                                                              Assert.NotEqual(Checked, OutputValue(form, 513149133))
@@ -101,6 +111,7 @@ Public Class ScreensTests
                                                              form.CheckBox_WordPressUpload.Checked = False
                                                              Assert.NotEqual(Checked, OutputValue(form, 513160937))
                                                          End Sub)
+            Assert.Equal(LocalizedResources.BuyLinkLicence145USDText, form.UpgradeToThePROVersionToolStripMenuItem.Text)
         Finally
             MainFormHost.CloseMainForm(form)
         End Try

@@ -29,4 +29,26 @@ Public Class SimpleModeTests
             MainFormHost.CloseMainForm(form)
         End Try
     End Sub
+
+    ''' <summary>
+    ''' A text size above 100 kept in the setup does not stop the start: the simple tab's slider
+    ''' takes the watermark's transparency, and the start steps after it run.
+    ''' </summary>
+    <Fact>
+    Public Sub StartWithATextSizeAbove100SetsTheSliderToTheTransparency()
+        Dim form As eg.WatermarkImage_MainForm = MainFormHost.StartMainForm()
+        form.NumericUpDown_TextSize.Value = 150
+        form.NumericUpDown_WatermarkTransperancyPercent.Value = 40
+        MainFormHost.CloseMainForm(form)
+
+        Dim again As eg.WatermarkImage_MainForm = MainFormHost.StartMainForm()
+        Try
+            Assert.Equal("150", ScreensTests.WatermarkValue(again, 512100001))
+            Assert.Equal(40, again.TrackBar_SimpleTransperancy.Value)
+            Assert.Equal(New Size(800, 600), again.MinimumSize)
+            Assert.DoesNotContain(again.TabPage_Simple, again.TabControl_Main.TabPages.Cast(Of TabPage)())
+        Finally
+            MainFormHost.CloseMainForm(again)
+        End Try
+    End Sub
 End Class

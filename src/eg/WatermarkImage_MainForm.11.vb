@@ -632,6 +632,15 @@ Partial Public Class WatermarkImage_MainForm
 
     End Sub
 
+    Private Sub OnLanguage02Selected(ByVal sender As Object, ByVal e As System.EventArgs)
+
+        ' This value matches the Case that checks the Arabic item.
+        setHKEYValueString(StringDecoder.ResolveString(512105231), StringDecoder.ResolveString(512111503))
+
+        LoadLanguage()
+
+    End Sub
+
 
     ' //////////////////////////////////////////////////////////////////////////////////////////////////////////////
     ' //////////////////////////////////////////////////////////////////////////////////////////////////////////////

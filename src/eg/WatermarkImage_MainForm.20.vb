@@ -21,40 +21,40 @@ Partial Public Class WatermarkImage_MainForm
         Me.SwitchInterfaceModeToolStripMenuItem = New ToolStripMenuItem With {.Name = "SwitchInterfaceModeToolStripMenuItem"}
         Me.ToolStripSeparator2 = New ToolStripSeparator With {.Name = "ToolStripSeparator2"}
         Me.ExitToolStripMenuItem = New ToolStripMenuItem With {.Name = "ExitToolStripMenuItem"}
-        Me.SelectLanguageToolStripMenuItem1 = New ToolStripMenuItem With {.Name = "SelectLanguageToolStripMenuItem1"}
-        Me.EnglishToolStripMenuItem = New ToolStripMenuItem With {.Name = "EnglishToolStripMenuItem"}
-        Me.ArabicToolStripMenuItem = New ToolStripMenuItem With {.Name = "ArabicToolStripMenuItem"}
-        Me.ArmenianToolStripMenuItem = New ToolStripMenuItem With {.Name = "ArmenianToolStripMenuItem"}
-        Me.ChineseToolStripMenuItem = New ToolStripMenuItem With {.Name = "ChineseToolStripMenuItem"}
-        Me.ChineseTraditionelToolStripMenuItem = New ToolStripMenuItem With {.Name = "ChineseTraditionelToolStripMenuItem"}
-        Me.CzechToolStripMenuItem = New ToolStripMenuItem With {.Name = "CzechToolStripMenuItem"}
-        Me.DanskToolStripMenuItem = New ToolStripMenuItem With {.Name = "DanskToolStripMenuItem"}
-        Me.DeutchToolStripMenuItem = New ToolStripMenuItem With {.Name = "DeutchToolStripMenuItem"}
-        Me.EspanolToolStripMenuItem = New ToolStripMenuItem With {.Name = "EspanolToolStripMenuItem"}
-        Me.FarsiToolStripMenuItem = New ToolStripMenuItem With {.Name = "FarsiToolStripMenuItem"}
-        Me.FinnishToolStripMenuItem = New ToolStripMenuItem With {.Name = "FinnishToolStripMenuItem"}
-        Me.FrançaisToolStripMenuItem = New ToolStripMenuItem With {.Name = "FrançaisToolStripMenuItem"}
-        Me.GreekToolStripMenuItem = New ToolStripMenuItem With {.Name = "GreekToolStripMenuItem"}
-        Me.HebrewToolStripMenuItem = New ToolStripMenuItem With {.Name = "HebrewToolStripMenuItem"}
-        Me.HungarianToolStripMenuItem = New ToolStripMenuItem With {.Name = "HungarianToolStripMenuItem"}
-        Me.IndonesiaToolStripMenuItem = New ToolStripMenuItem With {.Name = "IndonesiaToolStripMenuItem"}
-        Me.ItalianoToolStripMenuItem = New ToolStripMenuItem With {.Name = "ItalianoToolStripMenuItem"}
-        Me.JapaneseToolStripMenuItem = New ToolStripMenuItem With {.Name = "JapaneseToolStripMenuItem"}
-        Me.KoreanToolStripMenuItem = New ToolStripMenuItem With {.Name = "KoreanToolStripMenuItem"}
-        Me.LithuanianToolStripMenuItem = New ToolStripMenuItem With {.Name = "LithuanianToolStripMenuItem"}
-        Me.NederlandsToolStripMenuItem = New ToolStripMenuItem With {.Name = "NederlandsToolStripMenuItem"}
-        Me.NorskToolStripMenuItem = New ToolStripMenuItem With {.Name = "NorskToolStripMenuItem"}
-        Me.PolishToolStripMenuItem = New ToolStripMenuItem With {.Name = "PolishToolStripMenuItem"}
-        Me.PortuguesToolStripMenuItem = New ToolStripMenuItem With {.Name = "PortuguesToolStripMenuItem"}
-        Me.PortuguesBrazilianToolStripMenuItem = New ToolStripMenuItem With {.Name = "PortuguesBrazilianToolStripMenuItem"}
-        Me.RomaniaToolStripMenuItem = New ToolStripMenuItem With {.Name = "RomaniaToolStripMenuItem"}
-        Me.RussianToolStripMenuItem = New ToolStripMenuItem With {.Name = "RussianToolStripMenuItem"}
-        Me.SerbianToolStripMenuItem = New ToolStripMenuItem With {.Name = "SerbianToolStripMenuItem"}
-        Me.SlovakToolStripMenuItem = New ToolStripMenuItem With {.Name = "SlovakToolStripMenuItem"}
-        Me.SwedishToolStripMenuItem = New ToolStripMenuItem With {.Name = "SwedishToolStripMenuItem"}
-        Me.TurkishToolStripMenuItem = New ToolStripMenuItem With {.Name = "TurkishToolStripMenuItem"}
-        Me.UkranianToolStripMenuItem = New ToolStripMenuItem With {.Name = "UkranianToolStripMenuItem"}
-        Me.VietnameseToolStripMenuItem = New ToolStripMenuItem With {.Name = "VietnameseToolStripMenuItem"}
+        Me.SelectLanguageToolStripMenuItem1 = New ToolStripMenuItem With {.Name = "SelectLanguageToolStripMenuItem1", .Text = "Language"}
+        Me.EnglishToolStripMenuItem = New ToolStripMenuItem With {.Name = "EnglishToolStripMenuItem", .Text = "English"}
+        Me.ArabicToolStripMenuItem = New ToolStripMenuItem With {.Name = "ArabicToolStripMenuItem", .Text = "Arabic"}
+        Me.ArmenianToolStripMenuItem = New ToolStripMenuItem With {.Name = "ArmenianToolStripMenuItem", .Text = "Armenian"}
+        Me.ChineseToolStripMenuItem = New ToolStripMenuItem With {.Name = "ChineseToolStripMenuItem", .Text = "Chinese"}
+        Me.ChineseTraditionelToolStripMenuItem = New ToolStripMenuItem With {.Name = "ChineseTraditionelToolStripMenuItem", .Text = "Chinese Traditional"}
+        Me.CzechToolStripMenuItem = New ToolStripMenuItem With {.Name = "CzechToolStripMenuItem", .Text = "Czech"}
+        Me.DanskToolStripMenuItem = New ToolStripMenuItem With {.Name = "DanskToolStripMenuItem", .Text = "Dansk"}
+        Me.DeutchToolStripMenuItem = New ToolStripMenuItem With {.Name = "DeutchToolStripMenuItem", .Text = "Deutsch"}
+        Me.EspanolToolStripMenuItem = New ToolStripMenuItem With {.Name = "EspanolToolStripMenuItem", .Text = "Español"}
+        Me.FarsiToolStripMenuItem = New ToolStripMenuItem With {.Name = "FarsiToolStripMenuItem", .Text = "Farsi"}
+        Me.FinnishToolStripMenuItem = New ToolStripMenuItem With {.Name = "FinnishToolStripMenuItem", .Text = "Finnish"}
+        Me.FrançaisToolStripMenuItem = New ToolStripMenuItem With {.Name = "FrançaisToolStripMenuItem", .Text = "Français"}
+        Me.GreekToolStripMenuItem = New ToolStripMenuItem With {.Name = "GreekToolStripMenuItem", .Text = "Greek"}
+        Me.HebrewToolStripMenuItem = New ToolStripMenuItem With {.Name = "HebrewToolStripMenuItem", .Text = "Hebrew"}
+        Me.HungarianToolStripMenuItem = New ToolStripMenuItem With {.Name = "HungarianToolStripMenuItem", .Text = "Hungarian"}
+        Me.IndonesiaToolStripMenuItem = New ToolStripMenuItem With {.Name = "IndonesiaToolStripMenuItem", .Text = "Indonesia"}
+        Me.ItalianoToolStripMenuItem = New ToolStripMenuItem With {.Name = "ItalianoToolStripMenuItem", .Text = "Italiano"}
+        Me.JapaneseToolStripMenuItem = New ToolStripMenuItem With {.Name = "JapaneseToolStripMenuItem", .Text = "Japanese"}
+        Me.KoreanToolStripMenuItem = New ToolStripMenuItem With {.Name = "KoreanToolStripMenuItem", .Text = "Korean"}
+        Me.LithuanianToolStripMenuItem = New ToolStripMenuItem With {.Name = "LithuanianToolStripMenuItem", .Text = "Lithuanian"}
+        Me.NederlandsToolStripMenuItem = New ToolStripMenuItem With {.Name = "NederlandsToolStripMenuItem", .Text = "Nederlands"}
+        Me.NorskToolStripMenuItem = New ToolStripMenuItem With {.Name = "NorskToolStripMenuItem", .Text = "Norsk"}
+        Me.PolishToolStripMenuItem = New ToolStripMenuItem With {.Name = "PolishToolStripMenuItem", .Text = "Polish"}
+        Me.PortuguesToolStripMenuItem = New ToolStripMenuItem With {.Name = "PortuguesToolStripMenuItem", .Text = "Português"}
+        Me.PortuguesBrazilianToolStripMenuItem = New ToolStripMenuItem With {.Name = "PortuguesBrazilianToolStripMenuItem", .Text = "Português Brazilian"}
+        Me.RomaniaToolStripMenuItem = New ToolStripMenuItem With {.Name = "RomaniaToolStripMenuItem", .Text = "Romania"}
+        Me.RussianToolStripMenuItem = New ToolStripMenuItem With {.Name = "RussianToolStripMenuItem", .Text = "Russian"}
+        Me.SerbianToolStripMenuItem = New ToolStripMenuItem With {.Name = "SerbianToolStripMenuItem", .Text = "Serbian"}
+        Me.SlovakToolStripMenuItem = New ToolStripMenuItem With {.Name = "SlovakToolStripMenuItem", .Text = "Slovak"}
+        Me.SwedishToolStripMenuItem = New ToolStripMenuItem With {.Name = "SwedishToolStripMenuItem", .Text = "Swedish"}
+        Me.TurkishToolStripMenuItem = New ToolStripMenuItem With {.Name = "TurkishToolStripMenuItem", .Text = "Turkish"}
+        Me.UkranianToolStripMenuItem = New ToolStripMenuItem With {.Name = "UkranianToolStripMenuItem", .Text = "Ukrainian"}
+        Me.VietnameseToolStripMenuItem = New ToolStripMenuItem With {.Name = "VietnameseToolStripMenuItem", .Text = "Vietnamese"}
         Me.HelpToolStripMenuItem = New ToolStripMenuItem With {.Name = "HelpToolStripMenuItem"}
         Me.HelpToolStripMenuItemHelp = New ToolStripMenuItem With {.Name = "HelpToolStripMenuItemHelp"}
         Me.WatchInstructionalvideoToolStripMenuItem = New ToolStripMenuItem With {.Name = "WatchInstructionalvideoToolStripMenuItem"}

@@ -230,12 +230,12 @@ Partial Public Class WatermarkImage_MainForm
     End Sub
 
     ''' <summary>
-    ''' The simple tab's transparency follows the selected watermark's opacity, a percentage spread
-    ''' over the track bar's range.
+    ''' The simple tab's transparency follows the transparency the run applies to the selected
+    ''' watermark, a percentage spread over the track bar's range.
     ''' </summary>
     Private Sub fillProfileControls()
-        Dim opacity As Integer = _setup.GetKeyValueInt(StringDecoder.ResolveString(512100001), StringDecoder.ResolveString(513147143), _ftpPath, 100)
-        TrackBar_SimpleTransperancy.Value = TrackBar_SimpleTransperancy.Minimum + (TrackBar_SimpleTransperancy.Maximum - TrackBar_SimpleTransperancy.Minimum) * opacity \ 100
+        Dim transparency As Integer = _setup.GetKeyValueInt(StringDecoder.ResolveString(512099910), StringDecoder.ResolveString(513147143), _ftpPath, 0)
+        TrackBar_SimpleTransperancy.Value = TrackBar_SimpleTransperancy.Minimum + (TrackBar_SimpleTransperancy.Maximum - TrackBar_SimpleTransperancy.Minimum) * transparency \ 100
     End Sub
 
     ''' <summary>

@@ -74,6 +74,7 @@ Partial Public Class WatermarkImage_MainForm
         AddHandler GetMenuItem06().Click, AddressOf OnDefaultLanguageSelected
         AddHandler GetMenuItem33().Click, AddressOf OnFormLoad
         AddHandler GetMenuItem26().Click, AddressOf OnLanguage01Selected
+        AddHandler GetArabicMenuItem().Click, AddressOf OnLanguage02Selected
         AddHandler GetMenuItem38().Click, AddressOf OnLanguage03Selected
         AddHandler GetToolStripMenuItem110().Click, AddressOf OnLanguage04Selected
         AddHandler GetMenuItem07().Click, AddressOf OnLanguage05Selected
@@ -187,6 +188,7 @@ Partial Public Class WatermarkImage_MainForm
         AddHandler CheckBox_WordPressUpload.CheckedChanged, AddressOf OnWordPressUploadCheckedChanged
         AddHandler Button_MoreTransparencyOptions.Click, AddressOf OnMoreTransparencyOptionsClick
         AddHandler EmailSupportToolStripMenuItem.Click, AddressOf OnEmailSupportClick
+        AddHandler CheckForUpdatesToolStripMenuItem.Click, AddressOf OnCheckForUpdatesClick
         AddHandler WatermarkImagesToolStripMenuItem.Click, AddressOf RunWizard
     End Sub
 

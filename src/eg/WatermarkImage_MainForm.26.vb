@@ -73,5 +73,12 @@ Partial Public Class WatermarkImage_MainForm
         feedbackDialog.Dispose()
     End Sub
 
+    ''' <summary>
+    ''' Help menu: the update check that is not threaded, with its progress.
+    ''' </summary>
+    Private Sub OnCheckForUpdatesClick(ByVal sender As Object, ByVal e As System.EventArgs)
+        doUpdateCheckThreaded(False)
+    End Sub
+
 End Class
 End Namespace
