@@ -219,6 +219,9 @@ Public Class Wizard
         ' The worker loops forever and is a foreground thread, so it has to be stopped here or the
         ' process would not exit after the dialog closes.
         If Not render_thread Is Nothing Then
+            ' A render pass ends first: under Mono an abort that lands in Font.Dispose leaves the
+            ' freed font to its finalizer, which frees it again and ends the process.
+            Shared_fSemaphore.WaitOne()
             render_thread.Abort()
             render_thread = Nothing
         End If
