@@ -662,6 +662,12 @@ Partial Public Class WatermarkImage_MainForm
             Try
                 If _previewThread IsNot Nothing AndAlso _previewThread.IsAlive Then
                     If _previewSemaphore IsNot Nothing Then
+                        ' The pass under way ends first, with messages pumped for its Invoke
+                        ' calls: under Mono an abort that lands in Font.Dispose leaves the freed
+                        ' font to its finalizer, which frees it again and ends the process.
+                        Do While Not _previewThread.Join(10)
+                            Application.DoEvents()
+                        Loop
                         _previewThread.Abort()
                     End If
                 End If
