@@ -553,7 +553,8 @@ Partial Public Class WatermarkImage_MainForm
     End Sub
 
     ''' <summary>
-    ''' Both radios of the pair raise it, so each stores its own key.
+    ''' The pair shares one group, so RadioButton1 changes whichever radio is picked; each radio
+    ''' keeps its own key.
     ''' </summary>
     Private Sub setWatermarkImageSizeUnit_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
         _setup.SetKeyValuePair(StringDecoder.ResolveString(513158671), RadioButton1.Checked, StringDecoder.ResolveString(513147143), _ftpPath)

@@ -157,7 +157,6 @@ Partial Public Class WatermarkImage_MainForm
         AddHandler GetImageAsTileCheck().CheckedChanged, AddressOf setWatermarkDented_CheckedChanged
         AddHandler GetXYResizeCheck().CheckedChanged, AddressOf setWatermarkImageGrayScale_CheckedChanged
         AddHandler RadioButton1.CheckedChanged, AddressOf setWatermarkImageSizeUnit_CheckedChanged
-        AddHandler RadioButton2.CheckedChanged, AddressOf setWatermarkImageSizeUnit_CheckedChanged
         AddHandler RadioButton3.CheckedChanged, AddressOf setWatermarkTextSizeUnit_CheckedChanged
         AddHandler GetRadioButton4().CheckedChanged, AddressOf SaveAllOptions
         AddHandler GetNumericUpDown3().ValueChanged, AddressOf OnFirstNumericChanged
