@@ -56,11 +56,11 @@ Public Class BatchRunTests
     End Sub
 
     ''' <summary>
-    ''' The label beside the rename box turns renaming on or off; the setup keeps it between starts.
+    ''' A click on the rename box turns renaming on or off; the setup keeps it between starts.
     ''' </summary>
     Friend Shared Sub SetRenaming(ByVal form As eg.WatermarkImage_MainForm, ByVal renaming As Boolean)
         If form.CheckBox_RenameOutput.Checked <> renaming Then
-            GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(form.Label_RenameFileName, {EventArgs.Empty})
+            GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(form.CheckBox_RenameOutput, {EventArgs.Empty})
         End If
     End Sub
 

@@ -16,9 +16,8 @@ Public Class OutputTypesTests
                                                        form.TextBox_NewFilenameCounter.Text = "007"
                                                    End Sub)
             Assert.True(form.CheckBox_RenameOutput.Checked)
-            ' The name is split at backslashes, so on this platform the "/" of the source's path
-            ' after the rename text stays, and the run makes a folder of that text.
-            Dim output As String = Path.Combine(pictures, "wm_", BatchRunTests.SourceName & "_007." & StringDecoder.ResolveString(512100623))
+            Assert.True(form.TextBox_NewFilename.Enabled)
+            Dim output As String = Path.Combine(pictures, "wm_" & BatchRunTests.SourceName & "_007." & StringDecoder.ResolveString(512100623))
             Assert.Equal(StringDecoder.ResolveString(512101353) & output, Assert.Single(BatchRunTests.SavedEntries(form)))
             BatchRunTests.AssertImageFile(output)
         Finally

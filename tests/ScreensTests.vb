@@ -8,7 +8,7 @@ Public Class ScreensTests
     ''' <summary>The value the program's readers take as a checked flag.</summary>
     Friend Shared ReadOnly Checked As String = StringDecoder.ResolveString(513152454)
 
-    Private Shared Function SetupOf(ByVal form As eg.WatermarkImage_MainForm) As eg.SetupClass
+    Friend Shared Function SetupOf(ByVal form As eg.WatermarkImage_MainForm) As eg.SetupClass
         Return CType(GetType(eg.WatermarkImage_MainForm).GetField("_setup", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(form), eg.SetupClass)
     End Function
 

@@ -31,13 +31,14 @@ Public Class SimpleModeTests
     End Sub
 
     ''' <summary>
-    ''' A text size above 100 kept in the setup does not stop the start: the simple tab's slider
-    ''' takes the watermark's transparency, and the start steps after it run.
+    ''' A text size above 100 kept in the setup, as a setup file from elsewhere may hold it, does
+    ''' not stop the start: the simple tab's slider takes the watermark's transparency, and the
+    ''' start steps after it run.
     ''' </summary>
     <Fact>
     Public Sub StartWithATextSizeAbove100SetsTheSliderToTheTransparency()
         Dim form As eg.WatermarkImage_MainForm = MainFormHost.StartMainForm()
-        form.NumericUpDown_TextSize.Value = 150
+        ScreensTests.SetupOf(form).SetKeyValuePair(StringDecoder.ResolveString(512100001), "150", StringDecoder.ResolveString(513147143), form.ListBox_WatermarkProfiles.SelectedItem.ToString())
         form.NumericUpDown_WatermarkTransperancyPercent.Value = 40
         MainFormHost.CloseMainForm(form)
 

@@ -23,8 +23,9 @@ Public Class WatermarkPanelTests
     End Sub
 
     ''' <summary>
-    ''' Dented, grayscale image, size in pixels, text size in points and invert 3D, set on one
-    ''' watermark, come back after another one was shown, stored under the keys the run reads.
+    ''' Dented, grayscale image, size in pixels, text size in points, a typed text size and invert
+    ''' 3D, set on one watermark, come back after another one was shown, stored under the keys the
+    ''' run reads.
     ''' </summary>
     <Fact>
     Public Sub OptionsSetOnAWatermarkStickAndReachTheSetup()
@@ -42,6 +43,9 @@ Public Class WatermarkPanelTests
             Next
             form.RadioButton_ImageWatermarkInPixel.Checked = True
             form.RadioButton_SizeInPt.Checked = True
+            ' A size typed below the box's range is taken as its minimum, shown and stored alike.
+            form.NumericUpDown_TextSize.Text = "5"
+            GetType(NumericUpDown).GetMethod("ValidateEditText", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(form.NumericUpDown_TextSize, Nothing)
 
             list.SelectedIndex = first
             Assert.DoesNotContain(boxes, Function(box) box.Checked)
@@ -52,6 +56,7 @@ Public Class WatermarkPanelTests
             Assert.All(boxes, Sub(box) Assert.True(box.Checked, box.Name))
             Assert.True(form.RadioButton_ImageWatermarkInPixel.Checked)
             Assert.True(form.RadioButton_SizeInPt.Checked)
+            Assert.Equal(form.NumericUpDown_TextSize.Value.ToString(), ScreensTests.WatermarkValue(form, 512100001))
             For Each id As Integer In {513149294, 512104889, 513158671, 512112557, 513149174}
                 Assert.Equal(ScreensTests.Checked, ScreensTests.WatermarkValue(form, id))
             Next

@@ -123,7 +123,7 @@ Partial Public Class WatermarkImage_MainForm
         Me.Button_ChangeTextColor = New Button With {.Name = "Button_ChangeTextColor", .Location = New Point(582, 20), .Size = New Size(80, 25)}
         Me.Label_Font = New Label With {.Name = "Label_Font", .Location = New Point(8, 51), .Size = New Size(90, 20)}
         Me.ComboBox_Font = New ComboBox With {.Name = "ComboBox_Font", .Location = New Point(104, 51), .Size = New Size(200, 22), .DropDownStyle = ComboBoxStyle.DropDownList}
-        Me.NumericUpDown_TextSize = New NumericUpDown With {.Name = "NumericUpDown_TextSize", .Location = New Point(310, 51), .Size = New Size(60, 22), .Maximum = 10000, .Minimum = 1}
+        Me.NumericUpDown_TextSize = New NumericUpDown With {.Name = "NumericUpDown_TextSize", .Location = New Point(310, 51), .Size = New Size(60, 22), .Maximum = 100, .Minimum = 10}
         Me.RadioButton_SizeInPt = New RadioButton With {.Name = "RadioButton_SizeInPt", .Location = New Point(376, 51), .Size = New Size(60, 22)}
         Me.RadioButton_SizeInPct = New RadioButton With {.Name = "RadioButton_SizeInPct", .Location = New Point(442, 51), .Size = New Size(60, 22)}
         Me.Label_WidthInPct2 = New Label With {.Name = "Label_WidthInPct2", .Location = New Point(508, 51), .Size = New Size(60, 20)}
@@ -158,7 +158,7 @@ Partial Public Class WatermarkImage_MainForm
         Me.Button_WatermarkImageSelect = New Button With {.Name = "Button_WatermarkImageSelect", .Location = New Point(540, 20), .Size = New Size(100, 25)}
         Me.PictureBox_WatermarkImage = New PictureBox With {.Name = "PictureBox_WatermarkImage", .Location = New Point(8, 51), .Size = New Size(160, 120), .SizeMode = PictureBoxSizeMode.Zoom, .BorderStyle = BorderStyle.FixedSingle}
         Me.Label_WidthIn = New Label With {.Name = "Label_WidthIn", .Location = New Point(180, 51), .Size = New Size(100, 20)}
-        Me.NumericUpDown_ImageSize = New NumericUpDown With {.Name = "NumericUpDown_ImageSize", .Location = New Point(286, 51), .Size = New Size(70, 22), .Maximum = 10000, .Minimum = 1}
+        Me.NumericUpDown_ImageSize = New NumericUpDown With {.Name = "NumericUpDown_ImageSize", .Location = New Point(286, 51), .Size = New Size(70, 22), .Maximum = 100, .Minimum = 10}
         Me.RadioButton_ImageWatermarkInPct = New RadioButton With {.Name = "RadioButton_ImageWatermarkInPct", .Location = New Point(362, 51), .Size = New Size(80, 22)}
         Me.RadioButton_ImageWatermarkInPixel = New RadioButton With {.Name = "RadioButton_ImageWatermarkInPixel", .Location = New Point(448, 51), .Size = New Size(80, 22)}
         Me.CheckBox_3D = New CheckBox With {.Name = "CheckBox_3D", .Location = New Point(180, 79), .Size = New Size(100, 22)}
@@ -238,7 +238,7 @@ Partial Public Class WatermarkImage_MainForm
         Me.Label_DestinationOverwriteRename = New Label With {.Name = "Label_DestinationOverwriteRename", .Location = New Point(214, 51), .Size = New Size(150, 20)}
         Me.RadioButton_Overwrite = New RadioButton With {.Name = "RadioButton_Overwrite", .Location = New Point(370, 51), .Size = New Size(130, 22)}
         Me.RadioButton_Skip = New RadioButton With {.Name = "RadioButton_Skip", .Location = New Point(506, 51), .Size = New Size(130, 22)}
-        Me.CheckBox_RenameOutput = New CheckBox With {.Name = "CheckBox_RenameOutput", .Location = New Point(8, 79), .Size = New Size(150, 22)}
+        Me.CheckBox_RenameOutput = New CheckBox With {.Name = "CheckBox_RenameOutput", .Location = New Point(8, 79), .Size = New Size(150, 22), .AutoCheck = False}
         Me.Label_RenameFileName = New Label With {.Name = "Label_RenameFileName", .Location = New Point(164, 79), .Size = New Size(90, 20)}
         Me.TextBox_NewFilename = New TextBox With {.Name = "TextBox_NewFilename", .Location = New Point(260, 79), .Size = New Size(120, 22)}
         Me.Label_AddCounterValue = New Label With {.Name = "Label_AddCounterValue", .Location = New Point(386, 79), .Size = New Size(70, 20)}

@@ -52,7 +52,7 @@ Partial Public Class WatermarkImage_MainForm
         AddHandler GetCheckedListBox24().SelectedIndexChanged, AddressOf setWatermarkTextPosition_SelectedIndexChanged
         AddHandler GetCheckedListBox24().ItemCheck, AddressOf OnListItemCheck
         AddHandler GetButton60().Click, AddressOf BrowseDestinationFolderClick
-        AddHandler GetLabel120().Click, AddressOf ToggleCustomFolder
+        AddHandler GetCheckBox126().Click, AddressOf ToggleCustomFolder
         AddHandler GetPositionCombo().SelectedIndexChanged, AddressOf FontComboChanged
         AddHandler GetBrowseImageButton().Click, AddressOf OnTextColourClick
         AddHandler GetButton13().Click, AddressOf OnBorderColourClick

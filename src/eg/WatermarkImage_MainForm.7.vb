@@ -49,6 +49,10 @@ Partial Public Class WatermarkImage_MainForm
 
         Dim final_folder_name As String = String.Empty
 
+        ' The splits below cut at backslashes, so where the separator is not one the source name
+        ' takes them on entry; the return gives this platform's back.
+        If Path.DirectorySeparatorChar <> "\"c Then source_file_name = source_file_name.Replace(Path.DirectorySeparatorChar, "\"c)
+
         ' Returns before the trailing-backslash check below, which would throw on an empty folder
         ' because Length - 1 is -1.
         If ext_dir = String.Empty Then
