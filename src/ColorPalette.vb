@@ -4,8 +4,8 @@ Public NotInheritable Class ColorPalette
 
     Public Sub New(ByRef colorList As ArrayList)
         colorTable = New Hashtable()
-        ' VB sizes arrays by upper bound, so three colours give four slots.
-        colors = New Color(colorList.Count) {}
+        ' VB sizes arrays by upper bound, so the bound is one less than the count.
+        colors = New Color(colorList.Count - 1) {}
         colorList.CopyTo(colors)
     End Sub
 End Class
