@@ -120,10 +120,17 @@ Public Class Wizard
         ' One Bitmap is shared by all three preview boxes. Next becomes enabled only once the file
         ' exists.
         If My.Computer.FileSystem.FileExists(strPath) Then
-            Dim tempBM As New Drawing.Bitmap(strPath)
+            Dim oldBM As Image = StepOnePreview.Image
+            Dim tempBM As Drawing.Bitmap
+            Using fileBM As New Drawing.Bitmap(strPath)
+                tempBM = New Drawing.Bitmap(fileBM)
+            End Using
             StepOnePreview.Image = tempBM
             Me.StepTwoPreview.Image = tempBM
             Me.StepThreePreview.Image = tempBM
+            If Not oldBM Is Nothing Then
+                oldBM.Dispose()
+            End If
 
             Me.NextStepOneButton.Enabled = True
         End If
@@ -178,11 +185,13 @@ Public Class Wizard
                     If Me.WizardImagePath <> String.Empty Then
                         If My.Computer.FileSystem.FileExists(Me.WizardImagePath) Then
                             Dim myGdIPbitmap As Image = Drawing.Image.FromFile(Me.WizardImagePath)
+                            Try
 
                             ' PropertyItems are read before the source image is disposed, because
                             ' the EXIF orientation is applied to the copy afterwards.
                             Dim x1 As Imaging.PropertyItem() = myGdIPbitmap.PropertyItems
                             TempBitmap = New Drawing.Bitmap(myGdIPbitmap)
+                            Dim copyBitmap As Drawing.Bitmap = TempBitmap
                             ' TempBitmap must already hold the copy here, since extractProperies
                             ' reads the field rather than taking a parameter.
                             extractProperies(x1)
@@ -190,15 +199,18 @@ Public Class Wizard
                                                                     0, "Tahoma", Color.Black.ToArgb, _
                                                                     Color.White.ToArgb, CType(40, Watermarker.TextEffect), 2, Me.WizardWatermarkSize, Me.WizardWatermarkLocation, 0, _
                                                                     True, False, False, False, False, False)
-                            StepOnePreview.Image = TempBitmap
-                            StepTwoPreview.Image = TempBitmap
-                            StepThreePreview.Image = TempBitmap
-                            Application.DoEvents()
+                            If Not copyBitmap Is TempBitmap Then
+                                copyBitmap.Dispose()
+                            End If
+                            ' Posted, not waited for, so a close waiting for this pass is not blocked.
+                            Me.BeginInvoke(New Action(Of Drawing.Bitmap)(AddressOf ShowRenderedPreview), TempBitmap)
+                            Finally
                             If Not myGdIPbitmap Is Nothing Then
                                 myGdIPbitmap.Dispose()
                             End If
                             myGdIPbitmap = Nothing
                             GC.Collect()
+                            End Try
                         End If
                     End If
 
@@ -213,6 +225,17 @@ Public Class Wizard
     End Sub
     Private Sub extractProperies(properties() As System.Drawing.Imaging.PropertyItem)
         objIMEXIF.ApplyExifOrientation(Me.TempBitmap, properties)
+    End Sub
+
+    Private Sub ShowRenderedPreview(ByVal renderedBitmap As Drawing.Bitmap)
+        Dim oldPreview As Image = StepOnePreview.Image
+        StepOnePreview.Image = renderedBitmap
+        StepTwoPreview.Image = renderedBitmap
+        StepThreePreview.Image = renderedBitmap
+        If Not oldPreview Is Nothing AndAlso Not oldPreview Is renderedBitmap Then
+            oldPreview.Dispose()
+        End If
+        Application.DoEvents()
     End Sub
 
     Private Sub Wizard_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
