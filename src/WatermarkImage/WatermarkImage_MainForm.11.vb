@@ -94,7 +94,7 @@ Partial Public Class WatermarkImage_MainForm
     End Sub
 
     Private Sub SelectiveSymbols_Click(ByVal sender As Object, ByVal e As System.EventArgs)
-        Dim newformWithSymbols As New Symbols
+        Using newformWithSymbols As New Symbols
         If newformWithSymbols.ShowDialog() = DialogResult.OK Then
             Dim SelectionStart As Integer
             Dim newStringSubStringStart As String
@@ -108,6 +108,7 @@ Partial Public Class WatermarkImage_MainForm
 
             SymbolsTxt.Text = newStringSubStringStart + newformWithSymbols.retVal + newStringSubStringFinish
         End If
+        End Using
         ' Runs whether the dialog returned OK or was cancelled.
         setStartButtonStatus()
     End Sub
