@@ -107,6 +107,8 @@ Namespace WatermarkImage
                 g.DrawLine(borderPen, intWidth - margin - penWidth / 2, margin, intWidth - margin - penWidth / 2, intHeight - margin)
                 g.DrawLine(borderPen, margin + penWidth, intHeight - margin - penWidth / 2, intWidth - margin - penWidth, intHeight - margin - penWidth / 2)
             End If
+            borderPen.Dispose()
+            g.Dispose()
         End Sub
 
         Private Sub nmWatermarkRotation_ValueChanged(ByVal e As Object, ByVal E2 As EventArgs)
@@ -275,7 +277,10 @@ Namespace WatermarkImage
                 Else
                     myBrush = New SolidBrush(System.Drawing.Color.Black)
                 End If
-                g.DrawString(itemString, New Font("Arial", 8), myBrush, clbOutputImageTypes.GetItemRectangle(itemIndex).Location)
+                Using itemFont As New Font("Arial", 8)
+                    g.DrawString(itemString, itemFont, myBrush, clbOutputImageTypes.GetItemRectangle(itemIndex).Location)
+                End Using
+                myBrush.Dispose()
             End If
             as2.DrawFocusRectangle()
         End Sub
@@ -534,7 +539,7 @@ Namespace WatermarkImage
                 Select Case intFileFormat
                     Case 0
                         Dim pitem As PropertyItem
-                        If acf.getWatermarkProperty("outputimageisrotatedaccordingtoexifdata", "Images", adg) = "True" Then
+                        If acf.getWatermarkProperty("isoutputimagerotatedaccordingtoexifdata", "Images", adg) = "True" Then
                             For Each qPropertyItem As PropertyItem In acr
                                 acq.SetPropertyItem(qPropertyItem)
                                 ' Only if we want equal sizes should we select this
@@ -720,7 +725,13 @@ Namespace WatermarkImage
                                     lastPreview_image2.SetResolution(adi, adj)
                                 End If
                                 ' Here we switch. We send a nice clean copy
-                                lastPreview_image2.Save(FilterIndex_SaveFileDialog1.FileName, fileEncoder, myParams)
+                                Try
+                                    lastPreview_image2.Save(FilterIndex_SaveFileDialog1.FileName, fileEncoder, myParams)
+                                Catch
+                                    lastPreview_image2.Dispose()
+                                    lastPreview_image.Dispose()
+                                    Throw
+                                End Try
 
                                 If lastPreview_image2 IsNot Nothing Then lastPreview_image2.Dispose()
 
