@@ -91,13 +91,13 @@ Partial Public Class WatermarkImage_MainForm
     End Sub
 
     ''' <summary>
-    ''' Runs when the form closes. The sub-option is enabled only while copying is on. That state is
+    ''' Runs when the copy checkbox changes. The sub-option is enabled only while copying is on. That state is
     ''' set before the sub-option handler runs below, so both checkbox values are saved together.
     ''' </summary>
     Private Sub checkboxCopySourceFolderImages_checkedChanged(
         sender As Object,
         e As EventArgs) _
-        Handles Me.FormClosing
+        Handles checkboxCopySourceFolderImages.CheckedChanged
         If checkboxCopySourceFolderImages.Checked = True Then
             checkboxCopySourceToCopySourceFolderImages.Enabled = True
         Else
@@ -276,7 +276,11 @@ Partial Public Class WatermarkImage_MainForm
                     ' once. This releases the file handle, so the watermark file can be replaced
                     ' or deleted while the program keeps its own copy.
                     Dim tempImage As Image = Image.FromFile(filename)
-                    loadedImageWatermarkImage = New Bitmap(tempImage)
+                    Dim newWatermarkImage As New Bitmap(tempImage)
+                    If loadedImageWatermarkImage IsNot Nothing Then
+                        loadedImageWatermarkImage.Dispose()
+                    End If
+                    loadedImageWatermarkImage = newWatermarkImage
                     If tempImage IsNot Nothing Then
                         tempImage.Dispose()
                     End If
@@ -286,7 +290,11 @@ Partial Public Class WatermarkImage_MainForm
                     If Not loadedImageWatermarkImage Is Nothing Then
                         ' The picture box gets a separate copy, so disposing or swapping the
                         ' preview never touches loadedImageWatermarkImage.
+                        Dim oldPreviewImage As Image = imageWatermarkImage.Image
                         imageWatermarkImage.Image = New Bitmap(loadedImageWatermarkImage)
+                        If oldPreviewImage IsNot Nothing Then
+                            oldPreviewImage.Dispose()
+                        End If
                     End If
                 End If
             End If
