@@ -50,6 +50,7 @@ Partial Public Class WatermarkImage_MainForm
 
             ' Only pick up a new command when ready!
             semThumbnailBuilder.WaitOne()
+            Dim bHaveClickedFilename As Boolean = False
             Try
 
                 ' This runs on a worker thread, so label updates are marshalled to the UI thread
@@ -63,6 +64,7 @@ Partial Public Class WatermarkImage_MainForm
 
                 ' first, wait for exclusive access
                 semClickedFilename.WaitOne()
+                bHaveClickedFilename = True
                 ' When the registry helper reports locked, or no request is flagged, nothing is
                 ' rendered. The Finally still releases semClickedFilename, so the next pass can
                 ' take it.
@@ -215,7 +217,9 @@ Partial Public Class WatermarkImage_MainForm
                 ' request.
                 writeErrorLog(ex)
             Finally
-                semClickedFilename.Release()
+                If bHaveClickedFilename Then
+                    semClickedFilename.Release()
+                End If
             End Try
 
             ' The status label goes back to the last-render text after every pass, including
@@ -278,13 +282,6 @@ Partial Public Class WatermarkImage_MainForm
 
         End If
 
-        'Stop THE FilesMonitor Thread
-        If rRegistry.getLastLoadedFile() <> String.Empty Then
-            ' Monitoring is stopped only when a file has been loaded.
-            rRegistry.stopMonitoring()
-        End If
-
-
         If rRegistry.getDonateClickedBefore() Then
             ' Answering No cancels the close, so nothing below runs, including the thread
             ' shutdown.
@@ -294,6 +291,12 @@ Partial Public Class WatermarkImage_MainForm
                 Exit Sub
 
             End If
+        End If
+
+        'Stop THE FilesMonitor Thread
+        If rRegistry.getLastLoadedFile() <> String.Empty Then
+            ' Monitoring is stopped only when a file has been loaded.
+            rRegistry.stopMonitoring()
         End If
         'store name of the last processed file
         setHKEYValueString(StringTable.Decode(1406979973), rRegistry.getLastLoadedFile())
@@ -379,6 +382,7 @@ Partial Public Class WatermarkImage_MainForm
                 ' The Font constructor throws for families that cannot be built in Regular style.
                 ' Those families are left out of the list.
                 Dim fProbe As Font = New System.Drawing.Font(sysFF(counter).Name, 10)
+                fProbe.Dispose()
                 cbxTextToBrandImage.Items.Add(sysFF(counter).Name)
             Catch ex2 As Exception
                 'nop
