@@ -397,13 +397,21 @@ Partial Public Class WatermarkImage_MainForm
         End Try
     End Sub
 
+    Private dpiScaledFont As Font
+
     Public Sub CtrlsSetFont(ByVal Container As Control)
-        Dim fDpi = CreateGraphics().DpiX
+        Dim fDpi As Single
+        Using g As Graphics = CreateGraphics()
+            fDpi = g.DpiX
+        End Using
         If Not fDpi = 96.0! Then
 
             Dim fLenghtEmSize As Single = 10.5F
             Dim fLenghtNewSize As Single = fLenghtEmSize * 72 / fDpi
-            Dim NewFont = New Font("Tahoma", fLenghtNewSize, GraphicsUnit.Point)
+            If dpiScaledFont Is Nothing OrElse dpiScaledFont.Size <> fLenghtNewSize Then
+                dpiScaledFont = New Font("Tahoma", fLenghtNewSize, GraphicsUnit.Point)
+            End If
+            Dim NewFont = dpiScaledFont
 
             For Each ctl As Control In Container.Controls
                 Try
