@@ -87,8 +87,8 @@ Partial Public Class WatermarkImage_MainForm
         If Me.filesList Is Nothing Then Me.filesList = New Collection(Of String)
 
         'List Images
-        If Not Me.sharedAppSettingsOptions.GetNode("/appSettings") Is Nothing Then
-            For Each NodeItem As Xml.XmlElement In Me.sharedAppSettingsOptions.GetNode("/appSettings")
+        If Not Me.sharedAppSettingsOptions.GetNode("/appSettings/commands") Is Nothing Then
+            For Each NodeItem As Xml.XmlElement In Me.sharedAppSettingsOptions.GetNode("/appSettings/commands")
                 Me.findImageFiles(NodeItem.Item("description").InnerText)
             Next
         End If
@@ -220,10 +220,12 @@ Partial Public Class WatermarkImage_MainForm
                                 End If
 
                                 HasShownErrorMessage1 = True
+                                IsValidedJob = False
                                 Me.ALB_Output_Trace(MessageBoxCautionMessageVI & vbCrLf & SourceFilePath & vbCrLf & BackupHowToFix, TraceType.Warning)
 
                             Catch errFileNotFoundException As System.IO.FileNotFoundException
                                 Me.ALB_Output_Trace(MessageBoxCautionMessageVI & vbCrLf & SourceFilePath & vbCrLf & BackupHowToFixFileNotFound, TraceType.Warning)
+                                IsValidedJob = False
                             Catch ex As Exception
                                 Me.ALB_Output_Trace(MessageBoxCautionMessageVI & vbCrLf & SourceFilePath, TraceType.Warning)
                                 Me.ALB_Output_Trace(FullStackTrace & vbCrLf, TraceType.Critical)
@@ -340,6 +342,7 @@ Partial Public Class WatermarkImage_MainForm
                                 ' Format codes are 0 JPEG, 1 PNG, 2 TIFF, 3 BMP and 4 GIF. A
                                 ' missing setting gives 0.
                                 Dim finalImgExt As Integer = Me.sharedAppSettingsOptions.GetNodeInnerText("format", "/appSettings/commands", cmdcode, 0)
+                                Dim ALC_SaveFailed As Boolean = False
 
                                 ' When checked, the source file's extension overrides the
                                 ' configured format. The extension is upper-cased before matching.
@@ -603,11 +606,16 @@ Partial Public Class WatermarkImage_MainForm
                                                 If Me.sharedAppSettingsOptions.GetNodeInnerText("keepResolution", "/appSettings/commands", cmdcode, 1) = 1 Then
                                                     ALC_GraphicImageResampled2.SetResolution(ALB_ImageDPI_Horizontal, ALB_ImageDPI_Vertical)
                                                 End If
-                                                ALC_GraphicImageResampled2.Save(Me.ALB_File2Ext(SourceFilePath, cmdcode), CmdEncoderImageCodecInfo_Jpeg, CmdEncoderParameters_Jpeg)
-
-                                                If Not ALC_GraphicImageResampled2 Is Nothing Then ALC_GraphicImageResampled2.Dispose()
-                                                ALC_GraphicImageResampled2 = Nothing
-                                                GC.Collect()
+                                                Try
+                                                    ALC_GraphicImageResampled2.Save(Me.ALB_File2Ext(SourceFilePath, cmdcode), CmdEncoderImageCodecInfo_Jpeg, CmdEncoderParameters_Jpeg)
+                                                Catch
+                                                    ALC_GraphicImageResampled.Dispose()
+                                                    Throw
+                                                Finally
+                                                    If Not ALC_GraphicImageResampled2 Is Nothing Then ALC_GraphicImageResampled2.Dispose()
+                                                    ALC_GraphicImageResampled2 = Nothing
+                                                    GC.Collect()
+                                                End Try
                                             End If
 
                                             If Not ALC_GraphicImageResampled Is Nothing Then ALC_GraphicImageResampled.Dispose()
@@ -615,6 +623,7 @@ Partial Public Class WatermarkImage_MainForm
                                             GC.Collect()
 
                                         Catch ex As Exception
+                                            ALC_SaveFailed = True
                                             Me.ALB_Output_Trace(ex)
                                         End Try
 
@@ -664,7 +673,7 @@ Partial Public Class WatermarkImage_MainForm
                                 ALC_GraphicImage = Nothing
                                 GC.Collect()
 
-                                Me.ALB_Output_Trace(BackupSavedAs + Me.ALB_File2Ext(SourceFilePath, cmdcode), TraceType.Information)
+                                If Not ALC_SaveFailed Then Me.ALB_Output_Trace(BackupSavedAs + Me.ALB_File2Ext(SourceFilePath, cmdcode), TraceType.Information)
 
                             Catch Ex As Exception
                                 Me.ALB_Output_Trace(Ex)
