@@ -118,7 +118,9 @@ Partial Public Class WatermarkImage_MainForm
         ' If a config file is already loaded, the dialog starts in that file's folder. The path is
         ' cut at the last separator.
         If ConfigSettings.returnConfigFile() <> String.Empty Then
-            OpenFileDialog1.InitialDirectory = ConfigSettings.returnConfigFile().Substring(0, ConfigSettings.returnConfigFile().LastIndexOf(BrisanexSharedProcedures.GetLangString(1406979640)))
+            If ConfigSettings.returnConfigFile().LastIndexOf(BrisanexSharedProcedures.GetLangString(1406979640)) > -1 Then
+                OpenFileDialog1.InitialDirectory = ConfigSettings.returnConfigFile().Substring(0, ConfigSettings.returnConfigFile().LastIndexOf(BrisanexSharedProcedures.GetLangString(1406979640)))
+            End If
         End If
         Dim dialogResult As DialogResult = OpenFileDialog1.ShowDialog
         If dialogResult = System.Windows.Forms.DialogResult.OK Then
