@@ -252,7 +252,7 @@ Partial Public Class WatermarkImage_MainForm
         Dim filepath As String = System.IO.Path.GetTempPath & actualErrorLogFileName
         ' The log file only exists after the first write, and it is opened with its associated
         ' program.
-        Process.Start(filepath)
+        If System.IO.File.Exists(filepath) Then Process.Start(filepath)
         setStartButtonStatus()
     End Sub
     ''' <summary>
