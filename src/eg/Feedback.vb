@@ -82,7 +82,7 @@ Public Class Feedback
                 strFiles &= strFileName
                 strFilesHtml &= "<br /><br /><p>>>" & strFileName & "<<</p>"
 
-                strFilesHtml &= My.Computer.FileSystem.ReadAllText(strFileName) & "<br />"
+                strFilesHtml &= System.Net.WebUtility.HtmlEncode(My.Computer.FileSystem.ReadAllText(strFileName)).Replace(vbCrLf, vbLf).Replace(vbCr, vbLf).Replace(vbLf, "<br />") & "<br />"
 
 
                 strFilesHtml &= "<br /><br /><p>>>" & strFileName & "<<</p>"
