@@ -10,8 +10,8 @@ Public Class FileTags
     Private Sub Button_Insert_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles InsertButton.Click
 
         ' The cases follow the order of the items added in FileTags_Load, so a change to one list
-        ' needs the same change to the other. Index -1 matches nothing and leaves retVal as it
-        ' was.
+        ' needs the same change to the other. Index -1 matches nothing and keeps the dialog open
+        ' without touching retVal.
         Select Case FileTagsComboBox.SelectedIndex
             Case 0
                 'File (name w/o path)
@@ -50,6 +50,9 @@ Public Class FileTags
             Case 11
                 'Hour
                 retVal = "%hh"
+            Case Else
+                Me.DialogResult = DialogResult.None
+                Return
         End Select
 
         ' The designer gives this button a DialogResult of Cancel, which is applied before the
