@@ -108,6 +108,7 @@ Public Class Help
     Sub addFileToMessage(ByVal strFileName As String)
         Try
             If strFileName <> String.Empty AndAlso My.Computer.FileSystem.FileExists(strFileName) Then
+                Dim strData As String = My.Computer.FileSystem.ReadAllText(strFileName)
                 If strAttach <> String.Empty Then
                     strAttach &= vbCrLf
                 End If
@@ -115,7 +116,7 @@ Public Class Help
                 ' The same marker opens and closes each file's contents so files can be told apart
                 ' in the body.
                 strText &= "File Data::: " & strFileName & vbCrLf
-                strText &= My.Computer.FileSystem.ReadAllText(strFileName) & vbCrLf
+                strText &= strData & vbCrLf
                 strText &= "File Data::: " & strFileName & vbCrLf
             End If
         Catch ex As Exception
