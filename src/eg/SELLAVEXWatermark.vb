@@ -205,7 +205,14 @@ Public Class SELLAVEXWatermark
         ' 153. Int floors, so values above 100 or below 0 fall outside a byte and Convert.ToByte
         ' throws OverflowException.
         Dim alpha As Byte = Convert.ToByte(255 - Int(WatermarkTransparency * 2.55))
-        Dim fntFontFamily As New FontFamily(WatermarkFontName)
+        Dim fntFontFamily As FontFamily = Nothing
+        Try
+            fntFontFamily = New FontFamily(WatermarkFontName)
+        Catch
+            objFont.Dispose()
+            objGraphics.Dispose()
+            Throw
+        End Try
         Dim fmtStringFormat As New StringFormat(StringFormatFlags.MeasureTrailingSpaces)
 
         fmtStringFormat.Alignment = StringAlignment.Center
@@ -372,6 +379,7 @@ Public Class SELLAVEXWatermark
         fmtStringFormat.Dispose()
         whitePath.Dispose()
         objPen.Dispose()
+        objPenOuter.Dispose()
         whiteBrush.Dispose()
 
         objGraphics.Dispose()
@@ -470,8 +478,8 @@ Public Class SELLAVEXWatermark
         ' The gradient runs top to bottom over textSize.Height pixels from local y 0, in the same
         ' untransformed coordinates as the path.
         Dim linearGraBrush As New LinearGradientBrush(New Rectangle(0, 0, 1, textSize.Height), _
-                                                      Color.FromArgb(132, 200, 251), _
-                                                      Color.FromArgb(0, 0, 160), _
+                                                      Color.FromArgb(alpha, WatermarkTextColor), _
+                                                      Color.FromArgb(alpha, WatermarkTextColor), _
                                                       LinearGradientMode.Vertical)
         objGraphics.FillPath(linearGraBrush, whitePath)
         'end fill linear gradient rectangle
@@ -813,7 +821,8 @@ Public Class SELLAVEXWatermark
 
         Dim WatermarkingTextSize As New Size(0, 0)
         Dim objMeasurementGraphics As Graphics = Nothing
-        objMeasurementGraphics = Graphics.FromImage(New Bitmap(1, 1, PixelFormat.Format32bppArgb))
+        Dim measurementBitmap As New Bitmap(1, 1, PixelFormat.Format32bppArgb)
+        objMeasurementGraphics = Graphics.FromImage(measurementBitmap)
         objMeasurementGraphics.PageUnit = GraphicsUnit.Pixel
 
         If (WatermarkAntialiseText) Then
@@ -838,6 +847,8 @@ Public Class SELLAVEXWatermark
                                                                           fmtStringFormat), System.Drawing.SizeF).ToSize()
 
         objMeasurementGraphics.Dispose()
+        measurementBitmap.Dispose()
+        fmtStringFormat.Dispose()
         Return textSize
 
     End Function
@@ -927,6 +938,7 @@ Public Class SELLAVEXWatermark
         Dim measurementFont As Font = GetFontFromFontName(watermarkFontName, perfectFontSize)
         Dim textSize As Size = GetWatermarkTextSize(watermarkText, measurementFont)
         Dim StringBMPSize As Size = GetWatermarkBitmapSizeAfterRotateAndTranslateTransform(watermarkAngleInDegrees, textSize)
+        measurementFont.Dispose()
 
         'Font Scaling 
         Dim WidthScale As Double = (WatermarkMaxWidth / StringBMPSize.Width) * perfectFontSize
