@@ -100,6 +100,7 @@ Public Class SetupClass
                 Else
                     docXML.DocumentElement(key).InnerXml = xmlelem.InnerXml
                 End If
+                dataChnd = True
             End If
         End If
     End Sub
