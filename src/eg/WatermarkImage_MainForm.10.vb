@@ -556,8 +556,7 @@ Partial Public Class WatermarkImage_MainForm
     End Sub
     
     ''' <summary>
-    ''' When unchecked, this disables only GetButton13. GetNumericUpDown5 keeps its current Enabled
-    ''' state.
+    ''' When unchecked, this disables GetButton13 and GetNumericUpDown5.
     ''' </summary>
     Public Sub setBorderControls()
         
@@ -570,6 +569,7 @@ Partial Public Class WatermarkImage_MainForm
      
         Else
             GetButton13.Enabled = False
+            GetNumericUpDown5.Enabled = False
         End If
         
     End Sub
@@ -636,9 +636,13 @@ Partial Public Class WatermarkImage_MainForm
         End If
         
         Try
-            ' The file is written before the list is updated. If the write fails, the catch below
-            ' also skips the list entry.
-            My.Computer.FileSystem.WriteAllText(System.IO.Path.GetTempPath & StringDecoder.ResolveString(512102696), Now.Date & StringDecoder.ResolveString(512111575) & e & StringDecoder.ResolveString(513151665), True, System.Text.Encoding.ASCII)
+            ' The file is written before the list is updated. If the write fails, the list entry
+            ' is still added.
+            Try
+                My.Computer.FileSystem.WriteAllText(System.IO.Path.GetTempPath & StringDecoder.ResolveString(512102696), Now.Date & StringDecoder.ResolveString(512111575) & e & StringDecoder.ResolveString(513151665), True, System.Text.Encoding.ASCII)
+            Catch writeEx As Exception
+
+            End Try
             
             ' Watermark entries are listed as they are, while crop and resize entries get a
             ' prefix. Any other target is only written to the file.
