@@ -174,7 +174,7 @@ Partial Public Class WatermarkImage_MainForm
             If _setup.GetKeyValueXML(StringDecoder.ResolveString(512105151)) IsNot Nothing Then
                 ' Entries are matched on the list item's text, so every XML entry whose text
                 ' equals the selected path is removed.
-                For Each itemData As System.Xml.XmlElement In _setup.GetKeyValueXML(StringDecoder.ResolveString(512105151))
+                For Each itemData As System.Xml.XmlElement In _setup.GetKeyValueXML(StringDecoder.ResolveString(512105151)).Cast(Of System.Xml.XmlElement)().ToList()
                     If itemData.Item(StringDecoder.ResolveString(512103613)).InnerText = ListView1().Items.Item(ListView1().SelectedIndices(a2)).Text Then
                         _setup.GetKeyValueXML(StringDecoder.ResolveString(512105151)).RemoveChild(itemData)
                     End If
@@ -324,7 +324,7 @@ Partial Public Class WatermarkImage_MainForm
     End Sub
 
     Private Sub OnInsertSymbolClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        Dim myDlg As New Symbols()
+        Using myDlg As New Symbols()
 
         'Show testDialog as a modal dialog and determine if DialogResult = OK. 
         If myDlg.ShowDialog() = DialogResult.OK Then
@@ -341,6 +341,7 @@ Partial Public Class WatermarkImage_MainForm
             GetWatermarkTextBox().Text = fpart & myDlg.retVal + ppart
 
         End If
+        End Using
 
 
         setStartButtonStatus()
