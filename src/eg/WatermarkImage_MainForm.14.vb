@@ -624,6 +624,7 @@ Partial Public Class WatermarkImage_MainForm
 
             Me.GetWatermarkTextBox.Text = s1 + ft.retVal + s2
         End If
+        ft.Dispose()
 
         ' This runs on cancel as well as OK.
         Me.setStartButtonStatus()
