@@ -330,6 +330,11 @@ Partial Public Class WatermarkImage_MainForm
         GetListBox108().Items.Clear()
     End Sub
 
+    Private Shared Function ReplaceBitmap(oldBitmap As Bitmap, newBitmap As Bitmap) As Bitmap
+        If oldBitmap IsNot Nothing AndAlso oldBitmap IsNot newBitmap Then oldBitmap.Dispose()
+        Return newBitmap
+    End Function
+
     ''' <summary>
     ''' Runs on a separate thread for the life of the form. Each Release of _previewSemaphore wakes
     ''' exactly one pass. A pass always refreshes the status labels and buttons, but it renders only
@@ -398,12 +403,13 @@ Partial Public Class WatermarkImage_MainForm
                                 _destinationFolder = GetLabel1().Text.Substring(GetLabel1().Text.LastIndexOf(StringDecoder.ResolveString(512104928)) + 1)
                                 _lastSourceFolder2 = GetLabel1().Text
                                 Dim renderedPreview As Bitmap
+                                Try
                                 ' Drawing happens on this copy, never on previewImage.
                                 ' previewImage stays open until its metadata and compression type
                                 ' have been read below.
                                 renderedPreview = New Bitmap(previewImage)
                                 If _setup.GetKeyValue(StringDecoder.ResolveString(512104660), StringDecoder.ResolveString(512105065), _ftpHost) = StringDecoder.ResolveString(513152454) Then
-                                    renderedPreview = _imageEditor.ToGrayscaleCopy(renderedPreview)
+                                    renderedPreview = ReplaceBitmap(renderedPreview, _imageEditor.ToGrayscaleCopy(renderedPreview))
                                 End If
 
                                 ' Metadata is copied from the source only when this setting is
@@ -422,7 +428,7 @@ Partial Public Class WatermarkImage_MainForm
                                     ' A missing width or height setting falls back to the current
                                     ' dimension. For example, a stored width of 800 with no height
                                     ' gives 800 by the original height.
-                                    renderedPreview = _imageEditor.ResizeBitmapSmooth(renderedPreview, _setup.GetKeyValueInt(StringDecoder.ResolveString(512104699), StringDecoder.ResolveString(512105065), _ftpHost, renderedPreview.Width), _setup.GetKeyValueInt(StringDecoder.ResolveString(512104603), StringDecoder.ResolveString(512105065), _ftpHost, renderedPreview.Height), _setup.GetKeyValue(StringDecoder.ResolveString(513148968), StringDecoder.ResolveString(512105065), _ftpHost) = StringDecoder.ResolveString(513152454))
+                                    renderedPreview = ReplaceBitmap(renderedPreview, _imageEditor.ResizeBitmapSmooth(renderedPreview, _setup.GetKeyValueInt(StringDecoder.ResolveString(512104699), StringDecoder.ResolveString(512105065), _ftpHost, renderedPreview.Width), _setup.GetKeyValueInt(StringDecoder.ResolveString(512104603), StringDecoder.ResolveString(512105065), _ftpHost, renderedPreview.Height), _setup.GetKeyValue(StringDecoder.ResolveString(513148968), StringDecoder.ResolveString(512105065), _ftpHost) = StringDecoder.ResolveString(513152454)))
                                 End If
 
                                 ApplyWatermark(renderedPreview, previewImage.PropertyItems)
@@ -433,13 +439,13 @@ Partial Public Class WatermarkImage_MainForm
                                 ' drawn on top of the user's watermark.
                                 If _hasCheckedExpiry = False Or _helpFlagC = False Or _helpFlagB = False Or _helpFlagD = True Then
                                     oLocation.watermarkPosition = Watermarker.watermarkPositionEnum.UpperCenter
-                                    renderedPreview = _fontBuilder.ApplyFittedTextWatermark(renderedPreview, StringDecoder.ResolveString(512104628), 0, StringDecoder.ResolveString(512104476), Color.White.ToArgb, Color.Black.ToArgb, Watermarker.TextEffect.Six, 2, 100, oLocation, 85, True, False, False, False, False, False)
+                                    renderedPreview = ReplaceBitmap(renderedPreview, _fontBuilder.ApplyFittedTextWatermark(renderedPreview, StringDecoder.ResolveString(512104628), 0, StringDecoder.ResolveString(512104476), Color.White.ToArgb, Color.Black.ToArgb, Watermarker.TextEffect.Six, 2, 100, oLocation, 85, True, False, False, False, False, False))
                                 End If
 
                                 Application.DoEvents()
 
                                 If _setup.GetKeyValue(StringDecoder.ResolveString(513148932), StringDecoder.ResolveString(512105065), _ftpHost) = StringDecoder.ResolveString(513152454) And _setup.GetKeyValue(StringDecoder.ResolveString(513158805), StringDecoder.ResolveString(512105065), _ftpHost) <> StringDecoder.ResolveString(513152454) Then
-                                    renderedPreview = _imageEditor.ResizeBitmapSmooth(renderedPreview, _setup.GetKeyValueInt(StringDecoder.ResolveString(512104699), StringDecoder.ResolveString(512105065), _ftpHost, renderedPreview.Width), _setup.GetKeyValueInt(StringDecoder.ResolveString(512104603), StringDecoder.ResolveString(512105065), _ftpHost, renderedPreview.Height), _setup.GetKeyValue(StringDecoder.ResolveString(513148968), StringDecoder.ResolveString(512105065), _ftpHost) = StringDecoder.ResolveString(513152454))
+                                    renderedPreview = ReplaceBitmap(renderedPreview, _imageEditor.ResizeBitmapSmooth(renderedPreview, _setup.GetKeyValueInt(StringDecoder.ResolveString(512104699), StringDecoder.ResolveString(512105065), _ftpHost, renderedPreview.Width), _setup.GetKeyValueInt(StringDecoder.ResolveString(512104603), StringDecoder.ResolveString(512105065), _ftpHost, renderedPreview.Height), _setup.GetKeyValue(StringDecoder.ResolveString(513148968), StringDecoder.ResolveString(512105065), _ftpHost) = StringDecoder.ResolveString(513152454)))
                                 End If
 
                                 If _previewBitmap IsNot Nothing Then
@@ -451,13 +457,15 @@ Partial Public Class WatermarkImage_MainForm
                                 ' thumbnail size. UpdatePreviewButtonStatus enables the editing
                                 ' buttons only while this is not Nothing.
                                 _previewBitmap = renderedPreview.Clone
-                                ' Must be read before previewImage is disposed two lines down.
+                                ' Must be read before previewImage is disposed below.
                                 _compressionType = GetCompressionType(previewImage)
 
+                                Finally
                                 If previewImage IsNot Nothing Then
                                     previewImage.Dispose()
                                 End If
                                 previewImage = Nothing
+                                End Try
                                 GC.Collect()
 
                                 ' The target box is chosen by a stored registry value. If none of
@@ -486,11 +494,12 @@ Partial Public Class WatermarkImage_MainForm
                                 End If
 
 
-                                renderedPreview = _imageEditor.ResizeBitmapSmooth(renderedPreview, intThumbnailSize, intThumbnailSizeHeight, True)
+                                renderedPreview = ReplaceBitmap(renderedPreview, _imageEditor.ResizeBitmapSmooth(renderedPreview, intThumbnailSize, intThumbnailSizeHeight, True))
 
                                 ApplyPictureSizeMode(renderedPreview)
                                 ' Re-checked here because a batch can start while the render is in
                                 ' progress; the finished thumbnail is then not shown.
+                                Me.Invoke(New MethodInvoker(Sub()
                                 If _isBusy = False Then
                                     Select Case getHKEYValueString(StringDecoder.ResolveString(512104464))
                                         Case StringDecoder.ResolveString(513157540)
@@ -529,6 +538,7 @@ Partial Public Class WatermarkImage_MainForm
                                         End If
                                     End If
                                 End If
+                                End Sub))
                             End If
                         End If
                     End If
@@ -607,15 +617,16 @@ Partial Public Class WatermarkImage_MainForm
             SettingsAccess.GetSettings().Height = Me.Height
             SettingsAccess.GetSettings().LocationX = Me.Location.X
             SettingsAccess.GetSettings().LocationY = Me.Location.Y
-            SettingsAccess.GetSettings().Save()
-
             SettingsAccess.GetSettings().Maximized = If(Me.WindowState = FormWindowState.Maximized, True, False)
+
+            SettingsAccess.GetSettings().Save()
 
             _setup.SetKeyValuePair(StringDecoder.ResolveString(512100314), CInt(_isLogEnabled))
             If _isBusy = True Then
                 MessageBox.Show(LocalizedResources.gd())
                 ' Closing is refused while a batch is running; the user has to wait for it to
                 ' finish.
+                WatermarkImage_MainForm._isClosing = False
                 e.Cancel = True
                 Exit Sub
             End If
@@ -623,6 +634,7 @@ Partial Public Class WatermarkImage_MainForm
             If _setup.SaveSetup = False OrElse _setup.dataChanged = True Then
                 ' Answering No keeps the form open. Yes closes without saving the pending changes.
                 If MessageBox.Show(LocalizedResources.gh() & StringDecoder.ResolveString(513151665) & LocalizedResources.gi(), LocalizedResources.gj(), MessageBoxButtons.YesNo) = System.Windows.Forms.DialogResult.No Then
+                    WatermarkImage_MainForm._isClosing = False
                     e.Cancel = True
                     Exit Sub
                 End If
