@@ -576,7 +576,10 @@ Partial Public Class WatermarkImage_MainForm
     Public Sub CtrlsSetFont(ByVal Container As Control)
         ' 10.5 * 72 / dpi points keeps text 10.5 pixels tall. At 120 dpi this gives 6.3 pt. At 96
         ' dpi the designer fonts are kept.
-        Dim fX As Single = Me.CreateGraphics.DpiX
+        Dim fX As Single
+        Using g As Graphics = Me.CreateGraphics()
+            fX = g.DpiX
+        End Using
         If fX <> 96 Then
             Dim new_font As New Font(StringDecoder.ResolveString(513152984), 10.5F * 72.0F / fX, GraphicsUnit.Point)
 
