@@ -182,8 +182,10 @@ Partial Public Class WatermarkImage_MainForm
         _pendingFiles.Clear()
 
         _setup.isInitialising = True
+        ' The list handlers stay quiet while initialising; the defaults below are still stored.
+        _setup.WriteWhileInitializing = True
 
-        If Not _setup.isInitialising Then
+        If _setup.isInitialising Then
             If GetCheckedListBox24().Items.Count > 0 Then
                 Dim _HasChecked As Boolean = False
 
@@ -217,6 +219,7 @@ Partial Public Class WatermarkImage_MainForm
             End If
         End If
 
+        _setup.WriteWhileInitializing = False
         _setup.isInitialising = False
 
         If Me.ListView1.Items.Count = 0 Then
@@ -278,6 +281,7 @@ Partial Public Class WatermarkImage_MainForm
             _Images.Add(Image.FromStream(_NewPage))
         Next
 
+        _ImageFile.Dispose()
         Return _Images
     End Function
 
