@@ -203,9 +203,11 @@ Namespace eg
                                     End If
                                     suppressOverspillMessageId = True
                                     Me.AddOutputEntry(LocalizedResources.bid() & StringDecoder.ResolveString(512105278) & sourceFile & StringDecoder.ResolveString(512102012) & LocalizedResources.bij(), OutputTarget.Failure)
+                                    shouldEncodeAndSave = False
                                 Catch fnf As System.IO.FileNotFoundException
                                     ' The file was not found.
                                     Me.AddOutputEntry(LocalizedResources.bid() & StringDecoder.ResolveString(512105278) & sourceFile & StringDecoder.ResolveString(512102012) & LocalizedResources.bii(), OutputTarget.Failure)
+                                    shouldEncodeAndSave = False
                                 Catch newFileEx As Exception
                                     Me.AddOutputEntry(LocalizedResources.bid() & StringDecoder.ResolveString(512105278) & sourceFile, OutputTarget.Failure)
                                     Me.AddOutputEntry(LocalizedResources.ge() & StringDecoder.ResolveString(512105278), OutputTarget.Warning)
@@ -235,6 +237,7 @@ Namespace eg
                             ' An empty output path, for example when no folder was chosen at 117,
                             ' skips the save.
                             If Me.ResolveOutputPath(sourceFile, outputType) = String.Empty Then shouldEncodeAndSave = False
+                            If Not shouldEncodeAndSave AndAlso sourceImage IsNot Nothing Then sourceImage.Dispose()
 
                             If shouldEncodeAndSave Then
 
@@ -252,6 +255,7 @@ Namespace eg
                                         ' Frames are loaded separately from sourceImage, which
                                         ' stays open for the page count in the loop bound.
                                         Dim loadedFrames As List(Of System.Drawing.Image) = LoadFrameImages(sourceFile)
+                                        Dim originalImage As System.Drawing.Image = sourceImage
                                         ' The loop assumes LoadFrameImages returned at least
                                         ' getMultiPageCount frames. After it ends, workBitmap is
                                         ' the last page, which is the one previewed and given the
@@ -265,6 +269,10 @@ Namespace eg
                                             ApplyWatermark(workBitmap, sourceImage.PropertyItems)
                                             postMarking(workBitmap, outputType)
                                             pageImages.Add(CType(workBitmap, Image))
+                                        Next
+                                        originalImage.Dispose()
+                                        For Each loadedFrame As System.Drawing.Image In loadedFrames
+                                            loadedFrame.Dispose()
                                         Next
                                     Else
                                         WriteLogLine(StringDecoder.ResolveString(512101999) & outputType)
@@ -353,7 +361,7 @@ Namespace eg
                                                 PictureBox4().Image.Dispose()
                                             End If
                                             If PictureBox4() IsNot Nothing Then
-                                                PictureBox4().Image = workBitmap
+                                                PictureBox4().Image = New Bitmap(workBitmap)
                                             End If
                                         End If
                                     End If
@@ -538,6 +546,7 @@ Namespace eg
                                                         convertEncoderParams.Param(1) = GetEncoderParamCompressor(convertedCompressionType)
                                                         Dim myBitmap As Bitmap = CType(pageImages(pageIndex), Bitmap)
                                                         convertSrc.SaveAdd(CType(myBitmap, Image), convertEncoderParams)
+                                                        If pageIndex < pageImages.Count - 1 Then myBitmap.Dispose()
                                                     End If
                                                 Next
                                                 convertEncoderParams.Param(0) = New EncoderParameter(saveFlagEncoder, CType(20, Long))
@@ -831,7 +840,7 @@ next1:
                             Dim uploadIndex As Integer = 1
                             ' Progress is index / count * 100, rounded by CInt. With 3 files it
                             ' shows 33, 67 and 100. The first failed upload ends the rest, and the
-                            ' empty Catch reports nothing.
+                            ' Catch shows the error.
                             For Each uploadFile As String In _outputFiles
 
                                 ftpSocket.UploadFile(uploadFile, uploadFile.Substring(uploadFile.LastIndexOf(StringDecoder.ResolveString(512104928)) + 1), True, StringDecoder.ResolveString(512100961) & uploadFile.Substring(uploadFile.LastIndexOf(StringDecoder.ResolveString(513255316)) + 1))
@@ -842,7 +851,7 @@ next1:
                             Next
 
                         Catch exbp2 As Exception
-
+                            MessageBox.Show(exbp2.Message, LocalizedResources.ms(), MessageBoxButtons.OK, MessageBoxIcon.Stop)
                         End Try
 
                         _loadProgress.Hide()
@@ -892,6 +901,7 @@ next1:
                         End If
 
                         MyFtp.Connect()
+                        Try
 
                         MyFtp.ChangeWorkingDirectory(_setup.GetKeyValue(StringDecoder.ResolveString(512106052), StringDecoder.ResolveString(512105065), _ftpHost))
 
@@ -904,7 +914,9 @@ next1:
                             uploadIndex += 1
                         Next
 
-                        MyFtp.Close()
+                        Finally
+                            MyFtp.Close()
+                        End Try
 
                     Catch ex As Exception
                         MessageBox.Show(LocalizedResources.gp() & ex.Message, LocalizedResources.gq(), MessageBoxButtons.OK)
