@@ -163,9 +163,6 @@ Partial Public Class WatermarkImage_MainForm
                             Me._ftpHost.ToLower = strXMLItem.ToLower Then
                             Me.GetGroupBox50.ForeColor = Color.Red
                         End If
-                        If Me._ftpHost.ToLower = strXMLItem.ToLower Then
-                            Me.GetGroupBox50.ForeColor = Color.Black
-                        End If
                         ' A folder path that is set but missing on disk only sets the message. It
                         ' neither highlights a control nor adds the entry to the folder error
                         ' list.
