@@ -589,7 +589,7 @@ Partial Public Class WatermarkImage_MainForm
     End Sub
 
     Private Sub cmd_InsertFileTag_Click(ByVal sender As Object, ByVal e As EventArgs)
-        Dim tagsDialog As New FileTags()
+        Using tagsDialog As New FileTags()
         If tagsDialog.ShowDialog() = DialogResult.OK Then
             ' The tag is inserted at the caret. Any selected text is kept after the tag, not
             ' replaced. For example, "abc" with the caret at 1 and tag "X" becomes "aXbc".
@@ -601,6 +601,7 @@ Partial Public Class WatermarkImage_MainForm
             ' Replacing the Text moves the caret to the start of the box.
             Me.mTxtImageText.Text = textBefore & tagsDialog.retVal & textAfter
         End If
+        End Using
         setStartButtonStatus()
     End Sub
 

@@ -8,7 +8,7 @@ Public Class FileTags
     Public retVal As String = String.Empty
     Private Sub Button_Insert_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_Insert.Click
         ' Each case must match the position of its item added in FileTags_Load, so reorder both
-        ' together. With no selection retVal keeps its earlier value.
+        ' together. With no selection the dialog stays open and retVal keeps its earlier value.
         Select Case Me.ComboBox_FileTags.SelectedIndex
             Case 0
                 retVal = Prompt.sGetResource("TAG_file_path")
@@ -26,6 +26,9 @@ Public Class FileTags
                 retVal = Prompt.sGetResource("TAG_half_colon")
             Case 7
                 retVal = Prompt.sGetResource("TAG_percent_sign")
+            Case Else
+                Me.DialogResult = Windows.Forms.DialogResult.None
+                Return
         End Select
         ' Setting OK here overrides the Cancel result given to this button in the designer, and
         ' closes the modal dialog.
