@@ -6,24 +6,24 @@ Public Class WizardTests
     ''' the lower right position and an output folder.
     ''' </summary>
     Private Shared Sub RunWizard(ByVal form As eg.WatermarkImage_MainForm, ByVal image As String, ByVal text As String, ByVal folder As String)
-        Dim filler As New Timer With {.Interval = 20}
-        AddHandler filler.Tick, Sub()
-                                    For Each wizard As Dialogs.Wizard In Application.OpenForms.OfType(Of Dialogs.Wizard)().ToList()
-                                        filler.Stop()
-                                        wizard.WizardImagePath = image
-                                        wizard.setPreviewImages(image)
-                                        wizard.WatermarkTextBox.Text = text
-                                        wizard.LowerRightRadio.Checked = True
-                                        wizard.WizardImageDestinationPath = folder
-                                        wizard.CloseWizardThreeButton.PerformClick()
-                                    Next
-                                End Sub
-        filler.Start()
-        MainFormHost.WhileAnswering(DialogResult.OK, Sub()
-                                                         form.WatermarkImagesToolStripMenuItem.PerformClick()
-                                                         MainFormHost.Pump(200)
-                                                     End Sub)
-        filler.Dispose()
+        ' One timer answers both, so no other modal answer can close the wizard before it is filled.
+        MainFormHost.WhileWindowsOpen(Sub(window)
+                                          Dim wizard As Dialogs.Wizard = TryCast(window, Dialogs.Wizard)
+                                          If wizard IsNot Nothing Then
+                                              wizard.WizardImagePath = image
+                                              wizard.setPreviewImages(image)
+                                              wizard.WatermarkTextBox.Text = text
+                                              wizard.LowerRightRadio.Checked = True
+                                              wizard.WizardImageDestinationPath = folder
+                                              wizard.MainTabs.SelectedTab = wizard.StepThreeTab
+                                              wizard.CloseWizardThreeButton.PerformClick()
+                                          ElseIf window.Modal Then
+                                              window.DialogResult = DialogResult.OK
+                                          End If
+                                      End Sub, Sub()
+                                                   form.WatermarkImagesToolStripMenuItem.PerformClick()
+                                                   MainFormHost.Pump(200)
+                                               End Sub)
     End Sub
 
     ''' <summary>
