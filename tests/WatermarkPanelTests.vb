@@ -23,6 +23,25 @@ Public Class WatermarkPanelTests
     End Sub
 
     ''' <summary>
+    ''' The border's colour and width can be set only while the border is on.
+    ''' </summary>
+    <Fact>
+    Public Sub BorderColourAndWidthFollowTheBorderBox()
+        Dim form As eg.WatermarkImage_MainForm = MainFormHost.StartMainForm()
+        Try
+            form.TabControl_Main.SelectedTab = form.TabPage_Watermarks
+            form.GetCheckBox6().Checked = True
+            Assert.True(form.GetButton13().Enabled)
+            Assert.True(form.GetNumericUpDown5().Enabled)
+            form.GetCheckBox6().Checked = False
+            Assert.False(form.GetButton13().Enabled)
+            Assert.False(form.GetNumericUpDown5().Enabled)
+        Finally
+            MainFormHost.CloseMainForm(form)
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' Dented, grayscale image, size in pixels, text size in points, a typed text size and invert
     ''' 3D, set on one watermark, come back after another one was shown, stored under the keys the
     ''' run reads.
