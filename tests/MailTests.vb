@@ -140,7 +140,7 @@ Public Class MailTests
     Public Sub FeedbackWithNoAddressListsEachAddedFileWithItsText()
         Dim receiver As New SmtpReceiver
         Dim listed As String = Path.Combine(Path.GetTempPath(), "feedback-setup.xml")
-        File.WriteAllText(listed, "setup text")
+        File.WriteAllText(listed, "<setup>text</setup>")
         Dim dialog As New eg.Feedback
         Try
             dialog.addFileToMessage(listed)
@@ -156,7 +156,8 @@ Public Class MailTests
             Dim body As String = BodyOf(message)
             Assert.Contains("Crash on save", body)
             Assert.Contains(listed, body)
-            Assert.Contains("setup text", body)
+            ' The HTML body shows the file's markup as text.
+            Assert.Contains("&lt;setup&gt;text&lt;/setup&gt;", body)
             Assert.DoesNotContain("missing-file.xml", body)
         Finally
             dialog.Dispose()
