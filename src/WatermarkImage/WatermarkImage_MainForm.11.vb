@@ -95,19 +95,19 @@ Partial Public Class WatermarkImage_MainForm
 
     Private Sub SelectiveSymbols_Click(ByVal sender As Object, ByVal e As System.EventArgs)
         Using newformWithSymbols As New Symbols
-        If newformWithSymbols.ShowDialog() = DialogResult.OK Then
-            Dim SelectionStart As Integer
-            Dim newStringSubStringStart As String
-            Dim newStringSubStringFinish As String
-            ' SelectionStart lies in 0..Text.Length, so both Substring calls stay in range. For
-            ' "ab" with the caret at 1 and retVal "#", the result is "a#b". Selected text is not
-            ' replaced.
-            SelectionStart = SymbolsTxt.SelectionStart
-            newStringSubStringStart = SymbolsTxt.Text.Substring(0, SelectionStart)
-            newStringSubStringFinish = SymbolsTxt.Text.Substring(SelectionStart)
+            If newformWithSymbols.ShowDialog() = DialogResult.OK Then
+                Dim SelectionStart As Integer
+                Dim newStringSubStringStart As String
+                Dim newStringSubStringFinish As String
+                ' SelectionStart lies in 0..Text.Length, so both Substring calls stay in range. For
+                ' "ab" with the caret at 1 and retVal "#", the result is "a#b". Selected text is not
+                ' replaced.
+                SelectionStart = SymbolsTxt.SelectionStart
+                newStringSubStringStart = SymbolsTxt.Text.Substring(0, SelectionStart)
+                newStringSubStringFinish = SymbolsTxt.Text.Substring(SelectionStart)
 
-            SymbolsTxt.Text = newStringSubStringStart + newformWithSymbols.retVal + newStringSubStringFinish
-        End If
+                SymbolsTxt.Text = newStringSubStringStart + newformWithSymbols.retVal + newStringSubStringFinish
+            End If
         End Using
         ' Runs whether the dialog returned OK or was cancelled.
         setStartButtonStatus()

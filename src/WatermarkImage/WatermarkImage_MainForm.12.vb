@@ -590,17 +590,17 @@ Partial Public Class WatermarkImage_MainForm
 
     Private Sub cmd_InsertFileTag_Click(ByVal sender As Object, ByVal e As EventArgs)
         Using tagsDialog As New FileTags()
-        If tagsDialog.ShowDialog() = DialogResult.OK Then
-            ' The tag is inserted at the caret. Any selected text is kept after the tag, not
-            ' replaced. For example, "abc" with the caret at 1 and tag "X" becomes "aXbc".
-            Dim cursorPos As Integer = Me.mTxtImageText.SelectionStart
-            ' SelectionStart never exceeds the text length, so both Substring calls stay in range,
-            ' including on empty text.
-            Dim textBefore As String = Me.mTxtImageText.Text.Substring(0, cursorPos)
-            Dim textAfter As String = Me.mTxtImageText.Text.Substring(cursorPos)
-            ' Replacing the Text moves the caret to the start of the box.
-            Me.mTxtImageText.Text = textBefore & tagsDialog.retVal & textAfter
-        End If
+            If tagsDialog.ShowDialog() = DialogResult.OK Then
+                ' The tag is inserted at the caret. Any selected text is kept after the tag, not
+                ' replaced. For example, "abc" with the caret at 1 and tag "X" becomes "aXbc".
+                Dim cursorPos As Integer = Me.mTxtImageText.SelectionStart
+                ' SelectionStart never exceeds the text length, so both Substring calls stay in range,
+                ' including on empty text.
+                Dim textBefore As String = Me.mTxtImageText.Text.Substring(0, cursorPos)
+                Dim textAfter As String = Me.mTxtImageText.Text.Substring(cursorPos)
+                ' Replacing the Text moves the caret to the start of the box.
+                Me.mTxtImageText.Text = textBefore & tagsDialog.retVal & textAfter
+            End If
         End Using
         setStartButtonStatus()
     End Sub

@@ -326,21 +326,21 @@ Partial Public Class WatermarkImage_MainForm
     Private Sub OnInsertSymbolClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Using myDlg As New Symbols()
 
-        'Show testDialog as a modal dialog and determine if DialogResult = OK. 
-        If myDlg.ShowDialog() = DialogResult.OK Then
-            ' get pointer to cursor
-            Dim ptr As Integer = GetWatermarkTextBox().SelectionStart
+            'Show testDialog as a modal dialog and determine if DialogResult = OK. 
+            If myDlg.ShowDialog() = DialogResult.OK Then
+                ' get pointer to cursor
+                Dim ptr As Integer = GetWatermarkTextBox().SelectionStart
 
 
-            ' divide string at cursor point
-            Dim fpart As String = GetWatermarkTextBox().Text.Substring(0, ptr)
-            ' The text is split at the caret, so any selected text stays in place and the symbol
-            ' goes in front of it.
-            Dim ppart As String = GetWatermarkTextBox().Text.Substring(ptr)
+                ' divide string at cursor point
+                Dim fpart As String = GetWatermarkTextBox().Text.Substring(0, ptr)
+                ' The text is split at the caret, so any selected text stays in place and the symbol
+                ' goes in front of it.
+                Dim ppart As String = GetWatermarkTextBox().Text.Substring(ptr)
 
-            GetWatermarkTextBox().Text = fpart & myDlg.retVal + ppart
+                GetWatermarkTextBox().Text = fpart & myDlg.retVal + ppart
 
-        End If
+            End If
         End Using
 
 

@@ -404,67 +404,67 @@ Partial Public Class WatermarkImage_MainForm
                                 _lastSourceFolder2 = GetLabel1().Text
                                 Dim renderedPreview As Bitmap
                                 Try
-                                ' Drawing happens on this copy, never on previewImage.
-                                ' previewImage stays open until its metadata and compression type
-                                ' have been read below.
-                                renderedPreview = New Bitmap(previewImage)
-                                If _setup.GetKeyValue(StringDecoder.ResolveString(512104660), StringDecoder.ResolveString(512105065), _ftpHost) = StringDecoder.ResolveString(513152454) Then
-                                    renderedPreview = ReplaceBitmap(renderedPreview, _imageEditor.ToGrayscaleCopy(renderedPreview))
-                                End If
+                                    ' Drawing happens on this copy, never on previewImage.
+                                    ' previewImage stays open until its metadata and compression type
+                                    ' have been read below.
+                                    renderedPreview = New Bitmap(previewImage)
+                                    If _setup.GetKeyValue(StringDecoder.ResolveString(512104660), StringDecoder.ResolveString(512105065), _ftpHost) = StringDecoder.ResolveString(513152454) Then
+                                        renderedPreview = ReplaceBitmap(renderedPreview, _imageEditor.ToGrayscaleCopy(renderedPreview))
+                                    End If
 
-                                ' Metadata is copied from the source only when this setting is
-                                ' exactly 1; any other value, or none, skips it.
-                                If _setup.GetKeyValueInt(StringDecoder.ResolveString(513149186), StringDecoder.ResolveString(512105065), _ftpHost, 0) = 1 Then
-                                    Dim pi() As System.Drawing.Imaging.PropertyItem = previewImage.PropertyItems
-                                    ApplyPropertyItems(renderedPreview, pi)
-                                End If
+                                    ' Metadata is copied from the source only when this setting is
+                                    ' exactly 1; any other value, or none, skips it.
+                                    If _setup.GetKeyValueInt(StringDecoder.ResolveString(513149186), StringDecoder.ResolveString(512105065), _ftpHost, 0) = 1 Then
+                                        Dim pi() As System.Drawing.Imaging.PropertyItem = previewImage.PropertyItems
+                                        ApplyPropertyItems(renderedPreview, pi)
+                                    End If
 
-                                ' Both resize branches need the option stored by
-                                ' HandleRenderOptionChanged from GetCheckBox80. If the second key
-                                ' matches, the image is resized before the watermark is drawn;
-                                ' otherwise the block further down resizes after it. Exactly one
-                                ' of the two runs.
-                                If _setup.GetKeyValue(StringDecoder.ResolveString(513148932), StringDecoder.ResolveString(512105065), _ftpHost) = StringDecoder.ResolveString(513152454) And _setup.GetKeyValue(StringDecoder.ResolveString(513158805), StringDecoder.ResolveString(512105065), _ftpHost) = StringDecoder.ResolveString(513152454) Then
-                                    ' A missing width or height setting falls back to the current
-                                    ' dimension. For example, a stored width of 800 with no height
-                                    ' gives 800 by the original height.
-                                    renderedPreview = ReplaceBitmap(renderedPreview, _imageEditor.ResizeBitmapSmooth(renderedPreview, _setup.GetKeyValueInt(StringDecoder.ResolveString(512104699), StringDecoder.ResolveString(512105065), _ftpHost, renderedPreview.Width), _setup.GetKeyValueInt(StringDecoder.ResolveString(512104603), StringDecoder.ResolveString(512105065), _ftpHost, renderedPreview.Height), _setup.GetKeyValue(StringDecoder.ResolveString(513148968), StringDecoder.ResolveString(512105065), _ftpHost) = StringDecoder.ResolveString(513152454)))
-                                End If
+                                    ' Both resize branches need the option stored by
+                                    ' HandleRenderOptionChanged from GetCheckBox80. If the second key
+                                    ' matches, the image is resized before the watermark is drawn;
+                                    ' otherwise the block further down resizes after it. Exactly one
+                                    ' of the two runs.
+                                    If _setup.GetKeyValue(StringDecoder.ResolveString(513148932), StringDecoder.ResolveString(512105065), _ftpHost) = StringDecoder.ResolveString(513152454) And _setup.GetKeyValue(StringDecoder.ResolveString(513158805), StringDecoder.ResolveString(512105065), _ftpHost) = StringDecoder.ResolveString(513152454) Then
+                                        ' A missing width or height setting falls back to the current
+                                        ' dimension. For example, a stored width of 800 with no height
+                                        ' gives 800 by the original height.
+                                        renderedPreview = ReplaceBitmap(renderedPreview, _imageEditor.ResizeBitmapSmooth(renderedPreview, _setup.GetKeyValueInt(StringDecoder.ResolveString(512104699), StringDecoder.ResolveString(512105065), _ftpHost, renderedPreview.Width), _setup.GetKeyValueInt(StringDecoder.ResolveString(512104603), StringDecoder.ResolveString(512105065), _ftpHost, renderedPreview.Height), _setup.GetKeyValue(StringDecoder.ResolveString(513148968), StringDecoder.ResolveString(512105065), _ftpHost) = StringDecoder.ResolveString(513152454)))
+                                    End If
 
-                                ApplyWatermark(renderedPreview, previewImage.PropertyItems)
+                                    ApplyWatermark(renderedPreview, previewImage.PropertyItems)
 
-                                Dim oLocation As Watermarker.watermarkLocation
-                                ' Draws a fixed text across the upper centre of the preview
-                                ' whenever any of these four flags is in the listed state. It is
-                                ' drawn on top of the user's watermark.
-                                If _hasCheckedExpiry = False Or _helpFlagC = False Or _helpFlagB = False Or _helpFlagD = True Then
-                                    oLocation.watermarkPosition = Watermarker.watermarkPositionEnum.UpperCenter
-                                    renderedPreview = ReplaceBitmap(renderedPreview, _fontBuilder.ApplyFittedTextWatermark(renderedPreview, StringDecoder.ResolveString(512104628), 0, StringDecoder.ResolveString(512104476), Color.White.ToArgb, Color.Black.ToArgb, Watermarker.TextEffect.Six, 2, 100, oLocation, 85, True, False, False, False, False, False))
-                                End If
+                                    Dim oLocation As Watermarker.watermarkLocation
+                                    ' Draws a fixed text across the upper centre of the preview
+                                    ' whenever any of these four flags is in the listed state. It is
+                                    ' drawn on top of the user's watermark.
+                                    If _hasCheckedExpiry = False Or _helpFlagC = False Or _helpFlagB = False Or _helpFlagD = True Then
+                                        oLocation.watermarkPosition = Watermarker.watermarkPositionEnum.UpperCenter
+                                        renderedPreview = ReplaceBitmap(renderedPreview, _fontBuilder.ApplyFittedTextWatermark(renderedPreview, StringDecoder.ResolveString(512104628), 0, StringDecoder.ResolveString(512104476), Color.White.ToArgb, Color.Black.ToArgb, Watermarker.TextEffect.Six, 2, 100, oLocation, 85, True, False, False, False, False, False))
+                                    End If
 
-                                Application.DoEvents()
+                                    Application.DoEvents()
 
-                                If _setup.GetKeyValue(StringDecoder.ResolveString(513148932), StringDecoder.ResolveString(512105065), _ftpHost) = StringDecoder.ResolveString(513152454) And _setup.GetKeyValue(StringDecoder.ResolveString(513158805), StringDecoder.ResolveString(512105065), _ftpHost) <> StringDecoder.ResolveString(513152454) Then
-                                    renderedPreview = ReplaceBitmap(renderedPreview, _imageEditor.ResizeBitmapSmooth(renderedPreview, _setup.GetKeyValueInt(StringDecoder.ResolveString(512104699), StringDecoder.ResolveString(512105065), _ftpHost, renderedPreview.Width), _setup.GetKeyValueInt(StringDecoder.ResolveString(512104603), StringDecoder.ResolveString(512105065), _ftpHost, renderedPreview.Height), _setup.GetKeyValue(StringDecoder.ResolveString(513148968), StringDecoder.ResolveString(512105065), _ftpHost) = StringDecoder.ResolveString(513152454)))
-                                End If
+                                    If _setup.GetKeyValue(StringDecoder.ResolveString(513148932), StringDecoder.ResolveString(512105065), _ftpHost) = StringDecoder.ResolveString(513152454) And _setup.GetKeyValue(StringDecoder.ResolveString(513158805), StringDecoder.ResolveString(512105065), _ftpHost) <> StringDecoder.ResolveString(513152454) Then
+                                        renderedPreview = ReplaceBitmap(renderedPreview, _imageEditor.ResizeBitmapSmooth(renderedPreview, _setup.GetKeyValueInt(StringDecoder.ResolveString(512104699), StringDecoder.ResolveString(512105065), _ftpHost, renderedPreview.Width), _setup.GetKeyValueInt(StringDecoder.ResolveString(512104603), StringDecoder.ResolveString(512105065), _ftpHost, renderedPreview.Height), _setup.GetKeyValue(StringDecoder.ResolveString(513148968), StringDecoder.ResolveString(512105065), _ftpHost) = StringDecoder.ResolveString(513152454)))
+                                    End If
 
-                                If _previewBitmap IsNot Nothing Then
-                                    _previewBitmap.Dispose()
-                                End If
+                                    If _previewBitmap IsNot Nothing Then
+                                        _previewBitmap.Dispose()
+                                    End If
 
-                                _previewPath = GetLabel1().Text
-                                ' Keeps a full-size copy before renderedPreview is shrunk to
-                                ' thumbnail size. UpdatePreviewButtonStatus enables the editing
-                                ' buttons only while this is not Nothing.
-                                _previewBitmap = renderedPreview.Clone
-                                ' Must be read before previewImage is disposed below.
-                                _compressionType = GetCompressionType(previewImage)
+                                    _previewPath = GetLabel1().Text
+                                    ' Keeps a full-size copy before renderedPreview is shrunk to
+                                    ' thumbnail size. UpdatePreviewButtonStatus enables the editing
+                                    ' buttons only while this is not Nothing.
+                                    _previewBitmap = renderedPreview.Clone
+                                    ' Must be read before previewImage is disposed below.
+                                    _compressionType = GetCompressionType(previewImage)
 
                                 Finally
-                                If previewImage IsNot Nothing Then
-                                    previewImage.Dispose()
-                                End If
-                                previewImage = Nothing
+                                    If previewImage IsNot Nothing Then
+                                        previewImage.Dispose()
+                                    End If
+                                    previewImage = Nothing
                                 End Try
                                 GC.Collect()
 
@@ -500,44 +500,44 @@ Partial Public Class WatermarkImage_MainForm
                                 ' Re-checked here because a batch can start while the render is in
                                 ' progress; the finished thumbnail is then not shown.
                                 Me.Invoke(New MethodInvoker(Sub()
-                                If _isBusy = False Then
-                                    Select Case getHKEYValueString(StringDecoder.ResolveString(512104464))
-                                        Case StringDecoder.ResolveString(513157540)
-                                            ' The old image is disposed before it is replaced, so
-                                            ' repeated previews do not pile up GDI bitmaps until
-                                            ' collection.
-                                            If GetPictureBox1().Image IsNot Nothing Then
-                                                GetPictureBox1().Image.Dispose()
-                                            End If
-                                            If GetPictureBox1() IsNot Nothing Then
-                                                GetPictureBox1().Image = renderedPreview
-                                            End If
-                                        Case StringDecoder.ResolveString(513157457)
-                                            If GetPreviewBox().Image IsNot Nothing Then
-                                                GetPreviewBox().Image.Dispose()
-                                            End If
-                                            If GetPreviewBox() IsNot Nothing Then
-                                                GetPreviewBox().Image = renderedPreview
-                                            End If
-                                        Case StringDecoder.ResolveString(513157506)
-                                            If GetPictureBox6().Image IsNot Nothing Then
-                                                GetPictureBox6().Image.Dispose()
-                                            End If
-                                            If GetPictureBox6() IsNot Nothing Then
-                                                GetPictureBox6().Image = renderedPreview
-                                            End If
-                                    End Select
+                                    If _isBusy = False Then
+                                        Select Case getHKEYValueString(StringDecoder.ResolveString(512104464))
+                                            Case StringDecoder.ResolveString(513157540)
+                                                ' The old image is disposed before it is replaced, so
+                                                ' repeated previews do not pile up GDI bitmaps until
+                                                ' collection.
+                                                If GetPictureBox1().Image IsNot Nothing Then
+                                                    GetPictureBox1().Image.Dispose()
+                                                End If
+                                                If GetPictureBox1() IsNot Nothing Then
+                                                    GetPictureBox1().Image = renderedPreview
+                                                End If
+                                            Case StringDecoder.ResolveString(513157457)
+                                                If GetPreviewBox().Image IsNot Nothing Then
+                                                    GetPreviewBox().Image.Dispose()
+                                                End If
+                                                If GetPreviewBox() IsNot Nothing Then
+                                                    GetPreviewBox().Image = renderedPreview
+                                                End If
+                                            Case StringDecoder.ResolveString(513157506)
+                                                If GetPictureBox6().Image IsNot Nothing Then
+                                                    GetPictureBox6().Image.Dispose()
+                                                End If
+                                                If GetPictureBox6() IsNot Nothing Then
+                                                    GetPictureBox6().Image = renderedPreview
+                                                End If
+                                        End Select
 
 
-                                    If getHKEYValueString(StringDecoder.ResolveString(512104450)) = StringDecoder.ResolveString(512104492) Then
-                                        If PictureBox4.Image IsNot Nothing Then
-                                            PictureBox4.Image.Dispose()
-                                        End If
-                                        If PictureBox4 IsNot Nothing Then
-                                            PictureBox4.Image = renderedPreview
+                                        If getHKEYValueString(StringDecoder.ResolveString(512104450)) = StringDecoder.ResolveString(512104492) Then
+                                            If PictureBox4.Image IsNot Nothing Then
+                                                PictureBox4.Image.Dispose()
+                                            End If
+                                            If PictureBox4 IsNot Nothing Then
+                                                PictureBox4.Image = renderedPreview
+                                            End If
                                         End If
                                     End If
-                                End If
                                 End Sub))
                             End If
                         End If

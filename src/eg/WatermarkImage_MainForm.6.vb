@@ -903,16 +903,16 @@ next1:
                         MyFtp.Connect()
                         Try
 
-                        MyFtp.ChangeWorkingDirectory(_setup.GetKeyValue(StringDecoder.ResolveString(512106052), StringDecoder.ResolveString(512105065), _ftpHost))
+                            MyFtp.ChangeWorkingDirectory(_setup.GetKeyValue(StringDecoder.ResolveString(512106052), StringDecoder.ResolveString(512105065), _ftpHost))
 
-                        Dim uploadIndex As Integer = 1
-                        For Each uploadFile As String In _watermarkFiles
-                            MyFtp.UploadFile(uploadFile, uploadFile.Substring(uploadFile.LastIndexOf(StringDecoder.ResolveString(512104928)) + 1))
-                            ' Same progress formula as 684. Any failed upload ends the loop, and
-                            ' the error goes to the message box at 746.
-                            UpdateProgress(CInt(uploadIndex / _watermarkFiles.Count * 100))
-                            uploadIndex += 1
-                        Next
+                            Dim uploadIndex As Integer = 1
+                            For Each uploadFile As String In _watermarkFiles
+                                MyFtp.UploadFile(uploadFile, uploadFile.Substring(uploadFile.LastIndexOf(StringDecoder.ResolveString(512104928)) + 1))
+                                ' Same progress formula as 684. Any failed upload ends the loop, and
+                                ' the error goes to the message box at 746.
+                                UpdateProgress(CInt(uploadIndex / _watermarkFiles.Count * 100))
+                                uploadIndex += 1
+                            Next
 
                         Finally
                             MyFtp.Close()
