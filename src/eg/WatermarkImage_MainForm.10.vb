@@ -100,7 +100,7 @@ Partial Public Class WatermarkImage_MainForm
             
             selectedIndexitemIndexWatermark = -1
             
-            _ftpHost = _setup.GetKeyValue(StringDecoder.ResolveString(512112023))
+            _selectedOutputType = _setup.GetKeyValue(StringDecoder.ResolveString(512112023))
             
             If _setup.GetKeyValueXML(StringDecoder.ResolveString(512105065)) IsNot Nothing Then
             
@@ -115,7 +115,7 @@ Partial Public Class WatermarkImage_MainForm
                     Dim itemChoice As Integer = GetCheckedListBox24.Items.Add(singleNode(StringDecoder.ResolveString(513147183)).InnerText)
                     ' The saved key is compared with every entry, so if several match, the last
                     ' one is selected. No match keeps -1 and leaves the selection as it is.
-                    If _ftpHost = singleNode(StringDecoder.ResolveString(512103613)).InnerText Then
+                    If _selectedOutputType = singleNode(StringDecoder.ResolveString(512103613)).InnerText Then
                         
                         selectedIndexitemIndexWatermark = itemChoice
                     End If
@@ -159,7 +159,7 @@ Partial Public Class WatermarkImage_MainForm
             ' the loop.
             selectedIndexitemIndexWatermark = -1
             
-            _ftpPath = _setup.GetKeyValue(StringDecoder.ResolveString(512111959))
+            _selectedWatermark = _setup.GetKeyValue(StringDecoder.ResolveString(512111959))
             
             If _setup.GetKeyValueXML(StringDecoder.ResolveString(513147143)) IsNot Nothing Then
             
@@ -170,7 +170,7 @@ Partial Public Class WatermarkImage_MainForm
                 
                 For Each folderNode As XmlElement In _setup.GetKeyValueXML(StringDecoder.ResolveString(513147143))
                     Dim folderItem As Integer = OutputFolderCheckedListBox.Items.Add(folderNode(StringDecoder.ResolveString(513147183)).InnerText)
-                    If _ftpPath = folderNode(StringDecoder.ResolveString(512103613)).InnerText Then
+                    If _selectedWatermark = folderNode(StringDecoder.ResolveString(512103613)).InnerText Then
                         selectedIndexitemIndexWatermark = folderItem
                     End If
                     
@@ -231,14 +231,14 @@ Partial Public Class WatermarkImage_MainForm
     
     
     Private Sub OnOpacityChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        ' Per-folder values are keyed by _ftpPath and per-watermark values by _ftpHost, so each
+        ' Per-folder values are keyed by _selectedWatermark and per-watermark values by _selectedOutputType, so each
         ' handler writes to the entry selected when it fires.
-        _setup.SetKeyValuePair(StringDecoder.ResolveString(512112464), GetImageScaleInput.Value.ToString, StringDecoder.ResolveString(513147143), _ftpPath)
+        _setup.SetKeyValuePair(StringDecoder.ResolveString(512112464), GetImageScaleInput.Value.ToString, StringDecoder.ResolveString(513147143), _selectedWatermark)
         renderPreviewOfWatermarkImage()
     End Sub
     
     Private Sub OnOutputFormatChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        _setup.SetKeyValuePair(StringDecoder.ResolveString(512100839), GetComboBox44.SelectedIndex.ToString, StringDecoder.ResolveString(512105065), _ftpHost)
+        _setup.SetKeyValuePair(StringDecoder.ResolveString(512100839), GetComboBox44.SelectedIndex.ToString, StringDecoder.ResolveString(512105065), _selectedOutputType)
         
         updateOutputFormats()
         setStartButtonStatus()
@@ -284,12 +284,12 @@ Partial Public Class WatermarkImage_MainForm
     End Sub
     
     Private Sub OnSourceOptionChanged(ByVal sender As Object, ByVal e As System.EventArgs)
-        _setup.SetKeyValuePair(StringDecoder.ResolveString(513149060), GetCheckBox46.Checked, StringDecoder.ResolveString(512105065), _ftpHost)
+        _setup.SetKeyValuePair(StringDecoder.ResolveString(513149060), GetCheckBox46.Checked, StringDecoder.ResolveString(512105065), _selectedOutputType)
         setStartButtonStatus()
     End Sub
     
     Private Sub OnSizeValueChanged(ByVal sender As Object, ByVal e As System.EventArgs)
-        _setup.SetKeyValuePair(StringDecoder.ResolveString(512101704), GetNumericUpDown40.Value.ToString, StringDecoder.ResolveString(512105065), _ftpHost)
+        _setup.SetKeyValuePair(StringDecoder.ResolveString(512101704), GetNumericUpDown40.Value.ToString, StringDecoder.ResolveString(512105065), _selectedOutputType)
         setStartButtonStatus()
     End Sub
     
@@ -308,12 +308,12 @@ Partial Public Class WatermarkImage_MainForm
     
     Private Sub OnPreviewOptionChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
         renderPreviewOfWatermarkImage()
-        _setup.SetKeyValuePair(StringDecoder.ResolveString(513149186), GetCheckBox36.Checked, StringDecoder.ResolveString(512105065), _ftpHost)
+        _setup.SetKeyValuePair(StringDecoder.ResolveString(513149186), GetCheckBox36.Checked, StringDecoder.ResolveString(512105065), _selectedOutputType)
     End Sub
     
     
     Private Sub OnOutputOptionChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        _setup.SetKeyValuePair(StringDecoder.ResolveString(513149386), GetTileCheck.Checked, StringDecoder.ResolveString(513147143), _ftpPath)
+        _setup.SetKeyValuePair(StringDecoder.ResolveString(513149386), GetTileCheck.Checked, StringDecoder.ResolveString(513147143), _selectedWatermark)
         setStartButtonStatus()
     End Sub
     
@@ -358,7 +358,7 @@ Partial Public Class WatermarkImage_MainForm
         
         ' This is saved as a signed ARGB decimal, so opaque red is stored as -65536. The text
         ' colour is kept under the output folder entry, not the watermark.
-        _setup.SetKeyValuePair(StringDecoder.ResolveString(512112506), SelectColorChooser.Color.ToArgb.ToString, StringDecoder.ResolveString(513147143), _ftpPath)
+        _setup.SetKeyValuePair(StringDecoder.ResolveString(512112506), SelectColorChooser.Color.ToArgb.ToString, StringDecoder.ResolveString(513147143), _selectedWatermark)
         updateWatermarkTextPreviewColour()
         renderPreviewOfWatermarkImage()
     End Sub
@@ -386,7 +386,7 @@ Partial Public Class WatermarkImage_MainForm
             GetCheckBox6.Checked = False
             setBorderControls()
         End If
-        _setup.SetKeyValuePair(StringDecoder.ResolveString(513149204), GetEnableImageCheck.Checked, StringDecoder.ResolveString(513147143), _ftpPath)
+        _setup.SetKeyValuePair(StringDecoder.ResolveString(513149204), GetEnableImageCheck.Checked, StringDecoder.ResolveString(513147143), _selectedWatermark)
         renderPreviewOfWatermarkImage()
     End Sub
     
@@ -396,7 +396,7 @@ Partial Public Class WatermarkImage_MainForm
             GetCheckBox6.Checked = False
             setBorderControls()
         End If
-        _setup.SetKeyValuePair(StringDecoder.ResolveString(513149345), WatermarkBehind_BorderAroundCheckbox.Checked, StringDecoder.ResolveString(513147143), _ftpPath)
+        _setup.SetKeyValuePair(StringDecoder.ResolveString(513149345), WatermarkBehind_BorderAroundCheckbox.Checked, StringDecoder.ResolveString(513147143), _selectedWatermark)
         renderPreviewOfWatermarkImage()
     End Sub
     
@@ -551,7 +551,7 @@ Partial Public Class WatermarkImage_MainForm
     
     Private Sub OnBorderEnabledChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
         renderPreviewOfWatermarkImage()
-        _setup.SetKeyValuePair(StringDecoder.ResolveString(513149371), GetCheckBox6.Checked, StringDecoder.ResolveString(513147143), _ftpPath)
+        _setup.SetKeyValuePair(StringDecoder.ResolveString(513149371), GetCheckBox6.Checked, StringDecoder.ResolveString(513147143), _selectedWatermark)
         setBorderControls()
     End Sub
     
@@ -595,7 +595,7 @@ Partial Public Class WatermarkImage_MainForm
 
         My.Settings.CustomColours = String.Join(",", Array.ConvertAll(Of Integer, String)(CustomColoursArray, Function(number) number.ToString))
         
-        _setup.SetKeyValuePair(StringDecoder.ResolveString(513161973), SelectColorChooser.Color.ToArgb.ToString, StringDecoder.ResolveString(513147143), _ftpPath)
+        _setup.SetKeyValuePair(StringDecoder.ResolveString(513161973), SelectColorChooser.Color.ToArgb.ToString, StringDecoder.ResolveString(513147143), _selectedWatermark)
         updateWatermarkTextPreviewColour()
         renderPreviewOfWatermarkImage()
         setStartButtonStatus()

@@ -35,7 +35,7 @@ Partial Public Class WatermarkImage_MainForm
 
         ' This reads the shadow offset input, although the handler is named for opacity. The value
         ' is stored as text via ToString, and the setting is saved before the preview is redrawn.
-        _setup.SetKeyValuePair(StringDecoder.ResolveString(512100606), CStr(GetShadowOffsetInput().Value.ToString), StringDecoder.ResolveString(513147143), _ftpPath)
+        _setup.SetKeyValuePair(StringDecoder.ResolveString(512100606), CStr(GetShadowOffsetInput().Value.ToString), StringDecoder.ResolveString(513147143), _selectedWatermark)
 
         renderPreviewOfWatermarkImage()
 
@@ -45,7 +45,7 @@ Partial Public Class WatermarkImage_MainForm
     Private Sub OnScaleValueChanged(ByVal sender As Object, ByVal e As System.EventArgs)
 
         ' Same pattern as above, with the rotation input's value stored as text.
-        _setup.SetKeyValuePair(StringDecoder.ResolveString(512100570), CStr(GetRotationInput().Value.ToString), StringDecoder.ResolveString(513147143), _ftpPath)
+        _setup.SetKeyValuePair(StringDecoder.ResolveString(512100570), CStr(GetRotationInput().Value.ToString), StringDecoder.ResolveString(513147143), _selectedWatermark)
 
         renderPreviewOfWatermarkImage()
 
@@ -82,7 +82,7 @@ Partial Public Class WatermarkImage_MainForm
 
         ' The setting is saved first. Then the border controls are refreshed and the preview is
         ' redrawn.
-        _setup.SetKeyValuePair(StringDecoder.ResolveString(513149400), CBool(GetReplaceExistingCheck().Checked), StringDecoder.ResolveString(513147143), _ftpPath)
+        _setup.SetKeyValuePair(StringDecoder.ResolveString(513149400), CBool(GetReplaceExistingCheck().Checked), StringDecoder.ResolveString(513147143), _selectedWatermark)
         RefreshBorderControls()
         renderPreviewOfWatermarkImage()
 
@@ -101,7 +101,7 @@ Partial Public Class WatermarkImage_MainForm
 
         ' The font size input's value is stored as text under this key. The preview is then
         ' redrawn.
-        _setup.SetKeyValuePair(StringDecoder.ResolveString(512112418), CStr(GetFontSizeInput().Value.ToString), StringDecoder.ResolveString(513147143), _ftpPath)
+        _setup.SetKeyValuePair(StringDecoder.ResolveString(512112418), CStr(GetFontSizeInput().Value.ToString), StringDecoder.ResolveString(513147143), _selectedWatermark)
 
         renderPreviewOfWatermarkImage()
 

@@ -20,14 +20,14 @@ Partial Public Class WatermarkImage_MainForm
 #End Region
 
     ''' <summary>
-    ''' This fills every option control from the currently selected profile (_ftpPath). With no
+    ''' This fills every option control from the currently selected profile (_selectedWatermark). With no
     ''' profile selected, the option groups are disabled and nothing is read.
     ''' </summary>
     Private Sub InitControlStatus()
         ' Invert3D starts disabled. It is enabled only further down, once a loaded profile has
         ' replace-existing checked.
         GetInvert3DCheckBox.Enabled = False
-        If _ftpPath = String.Empty Then
+        If _selectedWatermark = String.Empty Then
             GetGroupBox6.Enabled = False
             GetGroupBox2.Enabled = False
             GetButtonsGroup.Enabled = False
@@ -45,34 +45,34 @@ Partial Public Class WatermarkImage_MainForm
             GetPositionGroup.Enabled = True
             'Now check for startup features
             Try
-                GetShadowOffsetInput.Value = _setup.GetKeyValueInt(StringDecoder.ResolveString(512100606), StringDecoder.ResolveString(513147143), _ftpPath, 0)
-                GetRotationInput.Value = _setup.GetKeyValueInt(StringDecoder.ResolveString(512100570), StringDecoder.ResolveString(513147143), _ftpPath, 0)
+                GetShadowOffsetInput.Value = _setup.GetKeyValueInt(StringDecoder.ResolveString(512100606), StringDecoder.ResolveString(513147143), _selectedWatermark, 0)
+                GetRotationInput.Value = _setup.GetKeyValueInt(StringDecoder.ResolveString(512100570), StringDecoder.ResolveString(513147143), _selectedWatermark, 0)
 
-                If _setup.GetKeyValue(StringDecoder.ResolveString(513149386), StringDecoder.ResolveString(513147143), _ftpPath) = StringDecoder.ResolveString(513152454) Then
+                If _setup.GetKeyValue(StringDecoder.ResolveString(513149386), StringDecoder.ResolveString(513147143), _selectedWatermark) = StringDecoder.ResolveString(513152454) Then
                     GetTileCheck.Checked = True
                 Else
                     GetTileCheck.Checked = False
                 End If
 
-                GetButton13.ForeColor = System.Drawing.Color.FromArgb(_setup.GetKeyValueInt(StringDecoder.ResolveString(513161973), StringDecoder.ResolveString(513147143), _ftpPath, Color.Black.ToArgb))
-                GetBrowseImageButton.ForeColor = System.Drawing.Color.FromArgb(_setup.GetKeyValueInt(StringDecoder.ResolveString(512112506), StringDecoder.ResolveString(513147143), _ftpPath, Color.Black.ToArgb))
-                GetApplyButton.ForeColor = System.Drawing.Color.FromArgb(_setup.GetKeyValueInt(StringDecoder.ResolveString(513150316), StringDecoder.ResolveString(513147143), _ftpPath, Color.Black.ToArgb))
+                GetButton13.ForeColor = System.Drawing.Color.FromArgb(_setup.GetKeyValueInt(StringDecoder.ResolveString(513161973), StringDecoder.ResolveString(513147143), _selectedWatermark, Color.Black.ToArgb))
+                GetBrowseImageButton.ForeColor = System.Drawing.Color.FromArgb(_setup.GetKeyValueInt(StringDecoder.ResolveString(512112506), StringDecoder.ResolveString(513147143), _selectedWatermark, Color.Black.ToArgb))
+                GetApplyButton.ForeColor = System.Drawing.Color.FromArgb(_setup.GetKeyValueInt(StringDecoder.ResolveString(513150316), StringDecoder.ResolveString(513147143), _selectedWatermark, Color.Black.ToArgb))
 
-                GetQualityInput.Value = _setup.GetKeyValueInt(StringDecoder.ResolveString(512112195), StringDecoder.ResolveString(513147143), _ftpPath, 1)
+                GetQualityInput.Value = _setup.GetKeyValueInt(StringDecoder.ResolveString(512112195), StringDecoder.ResolveString(513147143), _selectedWatermark, 1)
 
-                If _setup.GetKeyValue(StringDecoder.ResolveString(513148895), StringDecoder.ResolveString(513147143), _ftpPath) = StringDecoder.ResolveString(513152454) Then
+                If _setup.GetKeyValue(StringDecoder.ResolveString(513148895), StringDecoder.ResolveString(513147143), _selectedWatermark) = StringDecoder.ResolveString(513152454) Then
                     GetJpegFormatRadio.Checked = True
                 Else
                     GetJpegFormatRadio.Checked = False
                 End If
 
-                If _setup.GetKeyValue(StringDecoder.ResolveString(513153051), StringDecoder.ResolveString(513147143), _ftpPath) = StringDecoder.ResolveString(513152454) Then
+                If _setup.GetKeyValue(StringDecoder.ResolveString(513153051), StringDecoder.ResolveString(513147143), _selectedWatermark) = StringDecoder.ResolveString(513152454) Then
                     GetHighQualityRadio.Checked = True
                 Else
                     GetHighQualityRadio.Checked = False
                 End If
 
-                If _setup.GetKeyValue(StringDecoder.ResolveString(513153277), StringDecoder.ResolveString(513147143), _ftpPath) = StringDecoder.ResolveString(513152454) Then
+                If _setup.GetKeyValue(StringDecoder.ResolveString(513153277), StringDecoder.ResolveString(513147143), _selectedWatermark) = StringDecoder.ResolveString(513152454) Then
                     GetDefaultOptionRadio.Checked = True
                 Else
                     GetDefaultOptionRadio.Checked = False
@@ -83,36 +83,36 @@ Partial Public Class WatermarkImage_MainForm
                 ' around the single write and lowered again before the radio changes.
                 If Me.GetJpegFormatRadio.Checked = False And Me.GetHighQualityRadio.Checked = False And Me.GetDefaultOptionRadio.Checked = False Then
                     Me._setup.WriteWhileInitializing = True
-                    Me._setup.SetKeyValuePair(StringDecoder.ResolveString(513153277), True, StringDecoder.ResolveString(513147143), _ftpPath)
+                    Me._setup.SetKeyValuePair(StringDecoder.ResolveString(513153277), True, StringDecoder.ResolveString(513147143), _selectedWatermark)
                     Me._setup.WriteWhileInitializing = False
                     Me.GetDefaultOptionRadio.Checked = True
                 End If
 
-                If _setup.GetKeyValue(StringDecoder.ResolveString(513148570), StringDecoder.ResolveString(513147143), _ftpPath) = StringDecoder.ResolveString(513152454) Then
+                If _setup.GetKeyValue(StringDecoder.ResolveString(513148570), StringDecoder.ResolveString(513147143), _selectedWatermark) = StringDecoder.ResolveString(513152454) Then
                     GetRadioButton3.Checked = True
                 Else
                     GetRadioButton3.Checked = False
                 End If
 
-                If _setup.GetKeyValue(StringDecoder.ResolveString(513148531), StringDecoder.ResolveString(513147143), _ftpPath) = StringDecoder.ResolveString(513152454) Then
+                If _setup.GetKeyValue(StringDecoder.ResolveString(513148531), StringDecoder.ResolveString(513147143), _selectedWatermark) = StringDecoder.ResolveString(513152454) Then
                     GetRadioButton4.Checked = True
                 Else
                     GetRadioButton4.Checked = False
                 End If
 
-                If _setup.GetKeyValue(StringDecoder.ResolveString(513158403), StringDecoder.ResolveString(513147143), _ftpPath) = StringDecoder.ResolveString(513152454) Then
+                If _setup.GetKeyValue(StringDecoder.ResolveString(513158403), StringDecoder.ResolveString(513147143), _selectedWatermark) = StringDecoder.ResolveString(513152454) Then
                     RadioButton5.Checked = True
                 Else
                     RadioButton5.Checked = False
                 End If
 
-                If _setup.GetKeyValue(StringDecoder.ResolveString(513148750), StringDecoder.ResolveString(513147143), _ftpPath) = StringDecoder.ResolveString(513152454) Then
+                If _setup.GetKeyValue(StringDecoder.ResolveString(513148750), StringDecoder.ResolveString(513147143), _selectedWatermark) = StringDecoder.ResolveString(513152454) Then
                     GetRadioButton1.Checked = True
                 Else
                     GetRadioButton1.Checked = False
                 End If
 
-                If _setup.GetKeyValue(StringDecoder.ResolveString(513148632), StringDecoder.ResolveString(513147143), _ftpPath) = StringDecoder.ResolveString(513152454) Then
+                If _setup.GetKeyValue(StringDecoder.ResolveString(513148632), StringDecoder.ResolveString(513147143), _selectedWatermark) = StringDecoder.ResolveString(513152454) Then
                     GetRadioButton2.Checked = True
                 Else
                     GetRadioButton2.Checked = False
@@ -122,25 +122,25 @@ Partial Public Class WatermarkImage_MainForm
                 ' tests the stored values, not the radios, so a key holding any other non-empty
                 ' text does not trigger this default. The chosen default is written back so the
                 ' next load and setControlStatus see it.
-                If _setup.GetKeyValue(StringDecoder.ResolveString(513148570), StringDecoder.ResolveString(513147143), _ftpPath) = String.Empty AndAlso _
-                   _setup.GetKeyValue(StringDecoder.ResolveString(513148531), StringDecoder.ResolveString(513147143), _ftpPath) = String.Empty AndAlso _
-                   _setup.GetKeyValue(StringDecoder.ResolveString(513158403), StringDecoder.ResolveString(513147143), _ftpPath) = String.Empty AndAlso _
-                   _setup.GetKeyValue(StringDecoder.ResolveString(513148750), StringDecoder.ResolveString(513147143), _ftpPath) = String.Empty AndAlso _
-                   _setup.GetKeyValue(StringDecoder.ResolveString(513148632), StringDecoder.ResolveString(513147143), _ftpPath) = String.Empty Then
+                If _setup.GetKeyValue(StringDecoder.ResolveString(513148570), StringDecoder.ResolveString(513147143), _selectedWatermark) = String.Empty AndAlso _
+                   _setup.GetKeyValue(StringDecoder.ResolveString(513148531), StringDecoder.ResolveString(513147143), _selectedWatermark) = String.Empty AndAlso _
+                   _setup.GetKeyValue(StringDecoder.ResolveString(513158403), StringDecoder.ResolveString(513147143), _selectedWatermark) = String.Empty AndAlso _
+                   _setup.GetKeyValue(StringDecoder.ResolveString(513148750), StringDecoder.ResolveString(513147143), _selectedWatermark) = String.Empty AndAlso _
+                   _setup.GetKeyValue(StringDecoder.ResolveString(513148632), StringDecoder.ResolveString(513147143), _selectedWatermark) = String.Empty Then
 
                     Me.GetRadioButton4.Checked = True
                     Me._setup.WriteWhileInitializing = True
-                    Me._setup.SetKeyValuePair(StringDecoder.ResolveString(513148531), GetRadioButton4.Checked, StringDecoder.ResolveString(513147143), _ftpPath)
+                    Me._setup.SetKeyValuePair(StringDecoder.ResolveString(513148531), GetRadioButton4.Checked, StringDecoder.ResolveString(513147143), _selectedWatermark)
                     Me._setup.WriteWhileInitializing = False
                 End If
 
-                If _setup.GetKeyValue(StringDecoder.ResolveString(513158769), StringDecoder.ResolveString(513147143), _ftpPath) = StringDecoder.ResolveString(513152454) Then
+                If _setup.GetKeyValue(StringDecoder.ResolveString(513158769), StringDecoder.ResolveString(513147143), _selectedWatermark) = StringDecoder.ResolveString(513152454) Then
                     RadioButton2.Checked = True
                 Else
                     RadioButton2.Checked = False
                 End If
 
-                If _setup.GetKeyValue(StringDecoder.ResolveString(513158671), StringDecoder.ResolveString(513147143), _ftpPath) = StringDecoder.ResolveString(513152454) Then
+                If _setup.GetKeyValue(StringDecoder.ResolveString(513158671), StringDecoder.ResolveString(513147143), _selectedWatermark) = StringDecoder.ResolveString(513152454) Then
                     RadioButton1.Checked = True
                 Else
                     RadioButton1.Checked = False
@@ -151,59 +151,59 @@ Partial Public Class WatermarkImage_MainForm
                 If Me.RadioButton2.Checked = False AndAlso Me.RadioButton1.Checked = False Then
                     Me.RadioButton2.Checked = True
                     Me._setup.WriteWhileInitializing = True
-                    Me._setup.SetKeyValuePair(StringDecoder.ResolveString(513158769), RadioButton2.Checked, StringDecoder.ResolveString(513147143), _ftpPath)
+                    Me._setup.SetKeyValuePair(StringDecoder.ResolveString(513158769), RadioButton2.Checked, StringDecoder.ResolveString(513147143), _selectedWatermark)
                     Me._setup.WriteWhileInitializing = False
                 End If
 
-                If _setup.GetKeyValue(StringDecoder.ResolveString(512104889), StringDecoder.ResolveString(513147143), _ftpPath) = StringDecoder.ResolveString(513152454) Then
+                If _setup.GetKeyValue(StringDecoder.ResolveString(512104889), StringDecoder.ResolveString(513147143), _selectedWatermark) = StringDecoder.ResolveString(513152454) Then
                     GetXYResizeCheck.Checked = True
                 Else
                     GetXYResizeCheck.Checked = False
                 End If
 
-                If _setup.GetKeyValue(StringDecoder.ResolveString(513149204), StringDecoder.ResolveString(513147143), _ftpPath) = StringDecoder.ResolveString(513152454) Then
+                If _setup.GetKeyValue(StringDecoder.ResolveString(513149204), StringDecoder.ResolveString(513147143), _selectedWatermark) = StringDecoder.ResolveString(513152454) Then
                     GetEnableImageCheck.Checked = True
                 Else
                     GetEnableImageCheck.Checked = False
                 End If
 
-                If _setup.GetKeyValue(StringDecoder.ResolveString(513149345), StringDecoder.ResolveString(513147143), _ftpPath) = StringDecoder.ResolveString(513152454) Then
+                If _setup.GetKeyValue(StringDecoder.ResolveString(513149345), StringDecoder.ResolveString(513147143), _selectedWatermark) = StringDecoder.ResolveString(513152454) Then
                     GetMultilineCheck.Checked = True
                 Else
                     GetMultilineCheck.Checked = False
                 End If
 
-                If _setup.GetKeyValue(StringDecoder.ResolveString(513149371), StringDecoder.ResolveString(513147143), _ftpPath) = StringDecoder.ResolveString(513152454) Then
+                If _setup.GetKeyValue(StringDecoder.ResolveString(513149371), StringDecoder.ResolveString(513147143), _selectedWatermark) = StringDecoder.ResolveString(513152454) Then
                     GetCheckBox6.Checked = True
                 Else
                     GetCheckBox6.Checked = False
                 End If
 
-                If _setup.GetKeyValue(StringDecoder.ResolveString(513149418), StringDecoder.ResolveString(513147143), _ftpPath) = StringDecoder.ResolveString(513152454) Then
+                If _setup.GetKeyValue(StringDecoder.ResolveString(513149418), StringDecoder.ResolveString(513147143), _selectedWatermark) = StringDecoder.ResolveString(513152454) Then
                     GetCheckBox5.Checked = True
                 Else
                     GetCheckBox5.Checked = False
                 End If
 
-                If _setup.GetKeyValue(StringDecoder.ResolveString(513149327), StringDecoder.ResolveString(513147143), _ftpPath) = StringDecoder.ResolveString(513152454) Then
+                If _setup.GetKeyValue(StringDecoder.ResolveString(513149327), StringDecoder.ResolveString(513147143), _selectedWatermark) = StringDecoder.ResolveString(513152454) Then
                     GetCheckBox4.Checked = True
                 Else
                     GetCheckBox4.Checked = False
                 End If
 
-                If _setup.GetKeyValue(StringDecoder.ResolveString(513149086), StringDecoder.ResolveString(513147143), _ftpPath) = StringDecoder.ResolveString(513152454) Then
+                If _setup.GetKeyValue(StringDecoder.ResolveString(513149086), StringDecoder.ResolveString(513147143), _selectedWatermark) = StringDecoder.ResolveString(513152454) Then
                     GetAlignTopCheck.Checked = True
                 Else
                     GetAlignTopCheck.Checked = False
                 End If
 
-                If _setup.GetKeyValue(StringDecoder.ResolveString(513161004), StringDecoder.ResolveString(513147143), _ftpPath) = StringDecoder.ResolveString(513152454) Then
+                If _setup.GetKeyValue(StringDecoder.ResolveString(513161004), StringDecoder.ResolveString(513147143), _selectedWatermark) = StringDecoder.ResolveString(513152454) Then
                     GetUnderlinedCheckBox.Checked = True
                 Else
                     GetUnderlinedCheckBox.Checked = False
                 End If
 
-                If _setup.GetKeyValue(StringDecoder.ResolveString(513149294), StringDecoder.ResolveString(513147143), _ftpPath) = StringDecoder.ResolveString(513152454) Then
+                If _setup.GetKeyValue(StringDecoder.ResolveString(513149294), StringDecoder.ResolveString(513147143), _selectedWatermark) = StringDecoder.ResolveString(513152454) Then
                     GetImageAsTileCheck.Checked = True
                 Else
                     GetImageAsTileCheck.Checked = False
@@ -211,7 +211,7 @@ Partial Public Class WatermarkImage_MainForm
 
                 ' The test is inverted compared with the others, so a missing or empty key selects
                 ' RadioButton4. Only the matching value selects RadioButton3.
-                If _setup.GetKeyValue(StringDecoder.ResolveString(512112557), StringDecoder.ResolveString(513147143), _ftpPath) <> StringDecoder.ResolveString(513152454) Then
+                If _setup.GetKeyValue(StringDecoder.ResolveString(512112557), StringDecoder.ResolveString(513147143), _selectedWatermark) <> StringDecoder.ResolveString(513152454) Then
                     RadioButton4.Checked = True
                     RadioButton3.Checked = False
                 Else
@@ -219,7 +219,7 @@ Partial Public Class WatermarkImage_MainForm
                     RadioButton3.Checked = True
                 End If
 
-                If _setup.GetKeyValue(StringDecoder.ResolveString(513149400), StringDecoder.ResolveString(513147143), _ftpPath) = StringDecoder.ResolveString(513152454) Then
+                If _setup.GetKeyValue(StringDecoder.ResolveString(513149400), StringDecoder.ResolveString(513147143), _selectedWatermark) = StringDecoder.ResolveString(513152454) Then
                     GetReplaceExistingCheck.Checked = True
                 Else
                     GetReplaceExistingCheck.Checked = False
@@ -234,88 +234,88 @@ Partial Public Class WatermarkImage_MainForm
                 End If
 
 
-                If _setup.GetKeyValue(StringDecoder.ResolveString(513149174), StringDecoder.ResolveString(513147143), _ftpPath) = StringDecoder.ResolveString(513152454) Then
+                If _setup.GetKeyValue(StringDecoder.ResolveString(513149174), StringDecoder.ResolveString(513147143), _selectedWatermark) = StringDecoder.ResolveString(513152454) Then
                     GetInvert3DCheckBox.Checked = True
                 Else
                     GetInvert3DCheckBox.Checked = False
                 End If
 
-                If _setup.GetKeyValue(StringDecoder.ResolveString(513160973), StringDecoder.ResolveString(513147143), _ftpPath) = StringDecoder.ResolveString(513152454) Then
+                If _setup.GetKeyValue(StringDecoder.ResolveString(513160973), StringDecoder.ResolveString(513147143), _selectedWatermark) = StringDecoder.ResolveString(513152454) Then
                     GetShadowCheck.Checked = True
                 Else
                     GetShadowCheck.Checked = False
                 End If
 
-                If _setup.GetKeyValue(StringDecoder.ResolveString(513161068), StringDecoder.ResolveString(513147143), _ftpPath) = StringDecoder.ResolveString(513152454) Then
+                If _setup.GetKeyValue(StringDecoder.ResolveString(513161068), StringDecoder.ResolveString(513147143), _selectedWatermark) = StringDecoder.ResolveString(513152454) Then
                     GetImageOptionCheck.Checked = True
                 Else
                     GetImageOptionCheck.Checked = False
                 End If
 
-                If _setup.GetKeyValue(StringDecoder.ResolveString(513158505), StringDecoder.ResolveString(513147143), _ftpPath) = StringDecoder.ResolveString(513152454) Then
+                If _setup.GetKeyValue(StringDecoder.ResolveString(513158505), StringDecoder.ResolveString(513147143), _selectedWatermark) = StringDecoder.ResolveString(513152454) Then
                     GetPixelRadio.Checked = True
                 Else
                     GetPixelRadio.Checked = False
                 End If
 
-                If _setup.GetKeyValue(StringDecoder.ResolveString(513158751), StringDecoder.ResolveString(513147143), _ftpPath) = StringDecoder.ResolveString(513152454) Then
+                If _setup.GetKeyValue(StringDecoder.ResolveString(513158751), StringDecoder.ResolveString(513147143), _selectedWatermark) = StringDecoder.ResolveString(513152454) Then
                     GetPercentRadio.Checked = True
                 Else
                     GetPercentRadio.Checked = False
                 End If
 
-                If _setup.GetKeyValue(StringDecoder.ResolveString(513158646), StringDecoder.ResolveString(513147143), _ftpPath) = StringDecoder.ResolveString(513152454) Then
+                If _setup.GetKeyValue(StringDecoder.ResolveString(513158646), StringDecoder.ResolveString(513147143), _selectedWatermark) = StringDecoder.ResolveString(513152454) Then
                     GetStretchRadio.Checked = True
                 Else
                     GetStretchRadio.Checked = False
                 End If
 
-                If _setup.GetKeyValue(StringDecoder.ResolveString(513158524), StringDecoder.ResolveString(513147143), _ftpPath) = StringDecoder.ResolveString(513152454) Then
+                If _setup.GetKeyValue(StringDecoder.ResolveString(513158524), StringDecoder.ResolveString(513147143), _selectedWatermark) = StringDecoder.ResolveString(513152454) Then
                     GetImageBackgroundTextCheck.Checked = True
                 Else
                     GetImageBackgroundTextCheck.Checked = False
                 End If
 
-                If _setup.GetKeyValue(StringDecoder.ResolveString(513158834), StringDecoder.ResolveString(513147143), _ftpPath) = StringDecoder.ResolveString(513152454) Then
+                If _setup.GetKeyValue(StringDecoder.ResolveString(513158834), StringDecoder.ResolveString(513147143), _selectedWatermark) = StringDecoder.ResolveString(513152454) Then
                     GetTopRightRadio.Checked = True
                 Else
                     GetTopRightRadio.Checked = False
                 End If
 
-                If _setup.GetKeyValue(StringDecoder.ResolveString(513158601), StringDecoder.ResolveString(513147143), _ftpPath) = StringDecoder.ResolveString(513152454) Then
+                If _setup.GetKeyValue(StringDecoder.ResolveString(513158601), StringDecoder.ResolveString(513147143), _selectedWatermark) = StringDecoder.ResolveString(513152454) Then
                     GetTopLeftRadio.Checked = True
                 Else
                     GetTopLeftRadio.Checked = False
                 End If
 
-                If _setup.GetKeyValue(StringDecoder.ResolveString(513158422), StringDecoder.ResolveString(513147143), _ftpPath) = StringDecoder.ResolveString(513152454) Then
+                If _setup.GetKeyValue(StringDecoder.ResolveString(513158422), StringDecoder.ResolveString(513147143), _selectedWatermark) = StringDecoder.ResolveString(513152454) Then
                     GetTiledRadio.Checked = True
                 Else
                     GetTiledRadio.Checked = False
                 End If
 
-                If _setup.GetKeyValue(StringDecoder.ResolveString(513158724), StringDecoder.ResolveString(513147143), _ftpPath) = StringDecoder.ResolveString(513152454) Then
+                If _setup.GetKeyValue(StringDecoder.ResolveString(513158724), StringDecoder.ResolveString(513147143), _selectedWatermark) = StringDecoder.ResolveString(513152454) Then
                     GetTextOutlineCheck.Checked = True
                 Else
                     GetTextOutlineCheck.Checked = False
                 End If
 
-                If _setup.GetKeyValue(StringDecoder.ResolveString(513158627), StringDecoder.ResolveString(513147143), _ftpPath) = StringDecoder.ResolveString(513152454) Then
+                If _setup.GetKeyValue(StringDecoder.ResolveString(513158627), StringDecoder.ResolveString(513147143), _selectedWatermark) = StringDecoder.ResolveString(513152454) Then
                     GetBottomRightRadio.Checked = True
                 Else
                     GetBottomRightRadio.Checked = False
                 End If
 
-                GetOutputNameTextBox.Text = _setup.GetKeyValue(StringDecoder.ResolveString(513153100), StringDecoder.ResolveString(513147143), _ftpPath)
-                GetWatermarkTextBox.Text = _setup.GetKeyValue(StringDecoder.ResolveString(512099985), StringDecoder.ResolveString(513147143), _ftpPath)
-                GetSearchTextBox.Text = _setup.GetKeyValue(StringDecoder.ResolveString(512104856), StringDecoder.ResolveString(513147143), _ftpPath)
+                GetOutputNameTextBox.Text = _setup.GetKeyValue(StringDecoder.ResolveString(513153100), StringDecoder.ResolveString(513147143), _selectedWatermark)
+                GetWatermarkTextBox.Text = _setup.GetKeyValue(StringDecoder.ResolveString(512099985), StringDecoder.ResolveString(513147143), _selectedWatermark)
+                GetSearchTextBox.Text = _setup.GetKeyValue(StringDecoder.ResolveString(512104856), StringDecoder.ResolveString(513147143), _selectedWatermark)
 
-                GetMarginInput.Value = _setup.GetKeyValueInt(StringDecoder.ResolveString(512099910), StringDecoder.ResolveString(513147143), _ftpPath, 0)
+                GetMarginInput.Value = _setup.GetKeyValueInt(StringDecoder.ResolveString(512099910), StringDecoder.ResolveString(513147143), _selectedWatermark, 0)
 
                 ' NumericUpDown.Value throws ArgumentOutOfRangeException outside Minimum..Maximum,
                 ' and here that would jump to the outer Catch. Clamping to 10..100 keeps a stored
                 ' opacity inside that span: a stored 5 loads as 10, a stored 150 loads as 100.
-                Dim tmp_int As Integer = _setup.GetKeyValueInt(StringDecoder.ResolveString(512100001), StringDecoder.ResolveString(513147143), _ftpPath, 100)
+                Dim tmp_int As Integer = _setup.GetKeyValueInt(StringDecoder.ResolveString(512100001), StringDecoder.ResolveString(513147143), _selectedWatermark, 100)
 
                 'Make sure that the value is not less than 10 and not larger than 100
                 If tmp_int < 10 Then tmp_int = 10
@@ -323,34 +323,34 @@ Partial Public Class WatermarkImage_MainForm
                 GetTextOpacityInput.Value = tmp_int
 
                 ' Same 10..100 clamp as the text opacity above. A missing key falls back to 100.
-                tmp_int = _setup.GetKeyValueInt(StringDecoder.ResolveString(512112444), StringDecoder.ResolveString(513147143), _ftpPath, 100)
+                tmp_int = _setup.GetKeyValueInt(StringDecoder.ResolveString(512112444), StringDecoder.ResolveString(513147143), _selectedWatermark, 100)
 
                 'Make sure that the value is not less than 10 and not larger than 100
                 If tmp_int < 10 Then tmp_int = 10
                 If tmp_int > 100 Then tmp_int = 100
                 GetHorizontalOpacityInput.Value = tmp_int
 
-                GetNumericUpDown5.Value = _setup.GetKeyValueInt(StringDecoder.ResolveString(512112480), StringDecoder.ResolveString(513147143), _ftpPath, 1)
-                GetFontSizeInput.Value = _setup.GetKeyValueInt(StringDecoder.ResolveString(512112418), StringDecoder.ResolveString(513147143), _ftpPath, 0)
-                GetImageScaleInput.Value = _setup.GetKeyValueInt(StringDecoder.ResolveString(512112464), StringDecoder.ResolveString(513147143), _ftpPath, 0)
+                GetNumericUpDown5.Value = _setup.GetKeyValueInt(StringDecoder.ResolveString(512112480), StringDecoder.ResolveString(513147143), _selectedWatermark, 1)
+                GetFontSizeInput.Value = _setup.GetKeyValueInt(StringDecoder.ResolveString(512112418), StringDecoder.ResolveString(513147143), _selectedWatermark, 0)
+                GetImageScaleInput.Value = _setup.GetKeyValueInt(StringDecoder.ResolveString(512112464), StringDecoder.ResolveString(513147143), _selectedWatermark, 0)
 
                 Me.LoadInstalledFonts()
 
-                GetPositionCombo.SelectedItem = _setup.GetKeyValue(StringDecoder.ResolveString(512100021), StringDecoder.ResolveString(513147143), _ftpPath)
+                GetPositionCombo.SelectedItem = _setup.GetKeyValue(StringDecoder.ResolveString(512100021), StringDecoder.ResolveString(513147143), _selectedWatermark)
                 ' This has its own Try so a colour value that Convert.ToInt32 cannot parse (for
                 ' example empty text) leaves the button colour unchanged without aborting the
                 ' remaining loads.
                 Try
-                    GetButton7.ForeColor = System.Drawing.Color.FromArgb(System.Convert.ToInt32(_setup.GetKeyValue(StringDecoder.ResolveString(513149823), StringDecoder.ResolveString(513147143), _ftpPath)))
+                    GetButton7.ForeColor = System.Drawing.Color.FromArgb(System.Convert.ToInt32(_setup.GetKeyValue(StringDecoder.ResolveString(513149823), StringDecoder.ResolveString(513147143), _selectedWatermark)))
                 Catch ex As Exception
                 End Try
 
                 'Load other values and set controls
-                GetNumericUpDown3.Value = _setup.GetKeyValueDbl(StringDecoder.ResolveString(512112279), StringDecoder.ResolveString(513147143), _ftpPath, 1)
-                GetNumericUpDown2.Value = _setup.GetKeyValueDbl(StringDecoder.ResolveString(512112301), StringDecoder.ResolveString(513147143), _ftpPath, 0)
-                GetTextBox1.Text = _setup.GetKeyValue(StringDecoder.ResolveString(512102072), StringDecoder.ResolveString(513147143), _ftpPath)
-                GetNumericUpDown4.Value = _setup.GetKeyValueInt(StringDecoder.ResolveString(512101240), StringDecoder.ResolveString(513147143), _ftpPath, 1)
-                If _setup.GetKeyValue(StringDecoder.ResolveString(513161189), StringDecoder.ResolveString(513147143), _ftpPath) = StringDecoder.ResolveString(513152454) Then
+                GetNumericUpDown3.Value = _setup.GetKeyValueDbl(StringDecoder.ResolveString(512112279), StringDecoder.ResolveString(513147143), _selectedWatermark, 1)
+                GetNumericUpDown2.Value = _setup.GetKeyValueDbl(StringDecoder.ResolveString(512112301), StringDecoder.ResolveString(513147143), _selectedWatermark, 0)
+                GetTextBox1.Text = _setup.GetKeyValue(StringDecoder.ResolveString(512102072), StringDecoder.ResolveString(513147143), _selectedWatermark)
+                GetNumericUpDown4.Value = _setup.GetKeyValueInt(StringDecoder.ResolveString(512101240), StringDecoder.ResolveString(513147143), _selectedWatermark, 1)
+                If _setup.GetKeyValue(StringDecoder.ResolveString(513161189), StringDecoder.ResolveString(513147143), _selectedWatermark) = StringDecoder.ResolveString(513152454) Then
                     GetCheckBox2.Checked = True
                 Else
                     GetCheckBox2.Checked = False
@@ -364,10 +364,10 @@ Partial Public Class WatermarkImage_MainForm
             ' This check sits outside the Try, so the format default is still stored and selected
             ' even when loading threw before the check near the top of the block ran. It reads the
             ' stored keys again, not the radio buttons.
-            If _setup.GetKeyValue(StringDecoder.ResolveString(513148895), StringDecoder.ResolveString(513147143), _ftpPath) <> StringDecoder.ResolveString(513152454) AndAlso _
-                _setup.GetKeyValue(StringDecoder.ResolveString(513153051), StringDecoder.ResolveString(513147143), _ftpPath) <> StringDecoder.ResolveString(513152454) AndAlso _
-                _setup.GetKeyValue(StringDecoder.ResolveString(513153277), StringDecoder.ResolveString(513147143), _ftpPath) <> StringDecoder.ResolveString(513152454) Then
-                _setup.SetKeyValuePair(StringDecoder.ResolveString(513153277), True, StringDecoder.ResolveString(513147143), _ftpPath)
+            If _setup.GetKeyValue(StringDecoder.ResolveString(513148895), StringDecoder.ResolveString(513147143), _selectedWatermark) <> StringDecoder.ResolveString(513152454) AndAlso _
+                _setup.GetKeyValue(StringDecoder.ResolveString(513153051), StringDecoder.ResolveString(513147143), _selectedWatermark) <> StringDecoder.ResolveString(513152454) AndAlso _
+                _setup.GetKeyValue(StringDecoder.ResolveString(513153277), StringDecoder.ResolveString(513147143), _selectedWatermark) <> StringDecoder.ResolveString(513152454) Then
+                _setup.SetKeyValuePair(StringDecoder.ResolveString(513153277), True, StringDecoder.ResolveString(513147143), _selectedWatermark)
                 GetDefaultOptionRadio.Checked = True
             End If
         End If
@@ -421,7 +421,7 @@ Partial Public Class WatermarkImage_MainForm
         GetImageOptionsGroup.Enabled = False
         Button1.Enabled = False
 
-        If (_setup.GetKeyValue(StringDecoder.ResolveString(513148570), StringDecoder.ResolveString(513147143), _ftpPath) = StringDecoder.ResolveString(513152454)) Then
+        If (_setup.GetKeyValue(StringDecoder.ResolveString(513148570), StringDecoder.ResolveString(513147143), _selectedWatermark) = StringDecoder.ResolveString(513152454)) Then
             GetButtonsGroup.Show()
             GroupBox8.Show()
             GetImageOptionsGroup.Enabled = True
@@ -449,7 +449,7 @@ Partial Public Class WatermarkImage_MainForm
         GetLabel18.Visible = True
         GetNumericUpDown5.Visible = True
         GetButton13.Visible = True
-        If (_setup.GetKeyValue(StringDecoder.ResolveString(513158403), StringDecoder.ResolveString(513147143), _ftpPath) = StringDecoder.ResolveString(513152454)) Then
+        If (_setup.GetKeyValue(StringDecoder.ResolveString(513158403), StringDecoder.ResolveString(513147143), _selectedWatermark) = StringDecoder.ResolveString(513152454)) Then
             GetCheckBox5.Visible = False
             GetBrowseImageButton.Visible = False
             GetEnableImageCheck.Visible = False
@@ -471,7 +471,7 @@ Partial Public Class WatermarkImage_MainForm
             GetShadowCheck.Enabled = True
         End If
 
-        If (_setup.GetKeyValue(StringDecoder.ResolveString(513148531), StringDecoder.ResolveString(513147143), _ftpPath) = StringDecoder.ResolveString(513152454)) Then
+        If (_setup.GetKeyValue(StringDecoder.ResolveString(513148531), StringDecoder.ResolveString(513147143), _selectedWatermark) = StringDecoder.ResolveString(513152454)) Then
             GetGroupBox6.Show()
             GroupBox7.Show()
             GetImageOptionsGroup.Enabled = True
@@ -481,13 +481,13 @@ Partial Public Class WatermarkImage_MainForm
             GetShadowCheck.Enabled = True
         End If
 
-        If (_setup.GetKeyValue(StringDecoder.ResolveString(513148632), StringDecoder.ResolveString(513147143), _ftpPath) = StringDecoder.ResolveString(513152454)) Then
+        If (_setup.GetKeyValue(StringDecoder.ResolveString(513148632), StringDecoder.ResolveString(513147143), _selectedWatermark) = StringDecoder.ResolveString(513152454)) Then
             GetFormatGroup.Show()
             GroupBox9.Show()
             GetMarginInput.Enabled = True
         End If
 
-        If (_setup.GetKeyValue(StringDecoder.ResolveString(513148750), StringDecoder.ResolveString(513147143), _ftpPath) = StringDecoder.ResolveString(513152454)) Then
+        If (_setup.GetKeyValue(StringDecoder.ResolveString(513148750), StringDecoder.ResolveString(513147143), _selectedWatermark) = StringDecoder.ResolveString(513152454)) Then
             GetGroupBox2.Show()
             GetSimpleUseEffectGroup.Show()
         End If
@@ -499,11 +499,11 @@ Partial Public Class WatermarkImage_MainForm
     ''' before the preview redraws.
     ''' </summary>
     Private Sub setWatermarkTextPosition_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        _ftpHost = String.Empty
+        _selectedOutputType = String.Empty
         If GetCheckedListBox24.SelectedIndex > -1 Then
-            _ftpHost = GetCheckedListBox24.SelectedItem.ToString
+            _selectedOutputType = GetCheckedListBox24.SelectedItem.ToString
         End If
-        _setup.SetKeyValuePair(StringDecoder.ResolveString(512112023), _ftpHost)
+        _setup.SetKeyValuePair(StringDecoder.ResolveString(512112023), _selectedOutputType)
 
         LoadSelectedWatermarkSettings()
 
@@ -512,16 +512,16 @@ Partial Public Class WatermarkImage_MainForm
     End Sub
 
     ''' <summary>
-    ''' The selected profile name becomes _ftpPath, or empty when nothing is selected. The choice is
+    ''' The selected profile name becomes _selectedWatermark, or empty when nothing is selected. The choice is
     ''' stored before the reload so InitControlStatus reads the new profile's section.
     ''' </summary>
     Private Sub setProfileList_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        _ftpPath = String.Empty
+        _selectedWatermark = String.Empty
         If GetProfileList.SelectedIndex > -1 Then
-            _ftpPath = GetProfileList.SelectedItem.ToString
+            _selectedWatermark = GetProfileList.SelectedItem.ToString
         End If
 
-        _setup.SetKeyValuePair(StringDecoder.ResolveString(512111959), _ftpPath)
+        _setup.SetKeyValuePair(StringDecoder.ResolveString(512111959), _selectedWatermark)
 
         'Update watermark setting
         If _setup.isInitialising = False Then
@@ -538,17 +538,17 @@ Partial Public Class WatermarkImage_MainForm
     End Sub
 
     Private Sub setWatermarkTextBackground_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        _setup.SetKeyValuePair(StringDecoder.ResolveString(513149418), GetCheckBox5.Checked, StringDecoder.ResolveString(513147143), _ftpPath)
+        _setup.SetKeyValuePair(StringDecoder.ResolveString(513149418), GetCheckBox5.Checked, StringDecoder.ResolveString(513147143), _selectedWatermark)
         Me.renderPreviewOfWatermarkImage()
     End Sub
 
     Private Sub setWatermarkDented_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        _setup.SetKeyValuePair(StringDecoder.ResolveString(513149294), GetImageAsTileCheck.Checked, StringDecoder.ResolveString(513147143), _ftpPath)
+        _setup.SetKeyValuePair(StringDecoder.ResolveString(513149294), GetImageAsTileCheck.Checked, StringDecoder.ResolveString(513147143), _selectedWatermark)
         Me.renderPreviewOfWatermarkImage()
     End Sub
 
     Private Sub setWatermarkImageGrayScale_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        _setup.SetKeyValuePair(StringDecoder.ResolveString(512104889), GetXYResizeCheck.Checked, StringDecoder.ResolveString(513147143), _ftpPath)
+        _setup.SetKeyValuePair(StringDecoder.ResolveString(512104889), GetXYResizeCheck.Checked, StringDecoder.ResolveString(513147143), _selectedWatermark)
         Me.renderPreviewOfWatermarkImage()
     End Sub
 
@@ -557,8 +557,8 @@ Partial Public Class WatermarkImage_MainForm
     ''' keeps its own key.
     ''' </summary>
     Private Sub setWatermarkImageSizeUnit_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        _setup.SetKeyValuePair(StringDecoder.ResolveString(513158671), RadioButton1.Checked, StringDecoder.ResolveString(513147143), _ftpPath)
-        _setup.SetKeyValuePair(StringDecoder.ResolveString(513158769), RadioButton2.Checked, StringDecoder.ResolveString(513147143), _ftpPath)
+        _setup.SetKeyValuePair(StringDecoder.ResolveString(513158671), RadioButton1.Checked, StringDecoder.ResolveString(513147143), _selectedWatermark)
+        _setup.SetKeyValuePair(StringDecoder.ResolveString(513158769), RadioButton2.Checked, StringDecoder.ResolveString(513147143), _selectedWatermark)
         Me.renderPreviewOfWatermarkImage()
     End Sub
 
@@ -566,7 +566,7 @@ Partial Public Class WatermarkImage_MainForm
     ''' One key for the pair: set for a size in points, unset for one in percent.
     ''' </summary>
     Private Sub setWatermarkTextSizeUnit_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        _setup.SetKeyValuePair(StringDecoder.ResolveString(512112557), RadioButton3.Checked, StringDecoder.ResolveString(513147143), _ftpPath)
+        _setup.SetKeyValuePair(StringDecoder.ResolveString(512112557), RadioButton3.Checked, StringDecoder.ResolveString(513147143), _selectedWatermark)
         Me.renderPreviewOfWatermarkImage()
     End Sub
 
@@ -575,7 +575,7 @@ Partial Public Class WatermarkImage_MainForm
     ''' setting.
     ''' </summary>
     Private Sub setWatermarkUseAlignLeft_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        _setup.SetKeyValuePair(StringDecoder.ResolveString(513149327), GetCheckBox4.Checked, StringDecoder.ResolveString(513147143), _ftpPath)
+        _setup.SetKeyValuePair(StringDecoder.ResolveString(513149327), GetCheckBox4.Checked, StringDecoder.ResolveString(513147143), _selectedWatermark)
         Me.ApplyStoredFont()
         Me.renderPreviewOfWatermarkImage()
     End Sub
@@ -584,13 +584,13 @@ Partial Public Class WatermarkImage_MainForm
     ''' The same order applies here: store the value, reapply the font, then redraw.
     ''' </summary>
     Private Sub setWatermarkUseAlignTop_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        _setup.SetKeyValuePair(StringDecoder.ResolveString(513149086), GetAlignTopCheck.Checked, StringDecoder.ResolveString(513147143), _ftpPath)
+        _setup.SetKeyValuePair(StringDecoder.ResolveString(513149086), GetAlignTopCheck.Checked, StringDecoder.ResolveString(513147143), _selectedWatermark)
         Me.ApplyStoredFont()
         Me.renderPreviewOfWatermarkImage()
     End Sub
 
     Private Sub setDocumentTextAlignToRight_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        _setup.SetKeyValuePair(StringDecoder.ResolveString(513161004), GetUnderlinedCheckBox.Checked, StringDecoder.ResolveString(513147143), _ftpPath)
+        _setup.SetKeyValuePair(StringDecoder.ResolveString(513161004), GetUnderlinedCheckBox.Checked, StringDecoder.ResolveString(513147143), _selectedWatermark)
         Me.ApplyStoredFont()
         Me.renderPreviewOfWatermarkImage()
     End Sub

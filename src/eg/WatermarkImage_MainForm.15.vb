@@ -14,11 +14,11 @@ Partial Public Class WatermarkImage_MainForm
     ''' steps.
     ''' </summary>
     Private Sub SaveAllOptions(sender As Object, e As EventArgs)
-        _setup.SetKeyValuePair(StringDecoder.ResolveString(513148531), GetRadioButton4().Checked, StringDecoder.ResolveString(513147143), _ftpPath)
-        _setup.SetKeyValuePair(StringDecoder.ResolveString(513158403), RadioButton5().Checked, StringDecoder.ResolveString(513147143), _ftpPath)
-        _setup.SetKeyValuePair(StringDecoder.ResolveString(513148570), GetRadioButton3().Checked, StringDecoder.ResolveString(513147143), _ftpPath)
-        _setup.SetKeyValuePair(StringDecoder.ResolveString(513148750), GetRadioButton1().Checked, StringDecoder.ResolveString(513147143), _ftpPath)
-        _setup.SetKeyValuePair(StringDecoder.ResolveString(513148632), GetRadioButton2().Checked, StringDecoder.ResolveString(513147143), _ftpPath)
+        _setup.SetKeyValuePair(StringDecoder.ResolveString(513148531), GetRadioButton4().Checked, StringDecoder.ResolveString(513147143), _selectedWatermark)
+        _setup.SetKeyValuePair(StringDecoder.ResolveString(513158403), RadioButton5().Checked, StringDecoder.ResolveString(513147143), _selectedWatermark)
+        _setup.SetKeyValuePair(StringDecoder.ResolveString(513148570), GetRadioButton3().Checked, StringDecoder.ResolveString(513147143), _selectedWatermark)
+        _setup.SetKeyValuePair(StringDecoder.ResolveString(513148750), GetRadioButton1().Checked, StringDecoder.ResolveString(513147143), _selectedWatermark)
+        _setup.SetKeyValuePair(StringDecoder.ResolveString(513148632), GetRadioButton2().Checked, StringDecoder.ResolveString(513147143), _selectedWatermark)
         UpdateBorderRadioLabels()
         RefreshBorderControls()
         SetBorderControlsEnabled()
@@ -51,7 +51,7 @@ Partial Public Class WatermarkImage_MainForm
         My.Settings.CustomColours = String.Join(StringDecoder.ResolveString(512105202), Array.ConvertAll(intCustColours, New Converter(Of Integer, String)(Function(colour As Integer) colour.ToString())))
 
         GetButton7().ForeColor = MyDialog.Color
-        _setup.SetKeyValuePair(StringDecoder.ResolveString(513149823), GetButton7().ForeColor.ToArgb().ToString, StringDecoder.ResolveString(513147143), _ftpPath)
+        _setup.SetKeyValuePair(StringDecoder.ResolveString(513149823), GetButton7().ForeColor.ToArgb().ToString, StringDecoder.ResolveString(513147143), _selectedWatermark)
         renderPreviewOfWatermarkImage()
 
     End Sub
@@ -62,14 +62,14 @@ Partial Public Class WatermarkImage_MainForm
     ''' </summary>
     Private Sub OnFirstNumericChanged(sender As Object, e As EventArgs)
 
-        _setup.SetKeyValuePair(StringDecoder.ResolveString(512112279), GetNumericUpDown3().Value.ToString, StringDecoder.ResolveString(513147143), _ftpPath)
+        _setup.SetKeyValuePair(StringDecoder.ResolveString(512112279), GetNumericUpDown3().Value.ToString, StringDecoder.ResolveString(513147143), _selectedWatermark)
 
         renderPreviewOfWatermarkImage()
 
     End Sub
 
     Private Sub OnSecondNumericChanged(sender As Object, e As EventArgs)
-        _setup.SetKeyValuePair(StringDecoder.ResolveString(512112301), GetNumericUpDown2().Value.ToString, StringDecoder.ResolveString(513147143), _ftpPath)
+        _setup.SetKeyValuePair(StringDecoder.ResolveString(512112301), GetNumericUpDown2().Value.ToString, StringDecoder.ResolveString(513147143), _selectedWatermark)
 
         renderPreviewOfWatermarkImage()
 
@@ -127,12 +127,12 @@ Partial Public Class WatermarkImage_MainForm
     End Sub
 
     Private Sub OnThirdNumericChanged(sender As Object, e As EventArgs)
-        _setup.SetKeyValuePair(StringDecoder.ResolveString(512112480), GetNumericUpDown5().Value.ToString, StringDecoder.ResolveString(513147143), _ftpPath)
+        _setup.SetKeyValuePair(StringDecoder.ResolveString(512112480), GetNumericUpDown5().Value.ToString, StringDecoder.ResolveString(513147143), _selectedWatermark)
         renderPreviewOfWatermarkImage()
     End Sub
 
     Private Sub OnFourthNumericChanged(sender As Object, e As EventArgs)
-        _setup.SetKeyValuePair(StringDecoder.ResolveString(512112444), GetNumericUpDown6().Value.ToString, StringDecoder.ResolveString(513147143), _ftpPath)
+        _setup.SetKeyValuePair(StringDecoder.ResolveString(512112444), GetNumericUpDown6().Value.ToString, StringDecoder.ResolveString(513147143), _selectedWatermark)
         renderPreviewOfWatermarkImage()
     End Sub
 
@@ -155,7 +155,7 @@ Partial Public Class WatermarkImage_MainForm
 
     Private Sub OnWatermarkTextChanged(sender As Object, e As EventArgs)
 
-        _setup.SetKeyValuePair(StringDecoder.ResolveString(512102072), GetTextBox1().Text, StringDecoder.ResolveString(513147143), _ftpPath)
+        _setup.SetKeyValuePair(StringDecoder.ResolveString(512102072), GetTextBox1().Text, StringDecoder.ResolveString(513147143), _selectedWatermark)
 
         renderPreviewOfWatermarkImage()
 
@@ -163,14 +163,14 @@ Partial Public Class WatermarkImage_MainForm
 
     Private Sub OnFifthNumericChanged(sender As Object, e As EventArgs)
 
-        _setup.SetKeyValuePair(StringDecoder.ResolveString(512101240), GetNumericUpDown4().Value.ToString, StringDecoder.ResolveString(513147143), _ftpPath)
+        _setup.SetKeyValuePair(StringDecoder.ResolveString(512101240), GetNumericUpDown4().Value.ToString, StringDecoder.ResolveString(513147143), _selectedWatermark)
 
         renderPreviewOfWatermarkImage()
 
     End Sub
 
     Private Sub OnOptionChecked(sender As Object, e As EventArgs)
-        _setup.SetKeyValuePair(StringDecoder.ResolveString(513161189), GetCheckBox2().Checked, StringDecoder.ResolveString(513147143), _ftpPath)
+        _setup.SetKeyValuePair(StringDecoder.ResolveString(513161189), GetCheckBox2().Checked, StringDecoder.ResolveString(513147143), _selectedWatermark)
     End Sub
 
     Private Sub OnRelayedClick(sender As Object, e As EventArgs)
@@ -178,16 +178,16 @@ Partial Public Class WatermarkImage_MainForm
     End Sub
 
     Private Sub OnSixthNumericChanged(sender As Object, e As EventArgs)
-        _setup.SetKeyValuePair(StringDecoder.ResolveString(512112376), GetNumericUpDown7().Value.ToString, StringDecoder.ResolveString(513147143), _ftpPath)
+        _setup.SetKeyValuePair(StringDecoder.ResolveString(512112376), GetNumericUpDown7().Value.ToString, StringDecoder.ResolveString(513147143), _selectedWatermark)
         renderPreviewOfWatermarkImage()
     End Sub
 
     Private Sub OnSaveFolderCheckChanged(sender As Object, e As EventArgs)
-        _setup.SetKeyValuePair(StringDecoder.ResolveString(513158695), GetRadioButton38().Checked, StringDecoder.ResolveString(512105065), _ftpHost)
+        _setup.SetKeyValuePair(StringDecoder.ResolveString(513158695), GetRadioButton38().Checked, StringDecoder.ResolveString(512105065), _selectedOutputType)
     End Sub
 
     Private Sub OnAlternateSaveCheckChanged(sender As Object, e As EventArgs)
-        _setup.SetKeyValuePair(StringDecoder.ResolveString(513158572), GetRadioButton34().Checked, StringDecoder.ResolveString(512105065), _ftpHost)
+        _setup.SetKeyValuePair(StringDecoder.ResolveString(513158572), GetRadioButton34().Checked, StringDecoder.ResolveString(512105065), _selectedOutputType)
     End Sub
 
     ''' <summary>
@@ -462,23 +462,23 @@ Partial Public Class WatermarkImage_MainForm
 
     Private Sub OnFormatChanged(sender As Object, e As EventArgs)
 
-        _setup.SetKeyValuePair(StringDecoder.ResolveString(513161156), GetCheckBox32().Checked, StringDecoder.ResolveString(512105065), _ftpHost)
+        _setup.SetKeyValuePair(StringDecoder.ResolveString(513161156), GetCheckBox32().Checked, StringDecoder.ResolveString(512105065), _selectedOutputType)
         updateOutputFormats()
 
     End Sub
 
     Private Sub OnOutputOptionChanged2(sender As Object, e As EventArgs)
-        _setup.SetKeyValuePair(StringDecoder.ResolveString(513158805), GetRadioButton66().Checked, StringDecoder.ResolveString(512105065), _ftpHost)
+        _setup.SetKeyValuePair(StringDecoder.ResolveString(513158805), GetRadioButton66().Checked, StringDecoder.ResolveString(512105065), _selectedOutputType)
         renderPreviewOfWatermarkImage()
     End Sub
 
     Private Sub OnOutputOption2Changed(sender As Object, e As EventArgs)
-        _setup.SetKeyValuePair(StringDecoder.ResolveString(513158905), GetRadioButton68().Checked, StringDecoder.ResolveString(512105065), _ftpHost)
+        _setup.SetKeyValuePair(StringDecoder.ResolveString(513158905), GetRadioButton68().Checked, StringDecoder.ResolveString(512105065), _selectedOutputType)
         renderPreviewOfWatermarkImage()
     End Sub
 
     Private Sub OnPreviewOptionChanged2(sender As Object, e As EventArgs)
-        _setup.SetKeyValuePair(StringDecoder.ResolveString(513153277), GetCheckBox3().Checked, StringDecoder.ResolveString(513147143), _ftpPath)
+        _setup.SetKeyValuePair(StringDecoder.ResolveString(513153277), GetCheckBox3().Checked, StringDecoder.ResolveString(513147143), _selectedWatermark)
         renderPreviewOfWatermarkImage()
     End Sub
 
@@ -596,11 +596,11 @@ Partial Public Class WatermarkImage_MainForm
     ''' Identical to SaveAllOptions; any change to one has to be made to the other.
     ''' </summary>
     Private Sub OnOptionsSaveRequested(sender As Object, e As EventArgs)
-        _setup.SetKeyValuePair(StringDecoder.ResolveString(513148531), GetRadioButton4().Checked, StringDecoder.ResolveString(513147143), _ftpPath)
-        _setup.SetKeyValuePair(StringDecoder.ResolveString(513158403), RadioButton5().Checked, StringDecoder.ResolveString(513147143), _ftpPath)
-        _setup.SetKeyValuePair(StringDecoder.ResolveString(513148570), GetRadioButton3().Checked, StringDecoder.ResolveString(513147143), _ftpPath)
-        _setup.SetKeyValuePair(StringDecoder.ResolveString(513148750), GetRadioButton1().Checked, StringDecoder.ResolveString(513147143), _ftpPath)
-        _setup.SetKeyValuePair(StringDecoder.ResolveString(513148632), GetRadioButton2().Checked, StringDecoder.ResolveString(513147143), _ftpPath)
+        _setup.SetKeyValuePair(StringDecoder.ResolveString(513148531), GetRadioButton4().Checked, StringDecoder.ResolveString(513147143), _selectedWatermark)
+        _setup.SetKeyValuePair(StringDecoder.ResolveString(513158403), RadioButton5().Checked, StringDecoder.ResolveString(513147143), _selectedWatermark)
+        _setup.SetKeyValuePair(StringDecoder.ResolveString(513148570), GetRadioButton3().Checked, StringDecoder.ResolveString(513147143), _selectedWatermark)
+        _setup.SetKeyValuePair(StringDecoder.ResolveString(513148750), GetRadioButton1().Checked, StringDecoder.ResolveString(513147143), _selectedWatermark)
+        _setup.SetKeyValuePair(StringDecoder.ResolveString(513148632), GetRadioButton2().Checked, StringDecoder.ResolveString(513147143), _selectedWatermark)
 
         UpdateBorderRadioLabels()
         RefreshBorderControls()
@@ -611,7 +611,7 @@ Partial Public Class WatermarkImage_MainForm
 
     Private Sub OnSeventhNumericChanged(sender As Object, e As EventArgs)
 
-        _setup.SetKeyValuePair(StringDecoder.ResolveString(512112195), GetQualityInput().Value.ToString, StringDecoder.ResolveString(513147143), _ftpPath)
+        _setup.SetKeyValuePair(StringDecoder.ResolveString(512112195), GetQualityInput().Value.ToString, StringDecoder.ResolveString(513147143), _selectedWatermark)
         renderPreviewOfWatermarkImage()
 
     End Sub
@@ -644,17 +644,17 @@ Partial Public Class WatermarkImage_MainForm
 
         renderPreviewOfWatermarkImage()
 
-        _setup.SetKeyValuePair(StringDecoder.ResolveString(513150316), MyDialog.Color.ToArgb().ToString, StringDecoder.ResolveString(513147143), _ftpPath)
+        _setup.SetKeyValuePair(StringDecoder.ResolveString(513150316), MyDialog.Color.ToArgb().ToString, StringDecoder.ResolveString(513147143), _selectedWatermark)
 
     End Sub
 
     Private Sub OnCheckOption2(sender As Object, e As EventArgs)
-        _setup.SetKeyValuePair(StringDecoder.ResolveString(513160973), GetShadowCheck().Checked, StringDecoder.ResolveString(513147143), _ftpPath)
+        _setup.SetKeyValuePair(StringDecoder.ResolveString(513160973), GetShadowCheck().Checked, StringDecoder.ResolveString(513147143), _selectedWatermark)
         renderPreviewOfWatermarkImage()
     End Sub
 
     Private Sub OnCheckOption3(sender As Object, e As EventArgs)
-        _setup.SetKeyValuePair(StringDecoder.ResolveString(513161068), GetImageOptionCheck().Checked, StringDecoder.ResolveString(513147143), _ftpPath)
+        _setup.SetKeyValuePair(StringDecoder.ResolveString(513161068), GetImageOptionCheck().Checked, StringDecoder.ResolveString(513147143), _selectedWatermark)
         renderPreviewOfWatermarkImage()
     End Sub
 
@@ -702,7 +702,7 @@ Partial Public Class WatermarkImage_MainForm
     Private Sub ToggleCustomFolder(sender As Object, e As EventArgs)
 
         GetCheckBox126().Checked = Not GetCheckBox126().Checked
-        _setup.SetKeyValuePair(StringDecoder.ResolveString(513149024), GetCheckBox126().Checked, StringDecoder.ResolveString(512105065), _ftpHost)
+        _setup.SetKeyValuePair(StringDecoder.ResolveString(513149024), GetCheckBox126().Checked, StringDecoder.ResolveString(512105065), _selectedOutputType)
         UpdateFolderControls()
 
     End Sub
@@ -737,7 +737,7 @@ Partial Public Class WatermarkImage_MainForm
 
     Private Sub OnFolderTextChanged(sender As Object, e As EventArgs)
 
-        _setup.SetKeyValuePair(StringDecoder.ResolveString(512100827), GetFolderTextBox().Text, StringDecoder.ResolveString(512105065), _ftpHost)
+        _setup.SetKeyValuePair(StringDecoder.ResolveString(512100827), GetFolderTextBox().Text, StringDecoder.ResolveString(512105065), _selectedOutputType)
         RefreshFolderLabel()
 
     End Sub
@@ -752,14 +752,14 @@ Partial Public Class WatermarkImage_MainForm
             Exit Sub
         End If
 
-        _setup.SetKeyValuePair(StringDecoder.ResolveString(512101254), TextBox1().Text, StringDecoder.ResolveString(512105065), _ftpHost)
+        _setup.SetKeyValuePair(StringDecoder.ResolveString(512101254), TextBox1().Text, StringDecoder.ResolveString(512105065), _selectedOutputType)
         RefreshFolderLabel()
 
     End Sub
 
     Private Sub OnSuffixValueChanged(sender As Object, e As EventArgs)
 
-        _setup.SetKeyValuePair(StringDecoder.ResolveString(512101287), GetNumericUpDown124().Value.ToString, StringDecoder.ResolveString(512105065), _ftpHost)
+        _setup.SetKeyValuePair(StringDecoder.ResolveString(512101287), GetNumericUpDown124().Value.ToString, StringDecoder.ResolveString(512105065), _selectedOutputType)
         RefreshFolderLabel()
 
     End Sub

@@ -138,7 +138,7 @@ Partial Public Class WatermarkImage_MainForm
     End Function
 
     Private Sub SaveCheckboxState(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        _setup.SetKeyValuePair(StringDecoder.ResolveString(513149174), GetInvert3DCheckBox().Checked, StringDecoder.ResolveString(513147143), _ftpPath)
+        _setup.SetKeyValuePair(StringDecoder.ResolveString(513149174), GetInvert3DCheckBox().Checked, StringDecoder.ResolveString(513147143), _selectedWatermark)
         renderPreviewOfWatermarkImage()
     End Sub
 

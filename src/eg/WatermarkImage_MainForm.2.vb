@@ -150,12 +150,12 @@ Partial Public Class WatermarkImage_MainForm
     End Sub
 
     Private Sub BrowseDestinationFolderClick(sender As Object, e As EventArgs)
-        BrowseDestinationFolder(_ftpHost)
+        BrowseDestinationFolder(_selectedOutputType)
         setStartButtonStatus()
     End Sub
 
     Private Sub HandleOptionChecked(sender As Object, e As EventArgs)
-        _setup.SetKeyValuePair(StringDecoder.ResolveString(513149100), GetCheckBox56().Checked, StringDecoder.ResolveString(512105065), _ftpHost)
+        _setup.SetKeyValuePair(StringDecoder.ResolveString(513149100), GetCheckBox56().Checked, StringDecoder.ResolveString(512105065), _selectedOutputType)
         setStartButtonStatus()
     End Sub
 
@@ -175,7 +175,7 @@ Partial Public Class WatermarkImage_MainForm
         UpdateOptionControlStates()
 
         renderPreviewOfWatermarkImage()
-        _setup.SetKeyValuePair(StringDecoder.ResolveString(513148932), GetCheckBox80().Checked, StringDecoder.ResolveString(512105065), _ftpHost)
+        _setup.SetKeyValuePair(StringDecoder.ResolveString(513148932), GetCheckBox80().Checked, StringDecoder.ResolveString(512105065), _selectedOutputType)
     End Sub
 
     Private Sub BrowseSourceImage(sender As Object, e As EventArgs)
@@ -204,7 +204,7 @@ Partial Public Class WatermarkImage_MainForm
         End If
         ' Saved and reloaded even when the dialog is cancelled, so an edited path in the text box
         ' is stored and loaded the same way.
-        _setup.SetKeyValuePair(StringDecoder.ResolveString(512104856), GetSearchTextBox().Text, StringDecoder.ResolveString(513147143), _ftpPath)
+        _setup.SetKeyValuePair(StringDecoder.ResolveString(512104856), GetSearchTextBox().Text, StringDecoder.ResolveString(513147143), _selectedWatermark)
         loadImageWatermarkImage(GetSearchTextBox().Text)
         renderPreviewOfWatermarkImage()
     End Sub
@@ -240,7 +240,7 @@ Partial Public Class WatermarkImage_MainForm
                     bx = Nothing
                     GC.Collect()
                     If _watermarkImage IsNot Nothing Then
-                        If _setup.GetKeyValue(StringDecoder.ResolveString(512104889), StringDecoder.ResolveString(513147143), _ftpPath) = StringDecoder.ResolveString(513152454) Then
+                        If _setup.GetKeyValue(StringDecoder.ResolveString(512104889), StringDecoder.ResolveString(513147143), _selectedWatermark) = StringDecoder.ResolveString(513152454) Then
                             _watermarkImage = _imageEditor.ToGrayscaleCopyImage(_watermarkImage)
                         End If
                         ' The box gets its own copy, so disposing the box image later does not
@@ -285,11 +285,11 @@ Partial Public Class WatermarkImage_MainForm
 
             ' Button3 needs both of these settings to be non-empty. Button4 below needs all three
             ' of its settings.
-            If _setup.GetKeyValue(StringDecoder.ResolveString(512105735), StringDecoder.ResolveString(512105065), _ftpHost) <> String.Empty AndAlso _setup.GetKeyValue(StringDecoder.ResolveString(512105909), StringDecoder.ResolveString(512105065), _ftpHost) <> String.Empty Then
+            If _setup.GetKeyValue(StringDecoder.ResolveString(512105735), StringDecoder.ResolveString(512105065), _selectedOutputType) <> String.Empty AndAlso _setup.GetKeyValue(StringDecoder.ResolveString(512105909), StringDecoder.ResolveString(512105065), _selectedOutputType) <> String.Empty Then
                 Button3.Enabled = True
             End If
 
-            If _setup.GetKeyValue(StringDecoder.ResolveString(512106218), StringDecoder.ResolveString(512105065), _ftpHost) <> String.Empty AndAlso _setup.GetKeyValue(StringDecoder.ResolveString(512106253), StringDecoder.ResolveString(512105065), _ftpHost) <> String.Empty AndAlso _setup.GetKeyValue(StringDecoder.ResolveString(512106006), StringDecoder.ResolveString(512105065), _ftpHost) <> String.Empty Then
+            If _setup.GetKeyValue(StringDecoder.ResolveString(512106218), StringDecoder.ResolveString(512105065), _selectedOutputType) <> String.Empty AndAlso _setup.GetKeyValue(StringDecoder.ResolveString(512106253), StringDecoder.ResolveString(512105065), _selectedOutputType) <> String.Empty AndAlso _setup.GetKeyValue(StringDecoder.ResolveString(512106006), StringDecoder.ResolveString(512105065), _selectedOutputType) <> String.Empty Then
                 Button4.Enabled = True
             End If
         End If
@@ -408,13 +408,13 @@ Partial Public Class WatermarkImage_MainForm
                                     ' previewImage stays open until its metadata and compression type
                                     ' have been read below.
                                     renderedPreview = New Bitmap(previewImage)
-                                    If _setup.GetKeyValue(StringDecoder.ResolveString(512104660), StringDecoder.ResolveString(512105065), _ftpHost) = StringDecoder.ResolveString(513152454) Then
+                                    If _setup.GetKeyValue(StringDecoder.ResolveString(512104660), StringDecoder.ResolveString(512105065), _selectedOutputType) = StringDecoder.ResolveString(513152454) Then
                                         renderedPreview = ReplaceBitmap(renderedPreview, _imageEditor.ToGrayscaleCopy(renderedPreview))
                                     End If
 
                                     ' Metadata is copied from the source only when this setting is
                                     ' exactly 1; any other value, or none, skips it.
-                                    If _setup.GetKeyValueInt(StringDecoder.ResolveString(513149186), StringDecoder.ResolveString(512105065), _ftpHost, 0) = 1 Then
+                                    If _setup.GetKeyValueInt(StringDecoder.ResolveString(513149186), StringDecoder.ResolveString(512105065), _selectedOutputType, 0) = 1 Then
                                         Dim pi() As System.Drawing.Imaging.PropertyItem = previewImage.PropertyItems
                                         ApplyPropertyItems(renderedPreview, pi)
                                     End If
@@ -424,11 +424,11 @@ Partial Public Class WatermarkImage_MainForm
                                     ' matches, the image is resized before the watermark is drawn;
                                     ' otherwise the block further down resizes after it. Exactly one
                                     ' of the two runs.
-                                    If _setup.GetKeyValue(StringDecoder.ResolveString(513148932), StringDecoder.ResolveString(512105065), _ftpHost) = StringDecoder.ResolveString(513152454) And _setup.GetKeyValue(StringDecoder.ResolveString(513158805), StringDecoder.ResolveString(512105065), _ftpHost) = StringDecoder.ResolveString(513152454) Then
+                                    If _setup.GetKeyValue(StringDecoder.ResolveString(513148932), StringDecoder.ResolveString(512105065), _selectedOutputType) = StringDecoder.ResolveString(513152454) And _setup.GetKeyValue(StringDecoder.ResolveString(513158805), StringDecoder.ResolveString(512105065), _selectedOutputType) = StringDecoder.ResolveString(513152454) Then
                                         ' A missing width or height setting falls back to the current
                                         ' dimension. For example, a stored width of 800 with no height
                                         ' gives 800 by the original height.
-                                        renderedPreview = ReplaceBitmap(renderedPreview, _imageEditor.ResizeBitmapSmooth(renderedPreview, _setup.GetKeyValueInt(StringDecoder.ResolveString(512104699), StringDecoder.ResolveString(512105065), _ftpHost, renderedPreview.Width), _setup.GetKeyValueInt(StringDecoder.ResolveString(512104603), StringDecoder.ResolveString(512105065), _ftpHost, renderedPreview.Height), _setup.GetKeyValue(StringDecoder.ResolveString(513148968), StringDecoder.ResolveString(512105065), _ftpHost) = StringDecoder.ResolveString(513152454)))
+                                        renderedPreview = ReplaceBitmap(renderedPreview, _imageEditor.ResizeBitmapSmooth(renderedPreview, _setup.GetKeyValueInt(StringDecoder.ResolveString(512104699), StringDecoder.ResolveString(512105065), _selectedOutputType, renderedPreview.Width), _setup.GetKeyValueInt(StringDecoder.ResolveString(512104603), StringDecoder.ResolveString(512105065), _selectedOutputType, renderedPreview.Height), _setup.GetKeyValue(StringDecoder.ResolveString(513148968), StringDecoder.ResolveString(512105065), _selectedOutputType) = StringDecoder.ResolveString(513152454)))
                                     End If
 
                                     ApplyWatermark(renderedPreview, previewImage.PropertyItems)
@@ -444,8 +444,8 @@ Partial Public Class WatermarkImage_MainForm
 
                                     Application.DoEvents()
 
-                                    If _setup.GetKeyValue(StringDecoder.ResolveString(513148932), StringDecoder.ResolveString(512105065), _ftpHost) = StringDecoder.ResolveString(513152454) And _setup.GetKeyValue(StringDecoder.ResolveString(513158805), StringDecoder.ResolveString(512105065), _ftpHost) <> StringDecoder.ResolveString(513152454) Then
-                                        renderedPreview = ReplaceBitmap(renderedPreview, _imageEditor.ResizeBitmapSmooth(renderedPreview, _setup.GetKeyValueInt(StringDecoder.ResolveString(512104699), StringDecoder.ResolveString(512105065), _ftpHost, renderedPreview.Width), _setup.GetKeyValueInt(StringDecoder.ResolveString(512104603), StringDecoder.ResolveString(512105065), _ftpHost, renderedPreview.Height), _setup.GetKeyValue(StringDecoder.ResolveString(513148968), StringDecoder.ResolveString(512105065), _ftpHost) = StringDecoder.ResolveString(513152454)))
+                                    If _setup.GetKeyValue(StringDecoder.ResolveString(513148932), StringDecoder.ResolveString(512105065), _selectedOutputType) = StringDecoder.ResolveString(513152454) And _setup.GetKeyValue(StringDecoder.ResolveString(513158805), StringDecoder.ResolveString(512105065), _selectedOutputType) <> StringDecoder.ResolveString(513152454) Then
+                                        renderedPreview = ReplaceBitmap(renderedPreview, _imageEditor.ResizeBitmapSmooth(renderedPreview, _setup.GetKeyValueInt(StringDecoder.ResolveString(512104699), StringDecoder.ResolveString(512105065), _selectedOutputType, renderedPreview.Width), _setup.GetKeyValueInt(StringDecoder.ResolveString(512104603), StringDecoder.ResolveString(512105065), _selectedOutputType, renderedPreview.Height), _setup.GetKeyValue(StringDecoder.ResolveString(513148968), StringDecoder.ResolveString(512105065), _selectedOutputType) = StringDecoder.ResolveString(513152454)))
                                     End If
 
                                     If _previewBitmap IsNot Nothing Then
@@ -745,7 +745,7 @@ Partial Public Class WatermarkImage_MainForm
     End Sub
 
     Private Sub HandleTextOptionChanged(sender As Object, e As EventArgs)
-        _setup.SetKeyValuePair(StringDecoder.ResolveString(513158536), GetRadioButton58().Checked, StringDecoder.ResolveString(512105065), _ftpHost)
+        _setup.SetKeyValuePair(StringDecoder.ResolveString(513158536), GetRadioButton58().Checked, StringDecoder.ResolveString(512105065), _selectedOutputType)
         setStartButtonStatus()
     End Sub
 
@@ -753,17 +753,17 @@ Partial Public Class WatermarkImage_MainForm
     End Sub
 
     Private Sub HandleOptionThreeChanged(sender As Object, e As EventArgs)
-        _setup.SetKeyValuePair(StringDecoder.ResolveString(513158485), GetRadioButton52().Checked, StringDecoder.ResolveString(512105065), _ftpHost)
+        _setup.SetKeyValuePair(StringDecoder.ResolveString(513158485), GetRadioButton52().Checked, StringDecoder.ResolveString(512105065), _selectedOutputType)
         setStartButtonStatus()
     End Sub
 
     Private Sub HandleTextChangedPreview(sender As Object, e As EventArgs)
         renderPreviewOfWatermarkImage()
-        _setup.SetKeyValuePair(StringDecoder.ResolveString(512099985), GetWatermarkTextBox().Text, StringDecoder.ResolveString(513147143), _ftpPath)
+        _setup.SetKeyValuePair(StringDecoder.ResolveString(512099985), GetWatermarkTextBox().Text, StringDecoder.ResolveString(513147143), _selectedWatermark)
     End Sub
 
     Private Sub HandleTextChangedSave(sender As Object, e As EventArgs)
-        _setup.SetKeyValuePair(StringDecoder.ResolveString(512099985), GetWatermarkTextBox().Text, StringDecoder.ResolveString(513147143), _ftpPath)
+        _setup.SetKeyValuePair(StringDecoder.ResolveString(512099985), GetWatermarkTextBox().Text, StringDecoder.ResolveString(513147143), _selectedWatermark)
         renderPreviewOfWatermarkImage()
     End Sub
 

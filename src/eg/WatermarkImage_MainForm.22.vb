@@ -144,7 +144,7 @@ Partial Public Class WatermarkImage_MainForm
         Return CheckBox_ShowPreview
     End Function
 
-    ''' <summary>Items are the 512105065 (output) entries; selection becomes _ftpHost</summary>
+    ''' <summary>Items are the 512105065 (output) entries; selection becomes _selectedOutputType</summary>
     Friend Function GetCheckedListBox24() As System.Windows.Forms.CheckedListBox
         Return ListBox_OutputProfiles
     End Function
@@ -381,7 +381,7 @@ Partial Public Class WatermarkImage_MainForm
         Return CheckBox_GrayScaleWatermarkImage
     End Function
 
-    ''' <summary>Items are the 513147143 (watermark) entries; selection becomes _ftpPath</summary>
+    ''' <summary>Items are the 513147143 (watermark) entries; selection becomes _selectedWatermark</summary>
     Friend ReadOnly Property OutputFolderCheckedListBox() As System.Windows.Forms.CheckedListBox
         Get
             Return ListBox_WatermarkProfiles

@@ -115,17 +115,17 @@ Partial Public Class WatermarkImage_MainForm
     ''' Shows the selected watermark's text colour on the text box, on its border colour.
     ''' </summary>
     Private Sub updateWatermarkTextPreviewColour()
-        TextBox_WatermarkText.ForeColor = Color.FromArgb(_setup.GetKeyValueInt(StringDecoder.ResolveString(512112506), StringDecoder.ResolveString(513147143), _ftpPath, Color.Black.ToArgb))
-        TextBox_WatermarkText.BackColor = Color.FromArgb(_setup.GetKeyValueInt(StringDecoder.ResolveString(513161973), StringDecoder.ResolveString(513147143), _ftpPath, Color.White.ToArgb))
+        TextBox_WatermarkText.ForeColor = Color.FromArgb(_setup.GetKeyValueInt(StringDecoder.ResolveString(512112506), StringDecoder.ResolveString(513147143), _selectedWatermark, Color.Black.ToArgb))
+        TextBox_WatermarkText.BackColor = Color.FromArgb(_setup.GetKeyValueInt(StringDecoder.ResolveString(513161973), StringDecoder.ResolveString(513147143), _selectedWatermark, Color.White.ToArgb))
     End Sub
 
     ''' <summary>
     ''' Sets the colour buttons and the text preview from the selected watermark's stored colours.
     ''' </summary>
     Private Sub doColorCalculations()
-        GetButton13().ForeColor = Color.FromArgb(_setup.GetKeyValueInt(StringDecoder.ResolveString(513161973), StringDecoder.ResolveString(513147143), _ftpPath, Color.Black.ToArgb))
-        GetBrowseImageButton().ForeColor = Color.FromArgb(_setup.GetKeyValueInt(StringDecoder.ResolveString(512112506), StringDecoder.ResolveString(513147143), _ftpPath, Color.Black.ToArgb))
-        GetApplyButton().ForeColor = Color.FromArgb(_setup.GetKeyValueInt(StringDecoder.ResolveString(513150316), StringDecoder.ResolveString(513147143), _ftpPath, Color.Black.ToArgb))
+        GetButton13().ForeColor = Color.FromArgb(_setup.GetKeyValueInt(StringDecoder.ResolveString(513161973), StringDecoder.ResolveString(513147143), _selectedWatermark, Color.Black.ToArgb))
+        GetBrowseImageButton().ForeColor = Color.FromArgb(_setup.GetKeyValueInt(StringDecoder.ResolveString(512112506), StringDecoder.ResolveString(513147143), _selectedWatermark, Color.Black.ToArgb))
+        GetApplyButton().ForeColor = Color.FromArgb(_setup.GetKeyValueInt(StringDecoder.ResolveString(513150316), StringDecoder.ResolveString(513147143), _selectedWatermark, Color.Black.ToArgb))
         updateWatermarkTextPreviewColour()
     End Sub
 
@@ -165,9 +165,9 @@ Partial Public Class WatermarkImage_MainForm
     ''' the text box font rebuilt from them.
     ''' </summary>
     Private Sub UpdateFontSettings()
-        _setup.SetKeyValuePair(StringDecoder.ResolveString(513149327), CheckBox_Bold.Checked, StringDecoder.ResolveString(513147143), _ftpPath)
-        _setup.SetKeyValuePair(StringDecoder.ResolveString(513149086), CheckBox_Italic.Checked, StringDecoder.ResolveString(513147143), _ftpPath)
-        _setup.SetKeyValuePair(StringDecoder.ResolveString(513161004), CheckBox_Underlined.Checked, StringDecoder.ResolveString(513147143), _ftpPath)
+        _setup.SetKeyValuePair(StringDecoder.ResolveString(513149327), CheckBox_Bold.Checked, StringDecoder.ResolveString(513147143), _selectedWatermark)
+        _setup.SetKeyValuePair(StringDecoder.ResolveString(513149086), CheckBox_Italic.Checked, StringDecoder.ResolveString(513147143), _selectedWatermark)
+        _setup.SetKeyValuePair(StringDecoder.ResolveString(513161004), CheckBox_Underlined.Checked, StringDecoder.ResolveString(513147143), _selectedWatermark)
         ApplyStoredFont()
     End Sub
 
@@ -175,18 +175,18 @@ Partial Public Class WatermarkImage_MainForm
     ''' The more-options button for image transparency is of use only for an image watermark.
     ''' </summary>
     Private Sub setMoreInfoForImageControls()
-        Button_MoreTransparencyOptions.Enabled = (_setup.GetKeyValue(StringDecoder.ResolveString(513148570), StringDecoder.ResolveString(513147143), _ftpPath) = StringDecoder.ResolveString(513152454))
+        Button_MoreTransparencyOptions.Enabled = (_setup.GetKeyValue(StringDecoder.ResolveString(513148570), StringDecoder.ResolveString(513147143), _selectedWatermark) = StringDecoder.ResolveString(513152454))
     End Sub
 
     ''' <summary>
     ''' Takes the watermark now selected in the list as the current one and loads its settings.
     ''' </summary>
     Private Sub folder_watermark_index_changed()
-        _ftpPath = String.Empty
+        _selectedWatermark = String.Empty
         If ListBox_WatermarkProfiles.SelectedIndex > -1 Then
-            _ftpPath = ListBox_WatermarkProfiles.SelectedItem.ToString
+            _selectedWatermark = ListBox_WatermarkProfiles.SelectedItem.ToString
         End If
-        _setup.SetKeyValuePair(StringDecoder.ResolveString(512111959), _ftpPath)
+        _setup.SetKeyValuePair(StringDecoder.ResolveString(512111959), _selectedWatermark)
         InitControlStatus()
         setControlStatus()
     End Sub
@@ -234,7 +234,7 @@ Partial Public Class WatermarkImage_MainForm
     ''' watermark, a percentage spread over the track bar's range.
     ''' </summary>
     Private Sub fillProfileControls()
-        Dim transparency As Integer = _setup.GetKeyValueInt(StringDecoder.ResolveString(512099910), StringDecoder.ResolveString(513147143), _ftpPath, 0)
+        Dim transparency As Integer = _setup.GetKeyValueInt(StringDecoder.ResolveString(512099910), StringDecoder.ResolveString(513147143), _selectedWatermark, 0)
         TrackBar_SimpleTransperancy.Value = TrackBar_SimpleTransperancy.Minimum + (TrackBar_SimpleTransperancy.Maximum - TrackBar_SimpleTransperancy.Minimum) * transparency \ 100
     End Sub
 

@@ -7,28 +7,28 @@ Partial Public Class WatermarkImage_MainForm
     ''' </summary>
     Private Sub OnSetupUploadClick(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim uploadDialog As New UploadSetup
-        uploadDialog.TextBox_FTPHostName.Text = _setup.GetKeyValue(StringDecoder.ResolveString(512106253), StringDecoder.ResolveString(512105065), _ftpHost)
-        uploadDialog.TextBox_FTPPort.Text = _setup.GetKeyValue(StringDecoder.ResolveString(512106006), StringDecoder.ResolveString(512105065), _ftpHost)
-        uploadDialog.TextBox_FTPUsername.Text = _setup.GetKeyValue(StringDecoder.ResolveString(512106218), StringDecoder.ResolveString(512105065), _ftpHost)
-        uploadDialog.TextBox_FTPPassword.Text = _setup.DecryptString(_setup.GetKeyValue(StringDecoder.ResolveString(512106115), StringDecoder.ResolveString(512105065), _ftpHost))
-        uploadDialog.TextBox_FTPInitalRemoteDirectory.Text = _setup.GetKeyValue(StringDecoder.ResolveString(512106052), StringDecoder.ResolveString(512105065), _ftpHost)
-        If _setup.GetKeyValue(StringDecoder.ResolveString(513149220), StringDecoder.ResolveString(512105065), _ftpHost) = StringDecoder.ResolveString(513152454) Then
+        uploadDialog.TextBox_FTPHostName.Text = _setup.GetKeyValue(StringDecoder.ResolveString(512106253), StringDecoder.ResolveString(512105065), _selectedOutputType)
+        uploadDialog.TextBox_FTPPort.Text = _setup.GetKeyValue(StringDecoder.ResolveString(512106006), StringDecoder.ResolveString(512105065), _selectedOutputType)
+        uploadDialog.TextBox_FTPUsername.Text = _setup.GetKeyValue(StringDecoder.ResolveString(512106218), StringDecoder.ResolveString(512105065), _selectedOutputType)
+        uploadDialog.TextBox_FTPPassword.Text = _setup.DecryptString(_setup.GetKeyValue(StringDecoder.ResolveString(512106115), StringDecoder.ResolveString(512105065), _selectedOutputType))
+        uploadDialog.TextBox_FTPInitalRemoteDirectory.Text = _setup.GetKeyValue(StringDecoder.ResolveString(512106052), StringDecoder.ResolveString(512105065), _selectedOutputType)
+        If _setup.GetKeyValue(StringDecoder.ResolveString(513149220), StringDecoder.ResolveString(512105065), _selectedOutputType) = StringDecoder.ResolveString(513152454) Then
             uploadDialog.CheckBox_FTPSecure.Checked = True
         End If
-        uploadDialog.TextBox_WordpressHostname.Text = _setup.GetKeyValue(StringDecoder.ResolveString(512105735), StringDecoder.ResolveString(512105065), _ftpHost)
-        uploadDialog.TextBox_WordpressUsername.Text = _setup.GetKeyValue(StringDecoder.ResolveString(512105909), StringDecoder.ResolveString(512105065), _ftpHost)
-        uploadDialog.TextBox_WordpressPassword.Text = _setup.DecryptString(_setup.GetKeyValue(StringDecoder.ResolveString(512105813), StringDecoder.ResolveString(512105065), _ftpHost))
+        uploadDialog.TextBox_WordpressHostname.Text = _setup.GetKeyValue(StringDecoder.ResolveString(512105735), StringDecoder.ResolveString(512105065), _selectedOutputType)
+        uploadDialog.TextBox_WordpressUsername.Text = _setup.GetKeyValue(StringDecoder.ResolveString(512105909), StringDecoder.ResolveString(512105065), _selectedOutputType)
+        uploadDialog.TextBox_WordpressPassword.Text = _setup.DecryptString(_setup.GetKeyValue(StringDecoder.ResolveString(512105813), StringDecoder.ResolveString(512105065), _selectedOutputType))
 
         If uploadDialog.ShowDialog() = Windows.Forms.DialogResult.OK Then
-            _setup.SetKeyValuePair(StringDecoder.ResolveString(512106253), uploadDialog.TextBox_FTPHostName.Text, StringDecoder.ResolveString(512105065), _ftpHost)
-            _setup.SetKeyValuePair(StringDecoder.ResolveString(512106006), uploadDialog.TextBox_FTPPort.Text, StringDecoder.ResolveString(512105065), _ftpHost)
-            _setup.SetKeyValuePair(StringDecoder.ResolveString(512106218), uploadDialog.TextBox_FTPUsername.Text, StringDecoder.ResolveString(512105065), _ftpHost)
-            _setup.SetKeyValuePair(StringDecoder.ResolveString(512106115), _setup.EncryptString(uploadDialog.TextBox_FTPPassword.Text), StringDecoder.ResolveString(512105065), _ftpHost)
-            _setup.SetKeyValuePair(StringDecoder.ResolveString(512106052), uploadDialog.TextBox_FTPInitalRemoteDirectory.Text, StringDecoder.ResolveString(512105065), _ftpHost)
-            _setup.SetKeyValuePair(StringDecoder.ResolveString(513149220), uploadDialog.CheckBox_FTPSecure.Checked, StringDecoder.ResolveString(512105065), _ftpHost)
-            _setup.SetKeyValuePair(StringDecoder.ResolveString(512105735), uploadDialog.TextBox_WordpressHostname.Text, StringDecoder.ResolveString(512105065), _ftpHost)
-            _setup.SetKeyValuePair(StringDecoder.ResolveString(512105909), uploadDialog.TextBox_WordpressUsername.Text, StringDecoder.ResolveString(512105065), _ftpHost)
-            _setup.SetKeyValuePair(StringDecoder.ResolveString(512105813), _setup.EncryptString(uploadDialog.TextBox_WordpressPassword.Text), StringDecoder.ResolveString(512105065), _ftpHost)
+            _setup.SetKeyValuePair(StringDecoder.ResolveString(512106253), uploadDialog.TextBox_FTPHostName.Text, StringDecoder.ResolveString(512105065), _selectedOutputType)
+            _setup.SetKeyValuePair(StringDecoder.ResolveString(512106006), uploadDialog.TextBox_FTPPort.Text, StringDecoder.ResolveString(512105065), _selectedOutputType)
+            _setup.SetKeyValuePair(StringDecoder.ResolveString(512106218), uploadDialog.TextBox_FTPUsername.Text, StringDecoder.ResolveString(512105065), _selectedOutputType)
+            _setup.SetKeyValuePair(StringDecoder.ResolveString(512106115), _setup.EncryptString(uploadDialog.TextBox_FTPPassword.Text), StringDecoder.ResolveString(512105065), _selectedOutputType)
+            _setup.SetKeyValuePair(StringDecoder.ResolveString(512106052), uploadDialog.TextBox_FTPInitalRemoteDirectory.Text, StringDecoder.ResolveString(512105065), _selectedOutputType)
+            _setup.SetKeyValuePair(StringDecoder.ResolveString(513149220), uploadDialog.CheckBox_FTPSecure.Checked, StringDecoder.ResolveString(512105065), _selectedOutputType)
+            _setup.SetKeyValuePair(StringDecoder.ResolveString(512105735), uploadDialog.TextBox_WordpressHostname.Text, StringDecoder.ResolveString(512105065), _selectedOutputType)
+            _setup.SetKeyValuePair(StringDecoder.ResolveString(512105909), uploadDialog.TextBox_WordpressUsername.Text, StringDecoder.ResolveString(512105065), _selectedOutputType)
+            _setup.SetKeyValuePair(StringDecoder.ResolveString(512105813), _setup.EncryptString(uploadDialog.TextBox_WordpressPassword.Text), StringDecoder.ResolveString(512105065), _selectedOutputType)
             ' Secure FTP counts toward the edition the setup needs.
             CheckShareUseAgainstLicense()
         End If
@@ -38,12 +38,12 @@ Partial Public Class WatermarkImage_MainForm
     ' The upload flags count toward the edition the setup needs, so each change is checked
     ' against the licence.
     Private Sub OnFtpUploadCheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
-        _setup.SetKeyValuePair(StringDecoder.ResolveString(513149133), CheckBox2().Checked, StringDecoder.ResolveString(512105065), _ftpHost)
+        _setup.SetKeyValuePair(StringDecoder.ResolveString(513149133), CheckBox2().Checked, StringDecoder.ResolveString(512105065), _selectedOutputType)
         CheckShareUseAgainstLicense()
     End Sub
 
     Private Sub OnWordPressUploadCheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
-        _setup.SetKeyValuePair(StringDecoder.ResolveString(513160937), CheckBox3().Checked, StringDecoder.ResolveString(512105065), _ftpHost)
+        _setup.SetKeyValuePair(StringDecoder.ResolveString(513160937), CheckBox3().Checked, StringDecoder.ResolveString(512105065), _selectedOutputType)
         CheckShareUseAgainstLicense()
     End Sub
 

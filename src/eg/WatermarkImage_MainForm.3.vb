@@ -99,7 +99,7 @@ Namespace eg
 
                         ' The font name must be stored before ApplyStoredFont runs, because that
                         ' method reads the name back from the settings rather than from the combo.
-                        _setup.SetKeyValuePair(StringDecoder.ResolveString(512100021), GetPositionCombo().SelectedItem.ToString, StringDecoder.ResolveString(513147143), _ftpPath)
+                        _setup.SetKeyValuePair(StringDecoder.ResolveString(512100021), GetPositionCombo().SelectedItem.ToString, StringDecoder.ResolveString(513147143), _selectedWatermark)
 
                         ApplyStoredFont()
                         UpdateFontSettings()
@@ -121,7 +121,7 @@ Namespace eg
 
             Try
                 ' sets the stored font on the watermark text box
-                GetWatermarkTextBox().Font = _fontBuilder.CreateFont(_setup.GetKeyValue(StringDecoder.ResolveString(512100021), StringDecoder.ResolveString(513147143), _ftpPath), 20.0F, _setup.GetKeyValueInt(StringDecoder.ResolveString(513149327), StringDecoder.ResolveString(513147143), _ftpPath, 0) <> 0, _setup.GetKeyValueInt(StringDecoder.ResolveString(513149086), StringDecoder.ResolveString(513147143), _ftpPath, 0) <> 0, _setup.GetKeyValueInt(StringDecoder.ResolveString(513161004), StringDecoder.ResolveString(513147143), _ftpPath, 0) <> 0)
+                GetWatermarkTextBox().Font = _fontBuilder.CreateFont(_setup.GetKeyValue(StringDecoder.ResolveString(512100021), StringDecoder.ResolveString(513147143), _selectedWatermark), 20.0F, _setup.GetKeyValueInt(StringDecoder.ResolveString(513149327), StringDecoder.ResolveString(513147143), _selectedWatermark, 0) <> 0, _setup.GetKeyValueInt(StringDecoder.ResolveString(513149086), StringDecoder.ResolveString(513147143), _selectedWatermark, 0) <> 0, _setup.GetKeyValueInt(StringDecoder.ResolveString(513161004), StringDecoder.ResolveString(513147143), _selectedWatermark, 0) <> 0)
 
             Catch ex As Exception
             End Try
@@ -137,11 +137,11 @@ Namespace eg
         ''' refreshes the style, border and preview controls.
         ''' </summary>
         Private Sub SaveAllCheckBoxes(sender As Object, e As EventArgs)
-            _setup.SetKeyValuePair(StringDecoder.ResolveString(513148531), GetRadioButton4().Checked, StringDecoder.ResolveString(513147143), _ftpPath)
-            _setup.SetKeyValuePair(StringDecoder.ResolveString(513158403), RadioButton5().Checked, StringDecoder.ResolveString(513147143), _ftpPath)
-            _setup.SetKeyValuePair(StringDecoder.ResolveString(513148570), GetRadioButton3().Checked, StringDecoder.ResolveString(513147143), _ftpPath)
-            _setup.SetKeyValuePair(StringDecoder.ResolveString(513148750), GetRadioButton1().Checked, StringDecoder.ResolveString(513147143), _ftpPath)
-            _setup.SetKeyValuePair(StringDecoder.ResolveString(513148632), GetRadioButton2().Checked, StringDecoder.ResolveString(513147143), _ftpPath)
+            _setup.SetKeyValuePair(StringDecoder.ResolveString(513148531), GetRadioButton4().Checked, StringDecoder.ResolveString(513147143), _selectedWatermark)
+            _setup.SetKeyValuePair(StringDecoder.ResolveString(513158403), RadioButton5().Checked, StringDecoder.ResolveString(513147143), _selectedWatermark)
+            _setup.SetKeyValuePair(StringDecoder.ResolveString(513148570), GetRadioButton3().Checked, StringDecoder.ResolveString(513147143), _selectedWatermark)
+            _setup.SetKeyValuePair(StringDecoder.ResolveString(513148750), GetRadioButton1().Checked, StringDecoder.ResolveString(513147143), _selectedWatermark)
+            _setup.SetKeyValuePair(StringDecoder.ResolveString(513148632), GetRadioButton2().Checked, StringDecoder.ResolveString(513147143), _selectedWatermark)
 
             UpdateStyleSettings()
             RefreshBorderControls()
@@ -151,25 +151,25 @@ Namespace eg
         End Sub
 
         Private Sub SaveNumericSetting(sender As Object, e As EventArgs)
-            _setup.SetKeyValuePair(StringDecoder.ResolveString(512100001), GetTextOpacityInput().Value.ToString, StringDecoder.ResolveString(513147143), _ftpPath)
+            _setup.SetKeyValuePair(StringDecoder.ResolveString(512100001), GetTextOpacityInput().Value.ToString, StringDecoder.ResolveString(513147143), _selectedWatermark)
 
             renderPreviewOfWatermarkImage()
         End Sub
 
         Private Sub SaveSecondNumericSetting(sender As Object, e As EventArgs)
-            _setup.SetKeyValuePair(StringDecoder.ResolveString(512099910), GetMarginInput().Value.ToString, StringDecoder.ResolveString(513147143), _ftpPath)
+            _setup.SetKeyValuePair(StringDecoder.ResolveString(512099910), GetMarginInput().Value.ToString, StringDecoder.ResolveString(513147143), _selectedWatermark)
 
             renderPreviewOfWatermarkImage()
         End Sub
 
         Private Sub SaveCheckBoxSetting(sender As Object, e As EventArgs)
-            _setup.SetKeyValuePair(StringDecoder.ResolveString(513148895), GetJpegFormatRadio().Checked, StringDecoder.ResolveString(513147143), _ftpPath)
+            _setup.SetKeyValuePair(StringDecoder.ResolveString(513148895), GetJpegFormatRadio().Checked, StringDecoder.ResolveString(513147143), _selectedWatermark)
 
             renderPreviewOfWatermarkImage()
         End Sub
 
         Private Sub SaveSecondCheckBoxSetting(sender As Object, e As EventArgs)
-            _setup.SetKeyValuePair(StringDecoder.ResolveString(513153051), GetHighQualityRadio().Checked, StringDecoder.ResolveString(513147143), _ftpPath)
+            _setup.SetKeyValuePair(StringDecoder.ResolveString(513153051), GetHighQualityRadio().Checked, StringDecoder.ResolveString(513147143), _selectedWatermark)
 
             renderPreviewOfWatermarkImage()
         End Sub
@@ -179,15 +179,15 @@ Namespace eg
         ''' Only the stored value is upper-cased. The text box keeps what the user typed.
         ''' </summary>
         Private Sub SaveUpperCaseTextSetting(sender As Object, e As EventArgs)
-            _setup.SetKeyValuePair(StringDecoder.ResolveString(513153100), GetOutputNameTextBox().Text.ToUpper, StringDecoder.ResolveString(513147143), _ftpPath)
+            _setup.SetKeyValuePair(StringDecoder.ResolveString(513153100), GetOutputNameTextBox().Text.ToUpper, StringDecoder.ResolveString(513147143), _selectedWatermark)
 
             renderPreviewOfWatermarkImage()
         End Sub
 
         Private Sub SaveImageSettingCheckBox(sender As Object, e As EventArgs)
-            ' This setting is stored under a different section and under _ftpHost, unlike the
-            ' other options, which use _ftpPath.
-            _setup.SetKeyValuePair(StringDecoder.ResolveString(513148968), GetCheckBox82().Checked, StringDecoder.ResolveString(512105065), _ftpHost)
+            ' This setting is stored under a different section and under _selectedOutputType, unlike the
+            ' other options, which use _selectedWatermark.
+            _setup.SetKeyValuePair(StringDecoder.ResolveString(513148968), GetCheckBox82().Checked, StringDecoder.ResolveString(512105065), _selectedOutputType)
             renderPreviewOfWatermarkImage()
         End Sub
 #Region "save check state settings"
@@ -198,20 +198,20 @@ Namespace eg
         Private Sub SaveCheckStates(sender As Object, e As EventArgs)
 
 
-            _setup.SetKeyValuePair(StringDecoder.ResolveString(513148531), GetRadioButton4().Checked, StringDecoder.ResolveString(513147143), _ftpPath)
-            _setup.SetKeyValuePair(StringDecoder.ResolveString(513158403), RadioButton5().Checked, StringDecoder.ResolveString(513147143), _ftpPath)
-            _setup.SetKeyValuePair(StringDecoder.ResolveString(513148570), GetRadioButton3().Checked, StringDecoder.ResolveString(513147143), _ftpPath)
-            _setup.SetKeyValuePair(StringDecoder.ResolveString(513148750), GetRadioButton1().Checked, StringDecoder.ResolveString(513147143), _ftpPath)
-            _setup.SetKeyValuePair(StringDecoder.ResolveString(513148632), GetRadioButton2().Checked, StringDecoder.ResolveString(513147143), _ftpPath)
+            _setup.SetKeyValuePair(StringDecoder.ResolveString(513148531), GetRadioButton4().Checked, StringDecoder.ResolveString(513147143), _selectedWatermark)
+            _setup.SetKeyValuePair(StringDecoder.ResolveString(513158403), RadioButton5().Checked, StringDecoder.ResolveString(513147143), _selectedWatermark)
+            _setup.SetKeyValuePair(StringDecoder.ResolveString(513148570), GetRadioButton3().Checked, StringDecoder.ResolveString(513147143), _selectedWatermark)
+            _setup.SetKeyValuePair(StringDecoder.ResolveString(513148750), GetRadioButton1().Checked, StringDecoder.ResolveString(513147143), _selectedWatermark)
+            _setup.SetKeyValuePair(StringDecoder.ResolveString(513148632), GetRadioButton2().Checked, StringDecoder.ResolveString(513147143), _selectedWatermark)
         End Sub
 
         Private Sub SaveAllAndRefresh(sender As Object, e As EventArgs)
 
-            _setup.SetKeyValuePair(StringDecoder.ResolveString(513148531), GetRadioButton4().Checked, StringDecoder.ResolveString(513147143), _ftpPath)
-            _setup.SetKeyValuePair(StringDecoder.ResolveString(513158403), RadioButton5().Checked, StringDecoder.ResolveString(513147143), _ftpPath)
-            _setup.SetKeyValuePair(StringDecoder.ResolveString(513148570), GetRadioButton3().Checked, StringDecoder.ResolveString(513147143), _ftpPath)
-            _setup.SetKeyValuePair(StringDecoder.ResolveString(513148750), GetRadioButton1().Checked, StringDecoder.ResolveString(513147143), _ftpPath)
-            _setup.SetKeyValuePair(StringDecoder.ResolveString(513148632), GetRadioButton2().Checked, StringDecoder.ResolveString(513147143), _ftpPath)
+            _setup.SetKeyValuePair(StringDecoder.ResolveString(513148531), GetRadioButton4().Checked, StringDecoder.ResolveString(513147143), _selectedWatermark)
+            _setup.SetKeyValuePair(StringDecoder.ResolveString(513158403), RadioButton5().Checked, StringDecoder.ResolveString(513147143), _selectedWatermark)
+            _setup.SetKeyValuePair(StringDecoder.ResolveString(513148570), GetRadioButton3().Checked, StringDecoder.ResolveString(513147143), _selectedWatermark)
+            _setup.SetKeyValuePair(StringDecoder.ResolveString(513148750), GetRadioButton1().Checked, StringDecoder.ResolveString(513147143), _selectedWatermark)
+            _setup.SetKeyValuePair(StringDecoder.ResolveString(513148632), GetRadioButton2().Checked, StringDecoder.ResolveString(513147143), _selectedWatermark)
 
             UpdateStyleSettings()
             RefreshBorderControls()

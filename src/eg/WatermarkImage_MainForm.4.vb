@@ -637,14 +637,14 @@ Partial Public Class WatermarkImage_MainForm
     End Sub
 
     Private Sub OnPrimaryKeyChanged(ByVal sender As Object, ByVal e As System.EventArgs)
-        ' The value is stored under the entry named by _ftpHost, and the preview is redrawn to
+        ' The value is stored under the entry named by _selectedOutputType, and the preview is redrawn to
         ' show it.
-        _setup.SetKeyValuePair(StringDecoder.ResolveString(512104699), GetTextBox76.Text, StringDecoder.ResolveString(512105065), _ftpHost)
+        _setup.SetKeyValuePair(StringDecoder.ResolveString(512104699), GetTextBox76.Text, StringDecoder.ResolveString(512105065), _selectedOutputType)
         renderPreviewOfWatermarkImage()
     End Sub
 
     Private Sub OnSecondaryKeyChanged(ByVal sender As Object, ByVal e As System.EventArgs)
-        _setup.SetKeyValuePair(StringDecoder.ResolveString(512104603), GetTextBox72.Text, StringDecoder.ResolveString(512105065), _ftpHost)
+        _setup.SetKeyValuePair(StringDecoder.ResolveString(512104603), GetTextBox72.Text, StringDecoder.ResolveString(512105065), _selectedOutputType)
         renderPreviewOfWatermarkImage()
     End Sub
 
@@ -652,55 +652,55 @@ Partial Public Class WatermarkImage_MainForm
         ApplyCheckedStyleText()
         ' Each handler stores only its own radio's state. When the selection moves, both radios
         ' raise CheckedChanged and both values are updated.
-        _setup.SetKeyValuePair(StringDecoder.ResolveString(513158505), GetPixelRadio.Checked, StringDecoder.ResolveString(513147143), _ftpPath)
+        _setup.SetKeyValuePair(StringDecoder.ResolveString(513158505), GetPixelRadio.Checked, StringDecoder.ResolveString(513147143), _selectedWatermark)
         renderPreviewOfWatermarkImage()
     End Sub
 
     Private Sub OnSecondStyleChecked(ByVal sender As Object, ByVal e As System.EventArgs)
         ApplyCheckedStyleText()
-        _setup.SetKeyValuePair(StringDecoder.ResolveString(513158524), GetBottomLeftRadio.Checked, StringDecoder.ResolveString(513147143), _ftpPath)
+        _setup.SetKeyValuePair(StringDecoder.ResolveString(513158524), GetBottomLeftRadio.Checked, StringDecoder.ResolveString(513147143), _selectedWatermark)
         renderPreviewOfWatermarkImage()
     End Sub
 
     Private Sub OnThirdStyleChecked(ByVal sender As Object, ByVal e As System.EventArgs)
         ApplyCheckedStyleText()
-        _setup.SetKeyValuePair(StringDecoder.ResolveString(513158422), GetTiledRadio.Checked, StringDecoder.ResolveString(513147143), _ftpPath)
+        _setup.SetKeyValuePair(StringDecoder.ResolveString(513158422), GetTiledRadio.Checked, StringDecoder.ResolveString(513147143), _selectedWatermark)
         renderPreviewOfWatermarkImage()
     End Sub
 
     Private Sub OnFourthStyleChecked(ByVal sender As Object, ByVal e As System.EventArgs)
         ApplyCheckedStyleText()
-        _setup.SetKeyValuePair(StringDecoder.ResolveString(513158751), GetPercentRadio.Checked, StringDecoder.ResolveString(513147143), _ftpPath)
+        _setup.SetKeyValuePair(StringDecoder.ResolveString(513158751), GetPercentRadio.Checked, StringDecoder.ResolveString(513147143), _selectedWatermark)
         renderPreviewOfWatermarkImage()
     End Sub
 
     Private Sub OnFifthStyleChecked(ByVal sender As Object, ByVal e As System.EventArgs)
         ApplyCheckedStyleText()
-        _setup.SetKeyValuePair(StringDecoder.ResolveString(513158834), GetTopRightRadio.Checked, StringDecoder.ResolveString(513147143), _ftpPath)
+        _setup.SetKeyValuePair(StringDecoder.ResolveString(513158834), GetTopRightRadio.Checked, StringDecoder.ResolveString(513147143), _selectedWatermark)
         renderPreviewOfWatermarkImage()
     End Sub
 
     Private Sub OnSixthStyleChecked(ByVal sender As Object, ByVal e As System.EventArgs)
         ApplyCheckedStyleText()
-        _setup.SetKeyValuePair(StringDecoder.ResolveString(513158724), GetCenterRadio.Checked, StringDecoder.ResolveString(513147143), _ftpPath)
+        _setup.SetKeyValuePair(StringDecoder.ResolveString(513158724), GetCenterRadio.Checked, StringDecoder.ResolveString(513147143), _selectedWatermark)
         renderPreviewOfWatermarkImage()
     End Sub
 
     Private Sub OnSeventhStyleChecked(ByVal sender As Object, ByVal e As System.EventArgs)
         ApplyCheckedStyleText()
-        _setup.SetKeyValuePair(StringDecoder.ResolveString(513158646), GetStretchRadio.Checked, StringDecoder.ResolveString(513147143), _ftpPath)
+        _setup.SetKeyValuePair(StringDecoder.ResolveString(513158646), GetStretchRadio.Checked, StringDecoder.ResolveString(513147143), _selectedWatermark)
         renderPreviewOfWatermarkImage()
     End Sub
 
     Private Sub OnEighthStyleChecked(ByVal sender As Object, ByVal e As System.EventArgs)
         ApplyCheckedStyleText()
-        _setup.SetKeyValuePair(StringDecoder.ResolveString(513158601), GetTopLeftRadio.Checked, StringDecoder.ResolveString(513147143), _ftpPath)
+        _setup.SetKeyValuePair(StringDecoder.ResolveString(513158601), GetTopLeftRadio.Checked, StringDecoder.ResolveString(513147143), _selectedWatermark)
         renderPreviewOfWatermarkImage()
     End Sub
 
     Private Sub OnNinthStyleChecked(ByVal sender As Object, ByVal e As System.EventArgs)
         ApplyCheckedStyleText()
-        _setup.SetKeyValuePair(StringDecoder.ResolveString(513158627), GetBottomRightRadio.Checked, StringDecoder.ResolveString(513147143), _ftpPath)
+        _setup.SetKeyValuePair(StringDecoder.ResolveString(513158627), GetBottomRightRadio.Checked, StringDecoder.ResolveString(513147143), _selectedWatermark)
         renderPreviewOfWatermarkImage()
     End Sub
 

@@ -121,17 +121,17 @@ Namespace eg
 
                     Dim MODIFIER_TEXT As String = String.Empty
 
-                    ' _ftpHost is overwritten with each output type inside the loop and restored
+                    ' _selectedOutputType is overwritten with each output type inside the loop and restored
                     ' at 540. The blog and FTP steps after the loop therefore read the settings of
                     ' the type that was current before the run, even though files from every type
                     ' with the upload flag were collected.
-                    Dim savedFtpHost As String = _ftpHost
+                    Dim savedOutputType As String = _selectedOutputType
 
                     ' loop selected image types to save (may be 1 or more push on each value)
                     For Each outputTypeNode As XmlElement In _setup.GetKeyValueXML(StringDecoder.ResolveString(512105065))
                         Dim outputType As String = outputTypeNode(StringDecoder.ResolveString(512103613)).InnerText
 
-                        _ftpHost = outputType
+                        _selectedOutputType = outputType
 
                         ' look for groups that are on
                         If _setup.GetKeyValue(StringDecoder.ResolveString(512102146), StringDecoder.ResolveString(512105065), outputType) = StringDecoder.ResolveString(513152454) Then
@@ -181,12 +181,12 @@ Namespace eg
                                     ' Reset per file so one image's DPI never carries over to the
                                     ' next. A 0 left by a failed read becomes 72 only in the JPEG
                                     ' branch (345).
-                                    _widthPct = 0
-                                    _heightPct = 0
+                                    _horizontalResolution = 0
+                                    _verticalResolution = 0
                                     Try
                                         '// store the original resolution here
-                                        _widthPct = sourceImage.HorizontalResolution
-                                        _heightPct = sourceImage.VerticalResolution
+                                        _horizontalResolution = sourceImage.HorizontalResolution
+                                        _verticalResolution = sourceImage.VerticalResolution
                                     Catch ex As Exception
 
                                     End Try
@@ -433,18 +433,18 @@ Namespace eg
 
                                             Try
                                                 '// add in the setResolution here as well
-                                                If _widthPct <= 0.0F Then
+                                                If _horizontalResolution <= 0.0F Then
                                                     ' A resolution of 0 means it could not be read from
                                                     ' the source, so 72 DPI is used instead.
-                                                    _widthPct = 72.0F
+                                                    _horizontalResolution = 72.0F
                                                 End If
-                                                If _heightPct <= 0.0F Then
-                                                    _heightPct = 72.0F
+                                                If _verticalResolution <= 0.0F Then
+                                                    _verticalResolution = 72.0F
                                                 End If
 
                                                 If _setup.GetKeyValueInt(StringDecoder.ResolveString(513158695), StringDecoder.ResolveString(512105065), outputType, 1) = 1 Then
                                                     ' do use the resolution settings
-                                                    workBitmap.SetResolution(_widthPct, _heightPct)
+                                                    workBitmap.SetResolution(_horizontalResolution, _verticalResolution)
                                                 Else
                                                     ' do not keep the resolution settings
                                                     workBitmap.SetResolution(72.0F, 72.0F)
@@ -458,7 +458,7 @@ Namespace eg
                                                 Try
                                                     If _setup.GetKeyValueInt(StringDecoder.ResolveString(513158695), StringDecoder.ResolveString(512105065), outputType, 1) = 1 Then
                                                         ' do use the resolution settings
-                                                        workBitmap.SetResolution(_widthPct, _heightPct)
+                                                        workBitmap.SetResolution(_horizontalResolution, _verticalResolution)
                                                     End If
 
                                                     workBitmap.Save(Me.ResolveOutputPath(sourceFile, outputType), myImageCodecInfo, myEncoderParameters)
@@ -478,7 +478,7 @@ Namespace eg
                                                         Dim retryBitmap As New Bitmap(CType(workBitmap, Image))
                                                         If _setup.GetKeyValueInt(StringDecoder.ResolveString(513158695), StringDecoder.ResolveString(512105065), outputType, 1) = 1 Then
                                                             ' do use the resolution settings
-                                                            retryBitmap.SetResolution(_widthPct, _heightPct)
+                                                            retryBitmap.SetResolution(_horizontalResolution, _verticalResolution)
                                                         End If
 
                                                         retryBitmap.Save(Me.ResolveOutputPath(sourceFile, outputType), myImageCodecInfo, myEncoderParameters)
@@ -508,7 +508,7 @@ Namespace eg
                                             '/// PNG
                                             If _setup.GetKeyValueInt(StringDecoder.ResolveString(513158695), StringDecoder.ResolveString(512105065), outputType, 1) = 1 Then
                                                 ' do use the resolution settings
-                                                workBitmap.SetResolution(_widthPct, _heightPct)
+                                                workBitmap.SetResolution(_horizontalResolution, _verticalResolution)
                                             End If
                                             workBitmap.Save(Me.ResolveOutputPath(sourceFile, outputType), ImageFormat.Png)
 
@@ -516,7 +516,7 @@ Namespace eg
                                             '/// TIFF
                                             If _setup.GetKeyValueInt(StringDecoder.ResolveString(513158695), StringDecoder.ResolveString(512105065), outputType, 1) = 1 Then
                                                 ' do use the resolution settings
-                                                workBitmap.SetResolution(_widthPct, _heightPct)
+                                                workBitmap.SetResolution(_horizontalResolution, _verticalResolution)
                                             End If
                                             ' The resolution set above applies only to workBitmap,
                                             ' the last page. Pages 0 to n-2 keep the resolution
@@ -568,7 +568,7 @@ Namespace eg
                                             '/// BMP
                                             If _setup.GetKeyValueInt(StringDecoder.ResolveString(513158695), StringDecoder.ResolveString(512105065), outputType, 1) = 1 Then
                                                 ' do use the resolution settings
-                                                workBitmap.SetResolution(_widthPct, _heightPct)
+                                                workBitmap.SetResolution(_horizontalResolution, _verticalResolution)
                                             End If
                                             workBitmap.Save(Me.ResolveOutputPath(sourceFile, outputType), ImageFormat.Bmp)
 
@@ -576,7 +576,7 @@ Namespace eg
                                             '/// GIF
                                             If _setup.GetKeyValueInt(StringDecoder.ResolveString(513158695), StringDecoder.ResolveString(512105065), outputType, 1) = 1 Then
                                                 ' do use the resolution settings
-                                                workBitmap.SetResolution(_widthPct, _heightPct)
+                                                workBitmap.SetResolution(_horizontalResolution, _verticalResolution)
                                             End If
                                             workBitmap.Save(Me.ResolveOutputPath(sourceFile, outputType), ImageFormat.Gif)
                                     End Select
@@ -664,14 +664,14 @@ next1:
 
                                 ' Only the number of the type that was current before the loop is
                                 ' mirrored into the text box.
-                                If savedFtpHost = outputType Then
+                                If savedOutputType = outputType Then
                                     TextBox1().Text = incrementalNumber
                                 End If
                             End If
                         End If
                     Next
 
-                    _ftpHost = savedFtpHost
+                    _selectedOutputType = savedOutputType
 
                     ' Per-type numbers advance once per source file, after all output types, using
                     ' the same padding rule as 530. For example, "007" with step 2 gives "009".
@@ -805,17 +805,17 @@ next1:
                 '///////////////////////////////
                 '// blog upload goes here
                 '///////////////////////////////
-                If _setup.GetKeyValue(StringDecoder.ResolveString(513160937), StringDecoder.ResolveString(512105065), _ftpHost) = StringDecoder.ResolveString(513152454) Then
+                If _setup.GetKeyValue(StringDecoder.ResolveString(513160937), StringDecoder.ResolveString(512105065), _selectedOutputType) = StringDecoder.ResolveString(513152454) Then
                     ' The blog step needs both the server path and the user name. The files are
                     ' those collected at 505 from every type with the blog flag.
-                    If _setup.GetKeyValue(StringDecoder.ResolveString(512105735), StringDecoder.ResolveString(512105065), _ftpHost) <> String.Empty AndAlso _setup.GetKeyValue(StringDecoder.ResolveString(512105909), StringDecoder.ResolveString(512105065), _ftpHost) <> String.Empty Then
+                    If _setup.GetKeyValue(StringDecoder.ResolveString(512105735), StringDecoder.ResolveString(512105065), _selectedOutputType) <> String.Empty AndAlso _setup.GetKeyValue(StringDecoder.ResolveString(512105909), StringDecoder.ResolveString(512105065), _selectedOutputType) <> String.Empty Then
 
                         UpdateProgress(0)
 
                         _loadProgress.Label_ProgressText.Text = LocalizedResources.nv()
                         _loadProgress.Show(Me)
 
-                        Dim serverPath As String = _setup.GetKeyValue(StringDecoder.ResolveString(512105735), StringDecoder.ResolveString(512105065), _ftpHost)
+                        Dim serverPath As String = _setup.GetKeyValue(StringDecoder.ResolveString(512105735), StringDecoder.ResolveString(512105065), _selectedOutputType)
 
                         ' Substring(0, 4) needs at least four characters. A shorter path throws,
                         ' the outer Catch logs it, and the FTP step below is skipped as well.
@@ -824,7 +824,7 @@ next1:
                             serverPath = StringDecoder.ResolveString(512100929) & serverPath
                         End If
                         ' go look up password if needed
-                        Dim ftpPassword As String = _setup.DecryptString(_setup.GetKeyValue(StringDecoder.ResolveString(512105813), StringDecoder.ResolveString(512105065), _ftpHost))
+                        Dim ftpPassword As String = _setup.DecryptString(_setup.GetKeyValue(StringDecoder.ResolveString(512105813), StringDecoder.ResolveString(512105065), _selectedOutputType))
                         ' An empty stored password means the user is asked on every run. A
                         ' cancelled InputBox returns an empty string.
                         If ftpPassword = String.Empty Then
@@ -832,7 +832,7 @@ next1:
                             ftpPassword = InputBox(LocalizedResources.ns(), LocalizedResources.nt())
                         End If
 
-                        Dim ftpSocket As JoeBlogs.WordPressWrapper = New JoeBlogs.WordPressWrapper(serverPath & StringDecoder.ResolveString(512100983), _setup.GetKeyValue(StringDecoder.ResolveString(512105909), StringDecoder.ResolveString(512105065), _ftpHost), ftpPassword)
+                        Dim ftpSocket As JoeBlogs.WordPressWrapper = New JoeBlogs.WordPressWrapper(serverPath & StringDecoder.ResolveString(512100983), _setup.GetKeyValue(StringDecoder.ResolveString(512105909), StringDecoder.ResolveString(512105065), _selectedOutputType), ftpPassword)
 
                         ' loop the files to go out
                         Try
@@ -858,9 +858,9 @@ next1:
                     End If
                 End If
 
-                ' Runs after the blog step, using the same restored _ftpHost settings, but sending
+                ' Runs after the blog step, using the same restored _selectedOutputType settings, but sending
                 ' the files collected at 501.
-                If _setup.GetKeyValue(StringDecoder.ResolveString(513149133), StringDecoder.ResolveString(512105065), _ftpHost) = StringDecoder.ResolveString(513152454) Then
+                If _setup.GetKeyValue(StringDecoder.ResolveString(513149133), StringDecoder.ResolveString(512105065), _selectedOutputType) = StringDecoder.ResolveString(513152454) Then
                     '///////////////////////////////////////
                     ' FTP / FTPS upload
                     '//////////////////////////////////////
@@ -878,24 +878,24 @@ next1:
                         MyFtp.LicenseKey = StringDecoder.ResolveString(512100864)
 
                         ' Explicit SSL/TLS
-                        If _setup.GetKeyValue(StringDecoder.ResolveString(513149220), StringDecoder.ResolveString(512105065), _ftpHost) = StringDecoder.ResolveString(513152454) Then
+                        If _setup.GetKeyValue(StringDecoder.ResolveString(513149220), StringDecoder.ResolveString(512105065), _selectedOutputType) = StringDecoder.ResolveString(513152454) Then
                             ' Explicit FTPS is used only when this flag is on. Otherwise the
                             ' connection keeps the library's default protocol.
                             MyFtp.Protocol = EnterpriseDT.Net.Ftp.FileTransferProtocol.FTPSExplicit
                             MyFtp.ServerValidation = EnterpriseDT.Net.Ftp.SecureFTPServerValidationType.Automatic
                         End If
 
-                        MyFtp.ServerAddress = _setup.GetKeyValue(StringDecoder.ResolveString(512106253), StringDecoder.ResolveString(512105065), _ftpHost)
+                        MyFtp.ServerAddress = _setup.GetKeyValue(StringDecoder.ResolveString(512106253), StringDecoder.ResolveString(512105065), _selectedOutputType)
                         ' An empty or non-numeric port makes CInt throw. The Catch at 746 shows
                         ' the message and no file is sent.
-                        MyFtp.ServerPort = CInt(_setup.GetKeyValue(StringDecoder.ResolveString(512106006), StringDecoder.ResolveString(512105065), _ftpHost))
-                        MyFtp.UserName = _setup.GetKeyValue(StringDecoder.ResolveString(512106218), StringDecoder.ResolveString(512105065), _ftpHost)
-                        MyFtp.Password = _setup.DecryptString(_setup.GetKeyValue(StringDecoder.ResolveString(512106115), StringDecoder.ResolveString(512105065), _ftpHost))
-                        MyFtp.ServerDirectory = _setup.GetKeyValue(StringDecoder.ResolveString(512106052), StringDecoder.ResolveString(512105065), _ftpHost)
+                        MyFtp.ServerPort = CInt(_setup.GetKeyValue(StringDecoder.ResolveString(512106006), StringDecoder.ResolveString(512105065), _selectedOutputType))
+                        MyFtp.UserName = _setup.GetKeyValue(StringDecoder.ResolveString(512106218), StringDecoder.ResolveString(512105065), _selectedOutputType)
+                        MyFtp.Password = _setup.DecryptString(_setup.GetKeyValue(StringDecoder.ResolveString(512106115), StringDecoder.ResolveString(512105065), _selectedOutputType))
+                        MyFtp.ServerDirectory = _setup.GetKeyValue(StringDecoder.ResolveString(512106052), StringDecoder.ResolveString(512105065), _selectedOutputType)
 
                         ' The password is decrypted again only to test it for empty. An empty
                         ' value is replaced by the user's input before connecting.
-                        If _setup.DecryptString(_setup.GetKeyValue(StringDecoder.ResolveString(512106115), StringDecoder.ResolveString(512105065), _ftpHost)) = String.Empty Then
+                        If _setup.DecryptString(_setup.GetKeyValue(StringDecoder.ResolveString(512106115), StringDecoder.ResolveString(512105065), _selectedOutputType)) = String.Empty Then
                             ' ask user for password
                             MyFtp.Password = InputBox(LocalizedResources.gr(), LocalizedResources.gs())
                         End If
@@ -903,7 +903,7 @@ next1:
                         MyFtp.Connect()
                         Try
 
-                            MyFtp.ChangeWorkingDirectory(_setup.GetKeyValue(StringDecoder.ResolveString(512106052), StringDecoder.ResolveString(512105065), _ftpHost))
+                            MyFtp.ChangeWorkingDirectory(_setup.GetKeyValue(StringDecoder.ResolveString(512106052), StringDecoder.ResolveString(512105065), _selectedOutputType))
 
                             Dim uploadIndex As Integer = 1
                             For Each uploadFile As String In _watermarkFiles
@@ -950,9 +950,9 @@ Label_end:
 
                 For Each typeNode As XmlElement In _setup.GetKeyValueXML(StringDecoder.ResolveString(513147143))
                     Dim checkAndSet As String = typeNode(StringDecoder.ResolveString(512103613)).InnerText
-                    ' The match is case-insensitive. When no type matches _ftpPath, the text box
+                    ' The match is case-insensitive. When no type matches _selectedWatermark, the text box
                     ' is left as it was.
-                    If checkAndSet.ToLower = _ftpPath.ToLower Then GetTextBox1().Text = _setup.GetKeyValue(StringDecoder.ResolveString(512102072), StringDecoder.ResolveString(513147143), checkAndSet)
+                    If checkAndSet.ToLower = _selectedWatermark.ToLower Then GetTextBox1().Text = _setup.GetKeyValue(StringDecoder.ResolveString(512102072), StringDecoder.ResolveString(513147143), checkAndSet)
                 Next
 
                 For Each outputTypeNode As XmlElement In _setup.GetKeyValueXML(StringDecoder.ResolveString(512105065))

@@ -138,7 +138,7 @@ Partial Public Class WatermarkImage_MainForm
                                 folderName = folderName.Substring(folderName.LastIndexOf(StringDecoder.ResolveString(512104928)) + 1)
                             End If
                             caption = caption.Replace(StringDecoder.ResolveString(513151041), folderName)
-                            outputName = ResolveOutputPath(_lastSourceFolder2, _ftpHost)
+                            outputName = ResolveOutputPath(_lastSourceFolder2, _selectedOutputType)
                             ' Reduced to the last path segment only when a separator appears after
                             ' position 0. Otherwise the resolved name is used as it stands.
                             If outputName.IndexOf(StringDecoder.ResolveString(512104928)) > 0 Then
@@ -420,7 +420,7 @@ Partial Public Class WatermarkImage_MainForm
                             optionD = False
                         End If
                         Application.DoEvents()
-                        _fontBuilder.SetEnabled(_setup.GetKeyValue(StringDecoder.ResolveString(513149294), StringDecoder.ResolveString(513147143), _ftpPath) = StringDecoder.ResolveString(513152454))
+                        _fontBuilder.SetEnabled(_setup.GetKeyValue(StringDecoder.ResolveString(513149294), StringDecoder.ResolveString(513147143), _selectedWatermark) = StringDecoder.ResolveString(513152454))
                         If _setup.GetKeyValue(StringDecoder.ResolveString(512112557), StringDecoder.ResolveString(513147143), panelId) <> StringDecoder.ResolveString(513152454) Then
                             picture = _fontBuilder.ApplyFloatTextWatermark(picture, caption, _setup.GetKeyValueInt(StringDecoder.ResolveString(512112464), StringDecoder.ResolveString(513147143), panelId, 0), _setup.GetKeyValue(StringDecoder.ResolveString(512100021), StringDecoder.ResolveString(513147143), panelId), _setup.GetKeyValueInt(StringDecoder.ResolveString(512100001), StringDecoder.ResolveString(513147143), panelId, 100), placement, _setup.GetKeyValueInt(StringDecoder.ResolveString(512099910), StringDecoder.ResolveString(513147143), panelId, 0), optionB, optionC, optionD, extraFlagA, extraFlagB)
                         Else

@@ -378,13 +378,13 @@ Partial Public Class WatermarkImage_MainForm
             GetRadioButton4().Checked = True
 
             GetWatermarkTextBox().Text = progressForm.WizardWatermarkText
-            _setup.SetKeyValuePair(StringDecoder.ResolveString(512099985), GetWatermarkTextBox().Text, StringDecoder.ResolveString(513147143), _ftpPath)
+            _setup.SetKeyValuePair(StringDecoder.ResolveString(512099985), GetWatermarkTextBox().Text, StringDecoder.ResolveString(513147143), _selectedWatermark)
             GetTextOpacityInput().Value = progressForm.WizardWatermarkSize
             GetCheckBox6().Checked = True
             GetBrowseImageButton().ForeColor = Color.Black
-            _setup.SetKeyValuePair(StringDecoder.ResolveString(512112506), Color.Black.ToArgb.ToString, StringDecoder.ResolveString(513147143), _ftpPath)
+            _setup.SetKeyValuePair(StringDecoder.ResolveString(512112506), Color.Black.ToArgb.ToString, StringDecoder.ResolveString(513147143), _selectedWatermark)
             GetButton13().ForeColor = Color.White
-            _setup.SetKeyValuePair(StringDecoder.ResolveString(513161973), Color.White.ToArgb.ToString, StringDecoder.ResolveString(513147143), _ftpPath)
+            _setup.SetKeyValuePair(StringDecoder.ResolveString(513161973), Color.White.ToArgb.ToString, StringDecoder.ResolveString(513147143), _selectedWatermark)
             ' NumericUpDown throws ArgumentOutOfRangeException for a value outside Minimum to
             ' Maximum, so 2 here and 95 below must stay in range.
             GetNumericUpDown5().Value = 2
@@ -412,7 +412,7 @@ Partial Public Class WatermarkImage_MainForm
                     GetTiledRadio().Checked = True
             End Select
             GetTextBox62().Text = progressForm.WizardImageDestinationPath
-            _setup.SetKeyValuePair(StringDecoder.ResolveString(512105035), GetTextBox62().Text, StringDecoder.ResolveString(512105065), _ftpHost)
+            _setup.SetKeyValuePair(StringDecoder.ResolveString(512105035), GetTextBox62().Text, StringDecoder.ResolveString(512105065), _selectedOutputType)
 
             ' Picks the first number whose file name is not taken. If names with 0 and 1 exist, 2
             ' is used.
@@ -430,7 +430,7 @@ Partial Public Class WatermarkImage_MainForm
             ' Index 0 needs at least one item in the combo. Setting SelectedIndex past the item
             ' count throws ArgumentOutOfRangeException.
             GetComboBox44().SelectedIndex = 0
-            _setup.SetKeyValuePair(StringDecoder.ResolveString(512100839), GetComboBox44().SelectedIndex.ToString, StringDecoder.ResolveString(512105065), _ftpHost)
+            _setup.SetKeyValuePair(StringDecoder.ResolveString(512100839), GetComboBox44().SelectedIndex.ToString, StringDecoder.ResolveString(512105065), _selectedOutputType)
             ' Runs after the format combo is set, so the dependent output controls match the
             ' chosen format.
             updateOutputFormats()

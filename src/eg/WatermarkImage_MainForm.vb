@@ -48,17 +48,17 @@ Partial Public Class WatermarkImage_MainForm
     Private _borderColor As Color
     Private _transparencyColorName As String
     Private _language As String
-    Private _ftpHost As String
-    Private _ftpPath As String
+    Private _selectedOutputType As String
+    Private _selectedWatermark As String
     ''' <summary>
-    ''' Single, so percentage values carry about seven significant digits. Round before comparing
+    ''' Single, so resolution values carry about seven significant digits. Round before comparing
     ''' two of them for equality.
     ''' </summary>
-    Private _widthPct As Single
+    Private _horizontalResolution As Single
     ''' <summary>
-    ''' Same precision as the width percentage above.
+    ''' Same precision as the horizontal resolution above.
     ''' </summary>
-    Private _heightPct As Single
+    Private _verticalResolution As Single
     ''' <summary>
     ''' Each HttpWebResponse must be closed or disposed. Otherwise its connection is not returned to
     ''' the pool, and once the per-host connection limit is reached, later requests to that host

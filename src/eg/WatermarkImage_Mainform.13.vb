@@ -58,7 +58,7 @@ Partial Public Class WatermarkImage_MainForm
                     If Me._setup.GetKeyValue(StringDecoder.ResolveString(512102105), StringDecoder.ResolveString(513147143), strXMLItem) = StringDecoder.ResolveString(513152454) Then
                         ' The selected watermark name is compared case-insensitively, so "Logo"
                         ' and "logo" count as the same entry.
-                        If Me._ftpPath.ToLower = strXMLItem.ToLower Then
+                        If Me._selectedWatermark.ToLower = strXMLItem.ToLower Then
                             Me.groupbox_watermark_types.ForeColor = Color.Black
                         End If
                         ' True when none of the five type flags that AddWatermark can set (image,
@@ -73,7 +73,7 @@ Partial Public Class WatermarkImage_MainForm
                             If strReportError = String.Empty Then
                                 strReportError = LocalizedResources.WatermarkTypeMissing
                             End If
-                            If Me._ftpPath.ToLower = strXMLItem.ToLower Then
+                            If Me._selectedWatermark.ToLower = strXMLItem.ToLower Then
                                 Me.groupbox_watermark_types.ForeColor = Color.Red
                             End If
                             ' The failing entry's name is appended only if the list does not
@@ -86,10 +86,10 @@ Partial Public Class WatermarkImage_MainForm
                                 strReportErrorDir &= ndXMLItem.Item(StringDecoder.ResolveString(513147183)).InnerText
                             End If
                         End If
-                        If Me._ftpPath.ToLower = strXMLItem.ToLower Then
+                        If Me._selectedWatermark.ToLower = strXMLItem.ToLower Then
                             Me.GetImageScaleLabel.ForeColor = Color.Black
                         End If
-                        If Me._ftpPath.ToLower = strXMLItem.ToLower Then
+                        If Me._selectedWatermark.ToLower = strXMLItem.ToLower Then
                             Me.label_watermark_text.ForeColor = Color.Black
                         End If
                         ' A text watermark fails only when its text is empty. AddWatermark stores
@@ -100,7 +100,7 @@ Partial Public Class WatermarkImage_MainForm
                             If strReportError = String.Empty Then
                                 strReportError = LocalizedResources.TextWatermarkNeedsText
                             End If
-                            If Me._ftpPath.ToLower = strXMLItem.ToLower Then
+                            If Me._selectedWatermark.ToLower = strXMLItem.ToLower Then
                                 Me.label_watermark_text.ForeColor = Color.Red
                             End If
                             If strReportErrorDir.IndexOf(ndXMLItem.Item(StringDecoder.ResolveString(513147183)).InnerText) = -1 Then
@@ -110,7 +110,7 @@ Partial Public Class WatermarkImage_MainForm
                                 strReportErrorDir &= ndXMLItem.Item(StringDecoder.ResolveString(513147183)).InnerText
                             End If
                         End If
-                        If Me._ftpPath.ToLower = strXMLItem.ToLower Then
+                        If Me._selectedWatermark.ToLower = strXMLItem.ToLower Then
                             Me.GetNameLabel.ForeColor = Color.Black
                         End If
 
@@ -122,7 +122,7 @@ Partial Public Class WatermarkImage_MainForm
                                 If strReportError = String.Empty Then
                                     strReportError = LocalizedResources.ImageWatermarkNeedsFile
                                 End If
-                                If Me._ftpPath.ToLower = strXMLItem.ToLower Then
+                                If Me._selectedWatermark.ToLower = strXMLItem.ToLower Then
                                     Me.GetNameLabel.ForeColor = Color.Red
                                 End If
                                 If strReportErrorDir.IndexOf(ndXMLItem.Item(StringDecoder.ResolveString(513147183)).InnerText) = -1 Then
@@ -154,13 +154,13 @@ Partial Public Class WatermarkImage_MainForm
                 For Each ndXMLItem As XmlElement In Me._setup.GetKeyValueXML(StringDecoder.ResolveString(512105065))
                     Dim strXMLItem As String = ndXMLItem.Item(StringDecoder.ResolveString(512103613)).InnerText
                     If Me._setup.GetKeyValue(StringDecoder.ResolveString(512102146), StringDecoder.ResolveString(512105065), strXMLItem) = StringDecoder.ResolveString(513152454) Then
-                        ' Folder entries are matched against _ftpHost, the selected folder entry,
-                        ' not _ftpPath.
-                        If Me._ftpHost.ToLower = strXMLItem.ToLower Then
+                        ' Folder entries are matched against _selectedOutputType, the selected folder entry,
+                        ' not _selectedWatermark.
+                        If Me._selectedOutputType.ToLower = strXMLItem.ToLower Then
                             Me.GetGroupBox50.ForeColor = Color.Black
                         End If
                         If Me._setup.GetKeyValue(StringDecoder.ResolveString(512105035), StringDecoder.ResolveString(512105065), strXMLItem) = String.Empty AndAlso _
-                            Me._ftpHost.ToLower = strXMLItem.ToLower Then
+                            Me._selectedOutputType.ToLower = strXMLItem.ToLower Then
                             Me.GetGroupBox50.ForeColor = Color.Red
                         End If
                         ' A folder path that is set but missing on disk only sets the message. It
@@ -171,7 +171,7 @@ Partial Public Class WatermarkImage_MainForm
                             strReportError = String.Empty Then
                             strReportError = LocalizedResources.WatermarkFolderNotFound
                         End If
-                        If Me._ftpHost.ToLower = strXMLItem.ToLower Then
+                        If Me._selectedOutputType.ToLower = strXMLItem.ToLower Then
                             Me.GetGroupBox30.ForeColor = Color.Black
                         End If
                         ' The default 0 means a missing value passes. Only a stored negative value
@@ -181,7 +181,7 @@ Partial Public Class WatermarkImage_MainForm
                             If strReportError = String.Empty Then
                                 strReportError = LocalizedResources.FolderWatermarkTypeMissing
                             End If
-                            If Me._ftpHost.ToLower = strXMLItem.ToLower Then
+                            If Me._selectedOutputType.ToLower = strXMLItem.ToLower Then
                                 Me.GetGroupBox30.ForeColor = Color.Red
                             End If
                             If strReportErrorDirValue.IndexOf(ndXMLItem.Item(StringDecoder.ResolveString(513147183)).InnerText) = -1 Then
@@ -250,7 +250,7 @@ Partial Public Class WatermarkImage_MainForm
                 ' Cleared so the removed entry no longer counts as selected in the highlight
                 ' checks. While it stays empty, LoadSelectedWatermarkSettings disables the folder
                 ' groups.
-                Me._ftpHost = String.Empty
+                Me._selectedOutputType = String.Empty
                 Dim selectedName As String = Me.GetCheckedListBox24.SelectedItem.ToString
                 If Not Me._setup.GetKeyValueXML(StringDecoder.ResolveString(512105065)) Is Nothing Then
                     For Each ndXMLItem As XmlElement In Me._setup.GetKeyValueXML(StringDecoder.ResolveString(512105065))
@@ -275,9 +275,9 @@ Partial Public Class WatermarkImage_MainForm
     End Sub
 
     Private Sub LoadSelectedWatermarkSettings()
-        ' An empty _ftpHost means no folder entry is selected. The three option groups are
+        ' An empty _selectedOutputType means no folder entry is selected. The three option groups are
         ' disabled and no setting is read.
-        If Me._ftpHost = String.Empty Then
+        If Me._selectedOutputType = String.Empty Then
             Me.GetGroupBox50.Enabled = False
             Me.GetGroupBox30.Enabled = False
             Me.groupbox_folder_options.Enabled = False
@@ -285,20 +285,20 @@ Partial Public Class WatermarkImage_MainForm
             Me.GetGroupBox50.Enabled = True
             Me.GetGroupBox30.Enabled = True
             Me.groupbox_folder_options.Enabled = True
-            Me.GetTextBox62.Text = Me._setup.GetKeyValue(StringDecoder.ResolveString(512105035), StringDecoder.ResolveString(512105065), Me._ftpHost)
+            Me.GetTextBox62.Text = Me._setup.GetKeyValue(StringDecoder.ResolveString(512105035), StringDecoder.ResolveString(512105065), Me._selectedOutputType)
             ' Every flag is read as a string and compared to the same value, so a missing key
             ' leaves the control unchecked.
-            If Me._setup.GetKeyValue(StringDecoder.ResolveString(513149100), StringDecoder.ResolveString(512105065), Me._ftpHost) = StringDecoder.ResolveString(513152454) Then
+            If Me._setup.GetKeyValue(StringDecoder.ResolveString(513149100), StringDecoder.ResolveString(512105065), Me._selectedOutputType) = StringDecoder.ResolveString(513152454) Then
                 Me.GetCheckBox56.Checked = True
             Else
                 Me.GetCheckBox56.Checked = False
             End If
-            If Me._setup.GetKeyValue(StringDecoder.ResolveString(513158536), StringDecoder.ResolveString(512105065), Me._ftpHost) = StringDecoder.ResolveString(513152454) Then
+            If Me._setup.GetKeyValue(StringDecoder.ResolveString(513158536), StringDecoder.ResolveString(512105065), Me._selectedOutputType) = StringDecoder.ResolveString(513152454) Then
                 Me.GetRadioButton58.Checked = True
             Else
                 Me.GetRadioButton58.Checked = False
             End If
-            If Me._setup.GetKeyValue(StringDecoder.ResolveString(513158485), StringDecoder.ResolveString(512105065), Me._ftpHost) = StringDecoder.ResolveString(513152454) Then
+            If Me._setup.GetKeyValue(StringDecoder.ResolveString(513158485), StringDecoder.ResolveString(512105065), Me._selectedOutputType) = StringDecoder.ResolveString(513152454) Then
                 Me.GetRadioButton52.Checked = True
             Else
                 Me.GetRadioButton52.Checked = False
@@ -309,89 +309,89 @@ Partial Public Class WatermarkImage_MainForm
                 ' The flag is set only around the default write and reset right after, so later
                 ' user changes are written normally.
                 Me._setup.WriteWhileInitializing = True
-                Me._setup.SetKeyValuePair(StringDecoder.ResolveString(513158536), True, StringDecoder.ResolveString(512105065), Me._ftpHost)
+                Me._setup.SetKeyValuePair(StringDecoder.ResolveString(513158536), True, StringDecoder.ResolveString(512105065), Me._selectedOutputType)
                 Me._setup.WriteWhileInitializing = False
                 Me.GetRadioButton58.Checked = True
             End If
             ' ComboBox.SelectedIndex throws for values below -1 or at or beyond the item count, so
             ' the stored value must fit the combo's list.
-            Me.GetComboBox44.SelectedIndex = Me._setup.GetKeyValueInt(StringDecoder.ResolveString(512100839), StringDecoder.ResolveString(512105065), Me._ftpHost, 0)
+            Me.GetComboBox44.SelectedIndex = Me._setup.GetKeyValueInt(StringDecoder.ResolveString(512100839), StringDecoder.ResolveString(512105065), Me._selectedOutputType, 0)
             ' The default is 90 when unset. NumericUpDown.Value throws if the stored number lies
             ' outside the control's Minimum and Maximum.
-            Me.GetNumericUpDown40.Value = Me._setup.GetKeyValueInt(StringDecoder.ResolveString(512101704), StringDecoder.ResolveString(512105065), Me._ftpHost, 90)
-            If Me._setup.GetKeyValue(StringDecoder.ResolveString(512104660), StringDecoder.ResolveString(512105065), Me._ftpHost) = StringDecoder.ResolveString(513152454) Then
+            Me.GetNumericUpDown40.Value = Me._setup.GetKeyValueInt(StringDecoder.ResolveString(512101704), StringDecoder.ResolveString(512105065), Me._selectedOutputType, 90)
+            If Me._setup.GetKeyValue(StringDecoder.ResolveString(512104660), StringDecoder.ResolveString(512105065), Me._selectedOutputType) = StringDecoder.ResolveString(513152454) Then
                 Me.CheckBox5.Checked = True
             Else
                 Me.CheckBox5.Checked = False
             End If
-            If Me._setup.GetKeyValue(StringDecoder.ResolveString(513161156), StringDecoder.ResolveString(512105065), Me._ftpHost) = StringDecoder.ResolveString(513152454) Then
+            If Me._setup.GetKeyValue(StringDecoder.ResolveString(513161156), StringDecoder.ResolveString(512105065), Me._selectedOutputType) = StringDecoder.ResolveString(513152454) Then
                 Me.GetCheckBox32.Checked = True
             Else
                 Me.GetCheckBox32.Checked = False
             End If
-            If Me._setup.GetKeyValue(StringDecoder.ResolveString(513149060), StringDecoder.ResolveString(512105065), Me._ftpHost) = StringDecoder.ResolveString(513152454) Then
+            If Me._setup.GetKeyValue(StringDecoder.ResolveString(513149060), StringDecoder.ResolveString(512105065), Me._selectedOutputType) = StringDecoder.ResolveString(513152454) Then
                 Me.GetCheckBox46.Checked = True
             Else
                 Me.GetCheckBox46.Checked = False
             End If
-            If Me._setup.GetKeyValue(StringDecoder.ResolveString(513149186), StringDecoder.ResolveString(512105065), Me._ftpHost) = StringDecoder.ResolveString(513152454) Then
+            If Me._setup.GetKeyValue(StringDecoder.ResolveString(513149186), StringDecoder.ResolveString(512105065), Me._selectedOutputType) = StringDecoder.ResolveString(513152454) Then
                 Me.GetCheckBox36.Checked = True
             Else
                 Me.GetCheckBox36.Checked = False
             End If
-            If Me._setup.GetKeyValue(StringDecoder.ResolveString(513148932), StringDecoder.ResolveString(512105065), Me._ftpHost) = StringDecoder.ResolveString(513152454) Then
+            If Me._setup.GetKeyValue(StringDecoder.ResolveString(513148932), StringDecoder.ResolveString(512105065), Me._selectedOutputType) = StringDecoder.ResolveString(513152454) Then
                 Me.GetCheckBox80.Checked = True
             Else
                 Me.GetCheckBox80.Checked = False
             End If
             ' Unlike the other check boxes, this one defaults to checked. A missing key is first
             ' written with the checked value, then read back.
-            If Me._setup.GetKeyValue(StringDecoder.ResolveString(513148968), StringDecoder.ResolveString(512105065), Me._ftpHost) = String.Empty Then
+            If Me._setup.GetKeyValue(StringDecoder.ResolveString(513148968), StringDecoder.ResolveString(512105065), Me._selectedOutputType) = String.Empty Then
                 Me._setup.WriteWhileInitializing = True
-                Me._setup.SetKeyValuePair(StringDecoder.ResolveString(513148968), StringDecoder.ResolveString(513152454), StringDecoder.ResolveString(512105065), Me._ftpHost)
+                Me._setup.SetKeyValuePair(StringDecoder.ResolveString(513148968), StringDecoder.ResolveString(513152454), StringDecoder.ResolveString(512105065), Me._selectedOutputType)
                 Me._setup.WriteWhileInitializing = False
             End If
-            If Me._setup.GetKeyValue(StringDecoder.ResolveString(513148968), StringDecoder.ResolveString(512105065), Me._ftpHost) = StringDecoder.ResolveString(513152454) Then
+            If Me._setup.GetKeyValue(StringDecoder.ResolveString(513148968), StringDecoder.ResolveString(512105065), Me._selectedOutputType) = StringDecoder.ResolveString(513152454) Then
                 Me.GetCheckBox82.Checked = True
             Else
                 Me.GetCheckBox82.Checked = False
             End If
-            If Me._setup.GetKeyValue(StringDecoder.ResolveString(513149133), StringDecoder.ResolveString(512105065), Me._ftpHost) = StringDecoder.ResolveString(513152454) Then
+            If Me._setup.GetKeyValue(StringDecoder.ResolveString(513149133), StringDecoder.ResolveString(512105065), Me._selectedOutputType) = StringDecoder.ResolveString(513152454) Then
                 Me.CheckBox2.Checked = True
             Else
                 Me.CheckBox2.Checked = False
             End If
-            If Me._setup.GetKeyValue(StringDecoder.ResolveString(513160937), StringDecoder.ResolveString(512105065), Me._ftpHost) = StringDecoder.ResolveString(513152454) Then
+            If Me._setup.GetKeyValue(StringDecoder.ResolveString(513160937), StringDecoder.ResolveString(512105065), Me._selectedOutputType) = StringDecoder.ResolveString(513152454) Then
                 Me.CheckBox3.Checked = True
             Else
                 Me.CheckBox3.Checked = False
             End If
-            If Me._setup.GetKeyValue(StringDecoder.ResolveString(513158695), StringDecoder.ResolveString(512105065), Me._ftpHost) = StringDecoder.ResolveString(513152454) Then
+            If Me._setup.GetKeyValue(StringDecoder.ResolveString(513158695), StringDecoder.ResolveString(512105065), Me._selectedOutputType) = StringDecoder.ResolveString(513152454) Then
                 Me.GetRadioButton38.Checked = True
             Else
                 Me.GetRadioButton38.Checked = False
             End If
-            If Me._setup.GetKeyValue(StringDecoder.ResolveString(513158572), StringDecoder.ResolveString(512105065), Me._ftpHost) = StringDecoder.ResolveString(513152454) Then
+            If Me._setup.GetKeyValue(StringDecoder.ResolveString(513158572), StringDecoder.ResolveString(512105065), Me._selectedOutputType) = StringDecoder.ResolveString(513152454) Then
                 Me.GetRadioButton34.Checked = True
             Else
                 Me.GetRadioButton34.Checked = False
             End If
             If Me.GetRadioButton38.Checked = False And Me.GetRadioButton34.Checked = False Then
                 Me._setup.WriteWhileInitializing = True
-                Me._setup.SetKeyValuePair(StringDecoder.ResolveString(513158695), True, StringDecoder.ResolveString(512105065), Me._ftpHost)
+                Me._setup.SetKeyValuePair(StringDecoder.ResolveString(513158695), True, StringDecoder.ResolveString(512105065), Me._selectedOutputType)
                 Me._setup.WriteWhileInitializing = False
                 Me.GetRadioButton38.Checked = True
             End If
-            If Me._setup.GetKeyValue(StringDecoder.ResolveString(513149024), StringDecoder.ResolveString(512105065), Me._ftpHost) = StringDecoder.ResolveString(513152454) Then
+            If Me._setup.GetKeyValue(StringDecoder.ResolveString(513149024), StringDecoder.ResolveString(512105065), Me._selectedOutputType) = StringDecoder.ResolveString(513152454) Then
                 Me.GetCheckBox126.Checked = True
             Else
                 Me.GetCheckBox126.Checked = False
             End If
-            Me.textbox_watermark_text.Text = Me._setup.GetKeyValue(StringDecoder.ResolveString(512100827), StringDecoder.ResolveString(512105065), Me._ftpHost)
-            Me.TextBox1.Text = Me._setup.GetKeyValue(StringDecoder.ResolveString(512101254), StringDecoder.ResolveString(512105065), Me._ftpHost)
+            Me.textbox_watermark_text.Text = Me._setup.GetKeyValue(StringDecoder.ResolveString(512100827), StringDecoder.ResolveString(512105065), Me._selectedOutputType)
+            Me.TextBox1.Text = Me._setup.GetKeyValue(StringDecoder.ResolveString(512101254), StringDecoder.ResolveString(512105065), Me._selectedOutputType)
             ' The default is 1 when unset. The same Minimum and Maximum limits of NumericUpDown
             ' apply.
-            Me.GetNumericUpDown124.Value = Me._setup.GetKeyValueInt(StringDecoder.ResolveString(512101287), StringDecoder.ResolveString(512105065), Me._ftpHost, 1)
+            Me.GetNumericUpDown124.Value = Me._setup.GetKeyValueInt(StringDecoder.ResolveString(512101287), StringDecoder.ResolveString(512105065), Me._selectedOutputType, 1)
 
             ' Setting Text raises TextChanged, and the flag stays set across that event while the
             ' default text is filled in.
@@ -403,24 +403,24 @@ Partial Public Class WatermarkImage_MainForm
 
             UpdateFolderControls()
 
-            If Me._setup.GetKeyValue(StringDecoder.ResolveString(513158805), StringDecoder.ResolveString(512105065), Me._ftpHost) = StringDecoder.ResolveString(513152454) Then
+            If Me._setup.GetKeyValue(StringDecoder.ResolveString(513158805), StringDecoder.ResolveString(512105065), Me._selectedOutputType) = StringDecoder.ResolveString(513152454) Then
                 Me.GetRadioButton66.Checked = True
             Else
                 Me.GetRadioButton66.Checked = False
             End If
-            If Me._setup.GetKeyValue(StringDecoder.ResolveString(513158905), StringDecoder.ResolveString(512105065), Me._ftpHost) = StringDecoder.ResolveString(513152454) Then
+            If Me._setup.GetKeyValue(StringDecoder.ResolveString(513158905), StringDecoder.ResolveString(512105065), Me._selectedOutputType) = StringDecoder.ResolveString(513152454) Then
                 Me.GetRadioButton68.Checked = True
             Else
                 Me.GetRadioButton68.Checked = False
             End If
             If Me.GetRadioButton66.Checked = False And Me.GetRadioButton68.Checked = False Then
                 Me._setup.WriteWhileInitializing = True
-                Me._setup.SetKeyValuePair(StringDecoder.ResolveString(513158905), True, StringDecoder.ResolveString(512105065), Me._ftpHost)
+                Me._setup.SetKeyValuePair(StringDecoder.ResolveString(513158905), True, StringDecoder.ResolveString(512105065), Me._selectedOutputType)
                 Me._setup.WriteWhileInitializing = False
                 Me.GetRadioButton68.Checked = True
             End If
-            Me.GetTextBox76.Text = Me._setup.GetKeyValue(StringDecoder.ResolveString(512104699), StringDecoder.ResolveString(512105065), Me._ftpHost)
-            Me.GetTextBox72.Text = Me._setup.GetKeyValue(StringDecoder.ResolveString(512104603), StringDecoder.ResolveString(512105065), Me._ftpHost)
+            Me.GetTextBox76.Text = Me._setup.GetKeyValue(StringDecoder.ResolveString(512104699), StringDecoder.ResolveString(512105065), Me._selectedOutputType)
+            Me.GetTextBox72.Text = Me._setup.GetKeyValue(StringDecoder.ResolveString(512104603), StringDecoder.ResolveString(512105065), Me._selectedOutputType)
         End If
     End Sub
 
@@ -493,7 +493,7 @@ Partial Public Class WatermarkImage_MainForm
             If MessageBox.Show(LocalizedResources.RemoveWatermarkQuestion, LocalizedResources.RemoveWatermarkTitle, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
                 ' Cleared so the removed watermark is no longer treated as the selected one in the
                 ' highlight checks.
-                Me._ftpPath = String.Empty
+                Me._selectedWatermark = String.Empty
                 Dim selectedName As String = Me.listbox_left_watermarks.SelectedItem.ToString
                 If Not Me._setup.GetKeyValueXML(StringDecoder.ResolveString(513147143)) Is Nothing Then
                     For Each ndXMLItem As XmlElement In Me._setup.GetKeyValueXML(StringDecoder.ResolveString(513147143))
