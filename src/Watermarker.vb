@@ -405,7 +405,7 @@ Partial Public NotInheritable Class Watermarker
         coord = ComputeWatermarkOffset(buffer.Width, buffer.Height, ImageStamp.Width, ImageStamp.Height, Plocation)
         ' opacity is a transparency percentage: the alpha scale is (100 - opacity) / 100. 25 keeps
         ' 75 % of each pixel's alpha, 0 leaves the stamp as drawn, and 100 makes it invisible.
-        ImageStamp = CreateOpacityBitmap(CType(ImageStamp, Image), Single.Parse(Convert.ToDouble((100 - opacity)) / 100))
+        ImageStamp = CreateOpacityBitmap(ImageStamp, Single.Parse(Convert.ToDouble((100 - opacity)) / 100))
         ' The stamp is drawn onto buffer itself, and the bitmap returned is that same object. If
         ' the faded copy came back as Nothing, buffer is returned untouched.
         Return OverlayAtOffsets(buffer, ImageStamp, coord, opacity, repeat_bg, center_bg)
@@ -710,7 +710,7 @@ Partial Public NotInheritable Class Watermarker
         buffer.SetResolution(72, 72)
 
         coord = ComputeWatermarkOffset(buffer.Width, buffer.Height, ImageStamp.Width, ImageStamp.Height, Plocation)
-        ImageStamp = CreateOpacityBitmap(CType(ImageStamp, Image), Single.Parse(Convert.ToDouble((100 - opacity)) / 100))
+        ImageStamp = CreateOpacityBitmap(ImageStamp, Single.Parse(Convert.ToDouble((100 - opacity)) / 100))
         Return OverlayAtOffsets(buffer, ImageStamp, coord, opacity, repeat_bg, center_bg)
 
     End Function

@@ -268,7 +268,7 @@ Namespace eg
                                             '// rotate is irrelevant here
                                             ApplyWatermark(workBitmap, sourceImage.PropertyItems)
                                             postMarking(workBitmap, outputType)
-                                            pageImages.Add(CType(workBitmap, Image))
+                                            pageImages.Add(workBitmap)
                                         Next
                                         originalImage.Dispose()
                                         For Each loadedFrame As System.Drawing.Image In loadedFrames
@@ -475,7 +475,7 @@ Namespace eg
                                                     ' logged and processing continues.
                                                     Try
 
-                                                        Dim retryBitmap As New Bitmap(CType(workBitmap, Image))
+                                                        Dim retryBitmap As New Bitmap(workBitmap)
                                                         If _setup.GetKeyValueInt(StringDecoder.ResolveString(513158695), StringDecoder.ResolveString(512105065), outputType, 1) = 1 Then
                                                             ' do use the resolution settings
                                                             retryBitmap.SetResolution(_horizontalResolution, _verticalResolution)
@@ -533,23 +533,23 @@ Namespace eg
                                                 Dim convertSrc As Bitmap = CType(pageImages(0), Bitmap)
                                                 For pageIndex As Integer = 0 To pageImages.Count - 1
                                                     If pageIndex = 0 Then
-                                                        ' SaveFlag 18 is EncoderValue.MultiFrame, which
-                                                        ' opens the file with the first page. Each later
-                                                        ' page is appended with 23 (FrameDimensionPage), and
-                                                        ' 20 (Flush) at 439 finishes the file. Keep this
-                                                        ' order, or the TIFF is left incomplete.
-                                                        convertEncoderParams.Param(0) = New EncoderParameter(saveFlagEncoder, CType(18, Long))
+                                                        ' SaveFlag MultiFrame opens the file with the first
+                                                        ' page. Each later page is appended with
+                                                        ' FrameDimensionPage, and Flush below finishes the
+                                                        ' file. Keep this order, or the TIFF is left
+                                                        ' incomplete.
+                                                        convertEncoderParams.Param(0) = New EncoderParameter(saveFlagEncoder, CLng(EncoderValue.MultiFrame))
                                                         convertEncoderParams.Param(1) = GetEncoderParamCompressor(convertedCompressionType)
                                                         convertSrc.Save(Me.ResolveOutputPath(sourceFile, outputType), tiffCodec, convertEncoderParams)
                                                     Else
-                                                        convertEncoderParams.Param(0) = New EncoderParameter(saveFlagEncoder, CType(23, Long))
+                                                        convertEncoderParams.Param(0) = New EncoderParameter(saveFlagEncoder, CLng(EncoderValue.FrameDimensionPage))
                                                         convertEncoderParams.Param(1) = GetEncoderParamCompressor(convertedCompressionType)
                                                         Dim myBitmap As Bitmap = CType(pageImages(pageIndex), Bitmap)
-                                                        convertSrc.SaveAdd(CType(myBitmap, Image), convertEncoderParams)
+                                                        convertSrc.SaveAdd(myBitmap, convertEncoderParams)
                                                         If pageIndex < pageImages.Count - 1 Then myBitmap.Dispose()
                                                     End If
                                                 Next
-                                                convertEncoderParams.Param(0) = New EncoderParameter(saveFlagEncoder, CType(20, Long))
+                                                convertEncoderParams.Param(0) = New EncoderParameter(saveFlagEncoder, CLng(EncoderValue.Flush))
                                                 convertEncoderParams.Param(1) = GetEncoderParamCompressor(convertedCompressionType)
                                                 convertSrc.SaveAdd(convertEncoderParams)
                                                 If convertSrc IsNot Nothing Then
