@@ -2,7 +2,7 @@ Imports System.Drawing.Imaging
 Imports System.Windows.Forms
 
 ''' <summary>
-''' Job 8: the batch run from the main form's start button. The source and output folders are chosen
+''' The batch run from the main form's start button. The source and output folders are chosen
 ''' through the folder picker, which starts in My Pictures. The folder's files are found through the
 ''' program's file filter, a hidden value, so the image is named after that value's token.
 ''' </summary>

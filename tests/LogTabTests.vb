@@ -1,7 +1,7 @@
 Imports System.Windows.Forms
 
 ''' <summary>
-''' Job 10: the log tab lists what the run logs, and its button copies the list to the clipboard.
+''' The log tab lists what the run logs, and its button copies the list to the clipboard.
 ''' </summary>
 Public Class LogTabTests
     <Fact>

@@ -4,7 +4,7 @@ Imports System.Threading
 Imports System.Windows.Forms
 
 ''' <summary>
-''' Job 13, e-mail: the Help and Feedback dialogs send through the SMTP server the settings name.
+''' E-mail: the Help and Feedback dialogs send through the SMTP server the settings name.
 ''' SmtpHost and SmtpPort are application-scoped, so the test's own receiver listens where they point
 ''' (127.0.0.1:2525) and keeps the message text of one delivery.
 ''' </summary>

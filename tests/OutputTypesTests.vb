@@ -1,7 +1,7 @@
 Imports System.Windows.Forms
 
 ''' <summary>
-''' Job 7: the output type's rename rule, set on the output tab and applied by the run: the new name
+''' The output type's rename rule, set on the output tab and applied by the run: the new name
 ''' is the rename text and the counter, with the file name in place of the stub.
 ''' </summary>
 Public Class OutputTypesTests

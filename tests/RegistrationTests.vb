@@ -1,7 +1,7 @@
 Imports System.Windows.Forms
 
 ''' <summary>
-''' Job 14: the Registration dialog from the program's two registration menu items. The key rules
+''' The Registration dialog from the program's two registration menu items. The key rules
 ''' are not in the source, so every typed code is refused and the program stays unregistered.
 ''' </summary>
 Public Class RegistrationTests

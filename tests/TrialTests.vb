@@ -2,7 +2,7 @@ Imports System.Drawing.Imaging
 Imports System.Windows.Forms
 
 ''' <summary>
-''' Job 14: the trial period. The start writes the trial's first day to the registry, under a name
+''' The trial period. The start writes the trial's first day to the registry, under a name
 ''' and value transformed by ReservedPlaceholder under the program's key; a run checks it and stops
 ''' once that day lies more than 11 days back.
 ''' </summary>

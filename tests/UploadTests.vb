@@ -3,7 +3,7 @@ Imports System.Net.Sockets
 Imports System.Windows.Forms
 
 ''' <summary>
-''' Job 9: after a batch run the output files of a type with the FTP flag go to the FTP server that
+''' After a batch run the output files of a type with the FTP flag go to the FTP server that
 ''' the upload settings name. The server is Debian's pyftpdlib on 127.0.0.1.
 ''' </summary>
 Public Class UploadTests
