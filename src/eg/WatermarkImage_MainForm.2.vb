@@ -42,8 +42,8 @@ Partial Public Class WatermarkImage_MainForm
     Friend _loadProgress As New ProgressBar
     Private _hasPendingUpgrade As Boolean = False
     Private _isSaving As Boolean = False
-    Private _destinationFolder As String = String.Empty
-    Private _lastSourceFolder2 As String = String.Empty
+    Private _currentFileName As String = String.Empty
+    Private _currentFilePath As String = String.Empty
     Public UpgradeToThePROVersionToolStripMenuItemURL As String = String.Empty
     Private _isTrialExpired As Boolean = False
     Private _retryCount As Integer = -1
@@ -400,8 +400,8 @@ Partial Public Class WatermarkImage_MainForm
                                     previewImage = Image.FromFile(GetLabel1().Text)
                                 End If
 
-                                _destinationFolder = GetLabel1().Text.Substring(GetLabel1().Text.LastIndexOf(StringDecoder.ResolveString(512104928)) + 1)
-                                _lastSourceFolder2 = GetLabel1().Text
+                                _currentFileName = GetLabel1().Text.Substring(GetLabel1().Text.LastIndexOf(StringDecoder.ResolveString(512104928)) + 1)
+                                _currentFilePath = GetLabel1().Text
                                 Dim renderedPreview As Bitmap
                                 Try
                                     ' Drawing happens on this copy, never on previewImage.

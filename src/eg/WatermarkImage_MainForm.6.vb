@@ -95,13 +95,13 @@ Namespace eg
                     sourceFile = splitParts(0)
 
                     '// make sure renderfile is set here
-                    _destinationFolder = sourceFile.Substring(sourceFile.LastIndexOf(StringDecoder.ResolveString(512104928)) + 1)
+                    _currentFileName = sourceFile.Substring(sourceFile.LastIndexOf(StringDecoder.ResolveString(512104928)) + 1)
                     '// make sure renderfile full is set here
-                    _lastSourceFolder2 = sourceFile
+                    _currentFilePath = sourceFile
                     '// make sure the save sub folder group is set
                     _currentProfile = splitParts(1)
 
-                    GetWorkingOnLabel().Text = StringDecoder.ResolveString(512104711) & _lastSourceFolder2
+                    GetWorkingOnLabel().Text = StringDecoder.ResolveString(512104711) & _currentFilePath
 
                     ' Set before the increment, so the bar shows how many files were done before
                     ' this one: 0 for the first file, Count - 1 for the last.

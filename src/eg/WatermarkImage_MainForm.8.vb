@@ -123,22 +123,22 @@ Partial Public Class WatermarkImage_MainForm
                     If _setup.GetKeyValue(StringDecoder.ResolveString(513148531), StringDecoder.ResolveString(513147143), panelId) = StringDecoder.ResolveString(513152454) OrElse _setup.GetKeyValue(StringDecoder.ResolveString(513158403), StringDecoder.ResolveString(513147143), panelId) = StringDecoder.ResolveString(513152454) Then
                         ' With no destination name, none of the file or folder tokens are replaced
                         ' and they stay literal in the caption.
-                        If _destinationFolder <> String.Empty Then
-                            caption = caption.Replace(StringDecoder.ResolveString(513151249), _destinationFolder)
-                            caption = caption.Replace(StringDecoder.ResolveString(513151275), _destinationFolder.ToLower())
+                        If _currentFileName <> String.Empty Then
+                            caption = caption.Replace(StringDecoder.ResolveString(513151249), _currentFileName)
+                            caption = caption.Replace(StringDecoder.ResolveString(513151275), _currentFileName.ToLower())
                             ' If the name has no such character, LastIndexOf returns -1 and
                             ' Substring throws. The whole group is then logged and skipped. The
                             ' same applies to the source path on the folder line below.
-                            baseName = _destinationFolder.Substring(0, _destinationFolder.LastIndexOf(StringDecoder.ResolveString(513255316)))
+                            baseName = _currentFileName.Substring(0, _currentFileName.LastIndexOf(StringDecoder.ResolveString(513255316)))
                             caption = caption.Replace(StringDecoder.ResolveString(513151235), baseName)
                             caption = caption.Replace(StringDecoder.ResolveString(513151187), baseName.ToLower())
-                            folderName = _lastSourceFolder2.Substring(0, _lastSourceFolder2.LastIndexOf(StringDecoder.ResolveString(512104928)))
+                            folderName = _currentFilePath.Substring(0, _currentFilePath.LastIndexOf(StringDecoder.ResolveString(512104928)))
                             caption = caption.Replace(StringDecoder.ResolveString(513151089), folderName)
                             If folderName.Contains(StringDecoder.ResolveString(512104928)) Then
                                 folderName = folderName.Substring(folderName.LastIndexOf(StringDecoder.ResolveString(512104928)) + 1)
                             End If
                             caption = caption.Replace(StringDecoder.ResolveString(513151041), folderName)
-                            outputName = ResolveOutputPath(_lastSourceFolder2, _selectedOutputType)
+                            outputName = ResolveOutputPath(_currentFilePath, _selectedOutputType)
                             ' Reduced to the last path segment only when a separator appears after
                             ' position 0. Otherwise the resolved name is used as it stands.
                             If outputName.IndexOf(StringDecoder.ResolveString(512104928)) > 0 Then
@@ -208,16 +208,16 @@ Partial Public Class WatermarkImage_MainForm
                         ' The 1 Jan 1800 cut-off skips unset file times, such as the 1601 value
                         ' FileInfo reports for a missing file.
                         If dateTakenText = String.Empty Then
-                            If InstanceProvider.GetComputer().FileSystem.GetFileInfo(_lastSourceFolder2).CreationTime.ToString() <> String.Empty Then
-                                If DateTime.Compare(InstanceProvider.GetComputer().FileSystem.GetFileInfo(_lastSourceFolder2).CreationTime, New DateTime(1800, 1, 1)) > 0 Then
-                                    dateTakenText = InstanceProvider.GetComputer().FileSystem.GetFileInfo(_lastSourceFolder2).CreationTime.ToString()
-                                    dateTakenShort = InstanceProvider.GetComputer().FileSystem.GetFileInfo(_lastSourceFolder2).CreationTime.ToShortDateString()
-                                ElseIf DateTime.Compare(InstanceProvider.GetComputer().FileSystem.GetFileInfo(_lastSourceFolder2).LastWriteTime, New DateTime(1800, 1, 1)) > 0 Then
-                                    dateTakenText = InstanceProvider.GetComputer().FileSystem.GetFileInfo(_lastSourceFolder2).LastWriteTime.ToString()
-                                    dateTakenShort = InstanceProvider.GetComputer().FileSystem.GetFileInfo(_lastSourceFolder2).LastWriteTime.ToShortDateString()
-                                ElseIf DateTime.Compare(InstanceProvider.GetComputer().FileSystem.GetFileInfo(_lastSourceFolder2).LastAccessTime, New DateTime(1800, 1, 1)) > 0 Then
-                                    dateTakenText = InstanceProvider.GetComputer().FileSystem.GetFileInfo(_lastSourceFolder2).LastAccessTime.ToString()
-                                    dateTakenShort = InstanceProvider.GetComputer().FileSystem.GetFileInfo(_lastSourceFolder2).LastAccessTime.ToShortDateString()
+                            If InstanceProvider.GetComputer().FileSystem.GetFileInfo(_currentFilePath).CreationTime.ToString() <> String.Empty Then
+                                If DateTime.Compare(InstanceProvider.GetComputer().FileSystem.GetFileInfo(_currentFilePath).CreationTime, New DateTime(1800, 1, 1)) > 0 Then
+                                    dateTakenText = InstanceProvider.GetComputer().FileSystem.GetFileInfo(_currentFilePath).CreationTime.ToString()
+                                    dateTakenShort = InstanceProvider.GetComputer().FileSystem.GetFileInfo(_currentFilePath).CreationTime.ToShortDateString()
+                                ElseIf DateTime.Compare(InstanceProvider.GetComputer().FileSystem.GetFileInfo(_currentFilePath).LastWriteTime, New DateTime(1800, 1, 1)) > 0 Then
+                                    dateTakenText = InstanceProvider.GetComputer().FileSystem.GetFileInfo(_currentFilePath).LastWriteTime.ToString()
+                                    dateTakenShort = InstanceProvider.GetComputer().FileSystem.GetFileInfo(_currentFilePath).LastWriteTime.ToShortDateString()
+                                ElseIf DateTime.Compare(InstanceProvider.GetComputer().FileSystem.GetFileInfo(_currentFilePath).LastAccessTime, New DateTime(1800, 1, 1)) > 0 Then
+                                    dateTakenText = InstanceProvider.GetComputer().FileSystem.GetFileInfo(_currentFilePath).LastAccessTime.ToString()
+                                    dateTakenShort = InstanceProvider.GetComputer().FileSystem.GetFileInfo(_currentFilePath).LastAccessTime.ToShortDateString()
                                 End If
                             End If
                         End If
@@ -272,7 +272,7 @@ Partial Public Class WatermarkImage_MainForm
                                 ' File.Delete does not throw for a missing file, so clearing the
                                 ' name first is harmless when nothing is there.
                                 File.Delete(tempBase & StringDecoder.ResolveString(512100427))
-                                File.WriteAllText(tempBase & StringDecoder.ResolveString(512100427), StringDecoder.ResolveString(512100478) & brt(_lastSourceFolder2) & StringDecoder.ResolveString(512100355) & tempBase & StringDecoder.ResolveString(512100406))
+                                File.WriteAllText(tempBase & StringDecoder.ResolveString(512100427), StringDecoder.ResolveString(512100478) & brt(_currentFilePath) & StringDecoder.ResolveString(512100355) & tempBase & StringDecoder.ResolveString(512100406))
                                 ' Shell waits for the process to exit (Wait = True, Timeout = -1)
                                 ' before the output file is read. If the process never exits, this
                                 ' call and the UI thread block with it.
