@@ -330,11 +330,6 @@ Partial Public Class WatermarkImage_MainForm
         GetListBox108().Items.Clear()
     End Sub
 
-    Private Shared Function ReplaceBitmap(oldBitmap As Bitmap, newBitmap As Bitmap) As Bitmap
-        If oldBitmap IsNot Nothing AndAlso oldBitmap IsNot newBitmap Then oldBitmap.Dispose()
-        Return newBitmap
-    End Function
-
     ''' <summary>
     ''' Runs on a separate thread for the life of the form. Each Release of _previewSemaphore wakes
     ''' exactly one pass. A pass always refreshes the status labels and buttons, but it renders only
@@ -409,7 +404,10 @@ Partial Public Class WatermarkImage_MainForm
                                     ' have been read below.
                                     renderedPreview = New Bitmap(previewImage)
                                     If _setup.GetKeyValue(StringDecoder.ResolveString(512104660), StringDecoder.ResolveString(512105065), _selectedOutputType) = StringDecoder.ResolveString(513152454) Then
-                                        renderedPreview = ReplaceBitmap(renderedPreview, _imageEditor.ToGrayscaleCopy(renderedPreview))
+                                        ' ToGrayscaleCopy leaves its input alone, so the colour copy is released here.
+                                        Dim colourPreview As Bitmap = renderedPreview
+                                        renderedPreview = _imageEditor.ToGrayscaleCopy(colourPreview)
+                                        colourPreview.Dispose()
                                     End If
 
                                     ' Metadata is copied from the source only when this setting is
@@ -428,7 +426,7 @@ Partial Public Class WatermarkImage_MainForm
                                         ' A missing width or height setting falls back to the current
                                         ' dimension. For example, a stored width of 800 with no height
                                         ' gives 800 by the original height.
-                                        renderedPreview = ReplaceBitmap(renderedPreview, _imageEditor.ResizeBitmapSmooth(renderedPreview, _setup.GetKeyValueInt(StringDecoder.ResolveString(512104699), StringDecoder.ResolveString(512105065), _selectedOutputType, renderedPreview.Width), _setup.GetKeyValueInt(StringDecoder.ResolveString(512104603), StringDecoder.ResolveString(512105065), _selectedOutputType, renderedPreview.Height), _setup.GetKeyValue(StringDecoder.ResolveString(513148968), StringDecoder.ResolveString(512105065), _selectedOutputType) = StringDecoder.ResolveString(513152454)))
+                                        renderedPreview = _imageEditor.ResizeBitmapSmooth(renderedPreview, _setup.GetKeyValueInt(StringDecoder.ResolveString(512104699), StringDecoder.ResolveString(512105065), _selectedOutputType, renderedPreview.Width), _setup.GetKeyValueInt(StringDecoder.ResolveString(512104603), StringDecoder.ResolveString(512105065), _selectedOutputType, renderedPreview.Height), _setup.GetKeyValue(StringDecoder.ResolveString(513148968), StringDecoder.ResolveString(512105065), _selectedOutputType) = StringDecoder.ResolveString(513152454))
                                     End If
 
                                     ApplyWatermark(renderedPreview, previewImage.PropertyItems)
@@ -439,13 +437,13 @@ Partial Public Class WatermarkImage_MainForm
                                     ' drawn on top of the user's watermark.
                                     If _hasCheckedExpiry = False Or _helpFlagC = False Or _helpFlagB = False Or _helpFlagD = True Then
                                         oLocation.watermarkPosition = Watermarker.watermarkPositionEnum.UpperCenter
-                                        renderedPreview = ReplaceBitmap(renderedPreview, _fontBuilder.ApplyFittedTextWatermark(renderedPreview, StringDecoder.ResolveString(512104628), 0, StringDecoder.ResolveString(512104476), Color.White.ToArgb, Color.Black.ToArgb, Watermarker.TextEffect.Six, 2, 100, oLocation, 85, True, False, False, False, False, False))
+                                        renderedPreview = _fontBuilder.ApplyFittedTextWatermark(renderedPreview, StringDecoder.ResolveString(512104628), 0, StringDecoder.ResolveString(512104476), Color.White.ToArgb, Color.Black.ToArgb, Watermarker.TextEffect.Six, 2, 100, oLocation, 85, True, False, False, False, False, False)
                                     End If
 
                                     Application.DoEvents()
 
                                     If _setup.GetKeyValue(StringDecoder.ResolveString(513148932), StringDecoder.ResolveString(512105065), _selectedOutputType) = StringDecoder.ResolveString(513152454) And _setup.GetKeyValue(StringDecoder.ResolveString(513158805), StringDecoder.ResolveString(512105065), _selectedOutputType) <> StringDecoder.ResolveString(513152454) Then
-                                        renderedPreview = ReplaceBitmap(renderedPreview, _imageEditor.ResizeBitmapSmooth(renderedPreview, _setup.GetKeyValueInt(StringDecoder.ResolveString(512104699), StringDecoder.ResolveString(512105065), _selectedOutputType, renderedPreview.Width), _setup.GetKeyValueInt(StringDecoder.ResolveString(512104603), StringDecoder.ResolveString(512105065), _selectedOutputType, renderedPreview.Height), _setup.GetKeyValue(StringDecoder.ResolveString(513148968), StringDecoder.ResolveString(512105065), _selectedOutputType) = StringDecoder.ResolveString(513152454)))
+                                        renderedPreview = _imageEditor.ResizeBitmapSmooth(renderedPreview, _setup.GetKeyValueInt(StringDecoder.ResolveString(512104699), StringDecoder.ResolveString(512105065), _selectedOutputType, renderedPreview.Width), _setup.GetKeyValueInt(StringDecoder.ResolveString(512104603), StringDecoder.ResolveString(512105065), _selectedOutputType, renderedPreview.Height), _setup.GetKeyValue(StringDecoder.ResolveString(513148968), StringDecoder.ResolveString(512105065), _selectedOutputType) = StringDecoder.ResolveString(513152454))
                                     End If
 
                                     If _previewBitmap IsNot Nothing Then
@@ -494,7 +492,7 @@ Partial Public Class WatermarkImage_MainForm
                                 End If
 
 
-                                renderedPreview = ReplaceBitmap(renderedPreview, _imageEditor.ResizeBitmapSmooth(renderedPreview, intThumbnailSize, intThumbnailSizeHeight, True))
+                                renderedPreview = _imageEditor.ResizeBitmapSmooth(renderedPreview, intThumbnailSize, intThumbnailSizeHeight, True)
 
                                 ApplyPictureSizeMode(renderedPreview)
                                 ' Re-checked here because a batch can start while the render is in
