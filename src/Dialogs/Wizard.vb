@@ -191,7 +191,6 @@ Public Class Wizard
                                 ' the EXIF orientation is applied to the copy afterwards.
                                 Dim x1 As Imaging.PropertyItem() = myGdIPbitmap.PropertyItems
                                 TempBitmap = New Drawing.Bitmap(myGdIPbitmap)
-                                Dim copyBitmap As Drawing.Bitmap = TempBitmap
                                 ' TempBitmap must already hold the copy here, since extractProperies
                                 ' reads the field rather than taking a parameter.
                                 extractProperies(x1)
@@ -199,9 +198,6 @@ Public Class Wizard
                                                                         0, "Tahoma", Color.Black.ToArgb, _
                                                                         Color.White.ToArgb, CType(40, Watermarker.TextEffect), 2, Me.WizardWatermarkSize, Me.WizardWatermarkLocation, 0, _
                                                                         True, False, False, False, False, False)
-                                If Not copyBitmap Is TempBitmap Then
-                                    copyBitmap.Dispose()
-                                End If
                                 ' Posted, not waited for, so a close waiting for this pass is not blocked.
                                 Me.BeginInvoke(New Action(Of Drawing.Bitmap)(AddressOf ShowRenderedPreview), TempBitmap)
                             Finally
