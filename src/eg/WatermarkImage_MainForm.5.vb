@@ -185,37 +185,35 @@ Partial Public Class WatermarkImage_MainForm
         ' The list handlers stay quiet while initialising; the defaults below are still stored.
         _setup.WriteWhileInitializing = True
 
-        If _setup.isInitialising Then
-            If GetCheckedListBox24().Items.Count > 0 Then
-                Dim _HasChecked As Boolean = False
+        If GetCheckedListBox24().Items.Count > 0 Then
+            Dim _HasChecked As Boolean = False
 
-                For i As Integer = 0 To GetCheckedListBox24().Items.Count - 1
-                    If GetCheckedListBox24().GetItemChecked(i) Then
-                        _HasChecked = True
-                        Exit For
-                    End If
-                Next
-
-                If Not _HasChecked Then
-                    _setup.SetKeyValuePair(StringDecoder.ResolveString(512102146), StringDecoder.ResolveString(513152454), StringDecoder.ResolveString(512105065), GetCheckedListBox24().Items(0).ToString)
-                    GetCheckedListBox24().SetItemChecked(0, True)
+            For i As Integer = 0 To GetCheckedListBox24().Items.Count - 1
+                If GetCheckedListBox24().GetItemChecked(i) Then
+                    _HasChecked = True
+                    Exit For
                 End If
+            Next
+
+            If Not _HasChecked Then
+                _setup.SetKeyValuePair(StringDecoder.ResolveString(512102146), StringDecoder.ResolveString(513152454), StringDecoder.ResolveString(512105065), GetCheckedListBox24().Items(0).ToString)
+                GetCheckedListBox24().SetItemChecked(0, True)
             End If
+        End If
 
-            If GetWatermarkTypeListBox().Items.Count > 0 Then
-                Dim _HasCheckedType As Boolean = False
+        If GetWatermarkTypeListBox().Items.Count > 0 Then
+            Dim _HasCheckedType As Boolean = False
 
-                For i As Integer = 0 To GetWatermarkTypeListBox().Items.Count - 1
-                    If GetWatermarkTypeListBox().GetItemChecked(i) Then
-                        _HasCheckedType = True
-                        Exit For
-                    End If
-                Next
-
-                If Not _HasCheckedType Then
-                    _setup.SetKeyValuePair(StringDecoder.ResolveString(512102105), StringDecoder.ResolveString(513152454), StringDecoder.ResolveString(513147143), GetWatermarkTypeListBox().Items(0).ToString)
-                    GetWatermarkTypeListBox().SetItemChecked(0, True)
+            For i As Integer = 0 To GetWatermarkTypeListBox().Items.Count - 1
+                If GetWatermarkTypeListBox().GetItemChecked(i) Then
+                    _HasCheckedType = True
+                    Exit For
                 End If
+            Next
+
+            If Not _HasCheckedType Then
+                _setup.SetKeyValuePair(StringDecoder.ResolveString(512102105), StringDecoder.ResolveString(513152454), StringDecoder.ResolveString(513147143), GetWatermarkTypeListBox().Items(0).ToString)
+                GetWatermarkTypeListBox().SetItemChecked(0, True)
             End If
         End If
 
