@@ -1446,99 +1446,100 @@ Partial Public NotInheritable Class Watermarker
                     Dim bImg As New BitmapLocker(srcBitmap) ' -- original
                     bImg.LockBits()
 
-                    ' Loops start at 1 and stop one short of the edge, so every neighbour read at
-                    ' ±1 lies inside the stamp; a stamp under 3 px on either axis changes nothing.
-                    ' (x + column, y + row) is the photo pixel under the stamp pixel.
-                    For row As Integer = 1 To destBitmap.Height - 2
-                        For column As Integer = 1 To destBitmap.Width - 2
-                            ' Stamp pixels that land past the right or bottom edge of the photo
-                            ' are skipped.
-                            If ((x + column) < srcBitmap.Width AndAlso (y + row) < srcBitmap.Height) Then
-                                Dim pixel As Color
-                                pixel = bAll.GetPixel(column, row)
-                                ' Only pixels left visible by the colour key take part; keyed-out
-                                ' pixels have alpha 0.
-                                If (pixel.A <> 0) Then
+                    Try
+                        ' Loops start at 1 and stop one short of the edge, so every neighbour read at
+                        ' ±1 lies inside the stamp; a stamp under 3 px on either axis changes nothing.
+                        ' (x + column, y + row) is the photo pixel under the stamp pixel.
+                        For row As Integer = 1 To destBitmap.Height - 2
+                            For column As Integer = 1 To destBitmap.Width - 2
+                                ' Stamp pixels that land past any edge of the photo are skipped.
+                                If ((x + column) >= 0 AndAlso (y + row) >= 0 AndAlso (x + column) < srcBitmap.Width AndAlso (y + row) < srcBitmap.Height) Then
+                                    Dim pixel As Color
+                                    pixel = bAll.GetPixel(column, row)
+                                    ' Only pixels left visible by the colour key take part; keyed-out
+                                    ' pixels have alpha 0.
+                                    If (pixel.A <> 0) Then
 
-                                    ' 0 | 0 | 0
-                                    ' 0 | 1 | 0
-                                    ' 0 | 0 | 0
-                                    ' Get color of each pixel of the overlay but without the alpha component.
-                                    p00 = bAll.GetPixel(column - 1, row - 1)
-                                    ' Only the rows above and below are read. The weights are
-                                    ' positive above and negative below, so a flat area sums to 0
-                                    ' and only the Brightness term changes the pixel. The
-                                    ' neighbours' alpha is not read.
-                                    p01 = bAll.GetPixel(column + 0, row - 1)
-                                    p02 = bAll.GetPixel(column + 1, row - 1)
+                                        ' 0 | 0 | 0
+                                        ' 0 | 1 | 0
+                                        ' 0 | 0 | 0
+                                        ' Get color of each pixel of the overlay but without the alpha component.
+                                        p00 = bAll.GetPixel(column - 1, row - 1)
+                                        ' Only the rows above and below are read. The weights are
+                                        ' positive above and negative below, so a flat area sums to 0
+                                        ' and only the Brightness term changes the pixel. The
+                                        ' neighbours' alpha is not read.
+                                        p01 = bAll.GetPixel(column + 0, row - 1)
+                                        p02 = bAll.GetPixel(column + 1, row - 1)
 
-                                    p10 = bAll.GetPixel(column - 1, row + 1)
-                                    p11 = bAll.GetPixel(column + 0, row + 1)
-                                    p12 = bAll.GetPixel(column + 1, row + 1)
+                                        p10 = bAll.GetPixel(column - 1, row + 1)
+                                        p11 = bAll.GetPixel(column + 0, row + 1)
+                                        p12 = bAll.GetPixel(column + 1, row + 1)
 
-                                    Try
-                                        colorBG = bImg.GetPixel(x + column, y + row)
-                                    Catch ex As Exception
-                                    End Try
+                                        Try
+                                            colorBG = bImg.GetPixel(x + column, y + row)
+                                        Catch ex As Exception
+                                        End Try
 
-                                    Dim TotalBG_R As Int16 = colorBG.R
-                                    Dim TotalBG_G As Int16 = colorBG.G
-                                    Dim TotalBG_B As Int16 = colorBG.B
+                                        Dim TotalBG_R As Int16 = colorBG.R
+                                        Dim TotalBG_G As Int16 = colorBG.G
+                                        Dim TotalBG_B As Int16 = colorBG.B
 
-                                    Try
-                                        Dim GradientRed As Integer = ((p00.R * 1) + (p01.R * 2) + (p02.R * 1)) + ((p10.R * -1) + (p11.R * -2) + (p12.R * -1))
-                                        Dim GradientGreen As Integer = ((p00.G * 1) + (p01.G * 2) + (p02.G * 1)) + ((p10.G * -1) + (p11.G * -2) + (p12.G * -1))
-                                        Dim GradientBlue As Integer = ((p00.B * 1) + (p01.B * 2) + (p02.B * 1)) + ((p10.B * -1) + (p11.B * -2) + (p12.B * -1))
+                                        Try
+                                            Dim GradientRed As Integer = ((p00.R * 1) + (p01.R * 2) + (p02.R * 1)) + ((p10.R * -1) + (p11.R * -2) + (p12.R * -1))
+                                            Dim GradientGreen As Integer = ((p00.G * 1) + (p01.G * 2) + (p02.G * 1)) + ((p10.G * -1) + (p11.G * -2) + (p12.G * -1))
+                                            Dim GradientBlue As Integer = ((p00.B * 1) + (p01.B * 2) + (p02.B * 1)) + ((p10.B * -1) + (p11.B * -2) + (p12.B * -1))
 
-                                        ' The three channel gradients are averaged. Only the upper
-                                        ' end is capped at 255, so a negative average moves the
-                                        ' pixel in the opposite direction: edges facing one way
-                                        ' lighten and edges facing the other way darken.
-                                        Dim TotalBoth As Integer = GradientRed + GradientGreen + GradientBlue
-                                        TotalBoth = TotalBoth / 3
+                                            ' The three channel gradients are averaged. Only the upper
+                                            ' end is capped at 255, so a negative average moves the
+                                            ' pixel in the opposite direction: edges facing one way
+                                            ' lighten and edges facing the other way darken.
+                                            Dim TotalBoth As Integer = GradientRed + GradientGreen + GradientBlue
+                                            TotalBoth = TotalBoth / 3
 
-                                        TotalBoth = TotalBoth
-                                        If TotalBoth > 255 Then TotalBoth = 255
+                                            TotalBoth = TotalBoth
+                                            If TotalBoth > 255 Then TotalBoth = 255
 
-                                        ' Brightness is scaled to 0–255 units, then the sum is
-                                        ' faded by Opacity, and each result is rounded into an
-                                        ' Int16. A gradient of 120 with Brightness 20 and Opacity
-                                        ' 40 gives (120 + 51) × 60 / 100 = 102.6, stored as 103.
-                                        Dim Total_Gradient_And_Opacity As Int16 = TotalBoth + (Brightness * 2.55)
-                                        Total_Gradient_And_Opacity = Total_Gradient_And_Opacity * (100 - Opacity) / 100
+                                            ' Brightness is scaled to 0–255 units, then the sum is
+                                            ' faded by Opacity, and each result is rounded into an
+                                            ' Int16. A gradient of 120 with Brightness 20 and Opacity
+                                            ' 40 gives (120 + 51) × 60 / 100 = 102.6, stored as 103.
+                                            Dim Total_Gradient_And_Opacity As Int16 = TotalBoth + (Brightness * 2.55)
+                                            Total_Gradient_And_Opacity = Total_Gradient_And_Opacity * (100 - Opacity) / 100
 
-                                        If lighten = True Then
-                                            TotalBG_R = TotalBG_R + Total_Gradient_And_Opacity
-                                            TotalBG_G = TotalBG_G + Total_Gradient_And_Opacity
-                                            TotalBG_B = TotalBG_B + Total_Gradient_And_Opacity
-                                        Else
-                                            TotalBG_R = TotalBG_R - Total_Gradient_And_Opacity
-                                            TotalBG_G = TotalBG_G - Total_Gradient_And_Opacity
-                                            TotalBG_B = TotalBG_B - Total_Gradient_And_Opacity
-                                        End If
+                                            If lighten = True Then
+                                                TotalBG_R = TotalBG_R + Total_Gradient_And_Opacity
+                                                TotalBG_G = TotalBG_G + Total_Gradient_And_Opacity
+                                                TotalBG_B = TotalBG_B + Total_Gradient_And_Opacity
+                                            Else
+                                                TotalBG_R = TotalBG_R - Total_Gradient_And_Opacity
+                                                TotalBG_G = TotalBG_G - Total_Gradient_And_Opacity
+                                                TotalBG_B = TotalBG_B - Total_Gradient_And_Opacity
+                                            End If
 
-                                        ' Sanity checks
-                                        If TotalBG_R < 0 Then TotalBG_R = 0
-                                        If TotalBG_R > 255 Then TotalBG_R = 255
-                                        If TotalBG_G < 0 Then TotalBG_G = 0
-                                        If TotalBG_G > 255 Then TotalBG_G = 255
-                                        If TotalBG_B < 0 Then TotalBG_B = 0
-                                        If TotalBG_B > 255 Then TotalBG_B = 255
+                                            ' Sanity checks
+                                            If TotalBG_R < 0 Then TotalBG_R = 0
+                                            If TotalBG_R > 255 Then TotalBG_R = 255
+                                            If TotalBG_G < 0 Then TotalBG_G = 0
+                                            If TotalBG_G > 255 Then TotalBG_G = 255
+                                            If TotalBG_B < 0 Then TotalBG_B = 0
+                                            If TotalBG_B > 255 Then TotalBG_B = 255
 
-                                        ' The photo pixel keeps its own alpha, so the blend never
-                                        ' changes transparency.
-                                        colorBG = Color.FromArgb(colorBG.A, TotalBG_R, TotalBG_G, TotalBG_B)
-                                    Catch ex As Exception
-                                    End Try
+                                            ' The photo pixel keeps its own alpha, so the blend never
+                                            ' changes transparency.
+                                            colorBG = Color.FromArgb(colorBG.A, TotalBG_R, TotalBG_G, TotalBG_B)
+                                        Catch ex As Exception
+                                        End Try
 
-                                    bImg.SetPixel(x + column, y + row, colorBG)
+                                        bImg.SetPixel(x + column, y + row, colorBG)
+                                    End If
                                 End If
-                            End If
+                            Next
                         Next
-                    Next
-
-                    bAll.UnlockBits()
-                    bImg.UnlockBits()
+                    Finally
+                        bAll.UnlockBits()
+                        bImg.UnlockBits()
+                    End Try
                 Catch ex As Exception
                     qLogging(ex)
                 End Try
@@ -1548,7 +1549,7 @@ Partial Public NotInheritable Class Watermarker
                     ' SetPixel, always subtracting the amount.
                     For row As Integer = 1 To destBitmap.Height - 2
                         For column As Integer = 1 To destBitmap.Width - 2
-                            If ((x + column) < srcBitmap.Width AndAlso (y + row) < srcBitmap.Height) Then
+                            If ((x + column) >= 0 AndAlso (y + row) >= 0 AndAlso (x + column) < srcBitmap.Width AndAlso (y + row) < srcBitmap.Height) Then
                                 Dim pixel As Color
                                 pixel = destBitmap.GetPixel(column, row)
                                 If (pixel.A <> 0) Then
@@ -1673,115 +1674,117 @@ Partial Public NotInheritable Class Watermarker
                     Dim bImg As New BitmapLocker(srcBitmap) ' -- original
                     bImg.LockBits()
 
-                    For row As Integer = 1 To destBitmap.Height - 2
-                        For column As Integer = 1 To destBitmap.Width - 2
-                            If ((x + column) < srcBitmap.Width AndAlso (y + row) < srcBitmap.Height) Then
-                                Dim pixel As Color
-                                pixel = bAll.GetPixel(column, row)
-                                If (pixel.A <> 0) Then
+                    Try
+                        For row As Integer = 1 To destBitmap.Height - 2
+                            For column As Integer = 1 To destBitmap.Width - 2
+                                If ((x + column) >= 0 AndAlso (y + row) >= 0 AndAlso (x + column) < srcBitmap.Width AndAlso (y + row) < srcBitmap.Height) Then
+                                    Dim pixel As Color
+                                    pixel = bAll.GetPixel(column, row)
+                                    If (pixel.A <> 0) Then
 
-                                    '     0   ABOVE     0
-                                    ' LEFT     MID   RIGHT
-                                    '     0   BELOW     0
+                                        '     0   ABOVE     0
+                                        ' LEFT     MID   RIGHT
+                                        '     0   BELOW     0
 
-                                    Try
-                                        colorTop_Left = bAll.GetPixel(column - 1, row - 1)
-                                        colorTop_Mid = bAll.GetPixel(column + 0, row - 1)
-                                        colorTop_Right = bAll.GetPixel(column + 1, row - 1)
+                                        Try
+                                            colorTop_Left = bAll.GetPixel(column - 1, row - 1)
+                                            colorTop_Mid = bAll.GetPixel(column + 0, row - 1)
+                                            colorTop_Right = bAll.GetPixel(column + 1, row - 1)
 
-                                        colorLow_Left = bAll.GetPixel(column - 1, row + 1)
-                                        colorLow_Mid = bAll.GetPixel(column + 0, row + 1)
-                                        colorLow_Right = bAll.GetPixel(column + 1, row + 1)
+                                            colorLow_Left = bAll.GetPixel(column - 1, row + 1)
+                                            colorLow_Mid = bAll.GetPixel(column + 0, row + 1)
+                                            colorLow_Right = bAll.GetPixel(column + 1, row + 1)
 
-                                        ' The first processed row has no row two above, so the row
-                                        ' one above is reused.
-                                        If row > 1 Then
-                                            colorTop2_Left = bAll.GetPixel(column - 1, row - 2)
-                                            colorTop2_Mid = bAll.GetPixel(column + 0, row - 2)
-                                            colorTop2_Right = bAll.GetPixel(column + 1, row - 2)
-                                        Else
-                                            colorTop2_Left = bAll.GetPixel(column - 1, row - 1)
-                                            colorTop2_Mid = bAll.GetPixel(column + 0, row - 1)
-                                            colorTop2_Right = bAll.GetPixel(column + 1, row - 1)
-                                        End If
+                                            ' The first processed row has no row two above, so the row
+                                            ' one above is reused.
+                                            If row > 1 Then
+                                                colorTop2_Left = bAll.GetPixel(column - 1, row - 2)
+                                                colorTop2_Mid = bAll.GetPixel(column + 0, row - 2)
+                                                colorTop2_Right = bAll.GetPixel(column + 1, row - 2)
+                                            Else
+                                                colorTop2_Left = bAll.GetPixel(column - 1, row - 1)
+                                                colorTop2_Mid = bAll.GetPixel(column + 0, row - 1)
+                                                colorTop2_Right = bAll.GetPixel(column + 1, row - 1)
+                                            End If
 
-                                        colorLow2_Left = bAll.GetPixel(column - 1, row + 2)
-                                        colorLow2_Mid = bAll.GetPixel(column + 0, row + 2)
-                                        colorLow2_Right = bAll.GetPixel(column + 1, row + 2)
+                                            colorLow2_Left = bAll.GetPixel(column - 1, row + 2)
+                                            colorLow2_Mid = bAll.GetPixel(column + 0, row + 2)
+                                            colorLow2_Right = bAll.GetPixel(column + 1, row + 2)
 
-                                        colorBG = bImg.GetPixel(x + column, y + row)
-                                    Catch ex As Exception
-                                    End Try
+                                            colorBG = bImg.GetPixel(x + column, y + row)
+                                        Catch ex As Exception
+                                        End Try
 
-                                    Dim TotalBG_R As Int16 = colorBG.R
-                                    Dim TotalBG_G As Int16 = colorBG.G
-                                    Dim TotalBG_B As Int16 = colorBG.B
+                                        Dim TotalBG_R As Int16 = colorBG.R
+                                        Dim TotalBG_G As Int16 = colorBG.G
+                                        Dim TotalBG_B As Int16 = colorBG.B
 
-                                    Try
-                                        Dim multi As Double = 0.4
-                                        Dim multi2 As Double = 0.2
+                                        Try
+                                            Dim multi As Double = 0.4
+                                            Dim multi2 As Double = 0.2
 
-                                        ' Photos narrower than 1200 px get half-weight terms (0.2
-                                        ' and 0.1 instead of 0.4 and 0.2), so the relief is weaker
-                                        ' on small images.
-                                        If srcBitmap.Width < 1200 Then
-                                            multi = 0.2
-                                            multi2 = 0.1
-                                        End If
+                                            ' Photos narrower than 1200 px get half-weight terms (0.2
+                                            ' and 0.1 instead of 0.4 and 0.2), so the relief is weaker
+                                            ' on small images.
+                                            If srcBitmap.Width < 1200 Then
+                                                multi = 0.2
+                                                multi2 = 0.1
+                                            End If
 
-                                        ' multi weights the one-row difference and multi2 the
-                                        ' two-row one; each product is rounded with CInt. In a
-                                        ' flat area both parts are 0.
-                                        Dim TextGradientRed As Integer = CInt(multi * (((colorTop_Left.R * 1) + (colorTop_Mid.R * 2) + (colorTop_Right.R * 1)) + ((colorLow_Left.R * -1) + (colorLow_Mid.R * -2) + (colorLow_Right.R * -1))))
-                                        Dim TextGradientGreen As Integer = CInt(multi * (((colorTop_Left.G * 1) + (colorTop_Mid.G * 2) + (colorTop_Right.G * 1)) + ((colorLow_Left.G * -1) + (colorLow_Mid.G * -2) + (colorLow_Right.G * -1))))
-                                        Dim TextGradientBlue As Integer = CInt(multi * (((colorTop_Left.B * 1) + (colorTop_Mid.B * 2) + (colorTop_Right.B * 1)) + ((colorLow_Left.B * -1) + (colorLow_Mid.B * -2) + (colorLow_Right.B * -1))))
+                                            ' multi weights the one-row difference and multi2 the
+                                            ' two-row one; each product is rounded with CInt. In a
+                                            ' flat area both parts are 0.
+                                            Dim TextGradientRed As Integer = CInt(multi * (((colorTop_Left.R * 1) + (colorTop_Mid.R * 2) + (colorTop_Right.R * 1)) + ((colorLow_Left.R * -1) + (colorLow_Mid.R * -2) + (colorLow_Right.R * -1))))
+                                            Dim TextGradientGreen As Integer = CInt(multi * (((colorTop_Left.G * 1) + (colorTop_Mid.G * 2) + (colorTop_Right.G * 1)) + ((colorLow_Left.G * -1) + (colorLow_Mid.G * -2) + (colorLow_Right.G * -1))))
+                                            Dim TextGradientBlue As Integer = CInt(multi * (((colorTop_Left.B * 1) + (colorTop_Mid.B * 2) + (colorTop_Right.B * 1)) + ((colorLow_Left.B * -1) + (colorLow_Mid.B * -2) + (colorLow_Right.B * -1))))
 
-                                        Dim GradientRed As Integer = TextGradientRed + CInt(multi2 * (((colorTop2_Left.R * 1) + (colorTop2_Mid.R * 2) + (colorTop2_Right.R * 1)) + ((colorLow2_Left.R * -1) + (colorLow2_Mid.R * -2) + (colorLow2_Right.R * -1))))
-                                        Dim GradientGreen As Integer = TextGradientGreen + CInt(multi2 * (((colorTop2_Left.G * 1) + (colorTop2_Mid.G * 2) + (colorTop2_Right.G * 1)) + ((colorLow2_Left.G * -1) + (colorLow2_Mid.G * -2) + (colorLow2_Right.G * -1))))
-                                        Dim GradientBlue As Integer = TextGradientBlue + CInt(multi2 * (((colorTop2_Left.B * 1) + (colorTop2_Mid.B * 2) + (colorTop2_Right.B * 1)) + ((colorLow2_Left.B * -1) + (colorLow2_Mid.B * -2) + (colorLow2_Right.B * -1))))
+                                            Dim GradientRed As Integer = TextGradientRed + CInt(multi2 * (((colorTop2_Left.R * 1) + (colorTop2_Mid.R * 2) + (colorTop2_Right.R * 1)) + ((colorLow2_Left.R * -1) + (colorLow2_Mid.R * -2) + (colorLow2_Right.R * -1))))
+                                            Dim GradientGreen As Integer = TextGradientGreen + CInt(multi2 * (((colorTop2_Left.G * 1) + (colorTop2_Mid.G * 2) + (colorTop2_Right.G * 1)) + ((colorLow2_Left.G * -1) + (colorLow2_Mid.G * -2) + (colorLow2_Right.G * -1))))
+                                            Dim GradientBlue As Integer = TextGradientBlue + CInt(multi2 * (((colorTop2_Left.B * 1) + (colorTop2_Mid.B * 2) + (colorTop2_Right.B * 1)) + ((colorLow2_Left.B * -1) + (colorLow2_Mid.B * -2) + (colorLow2_Right.B * -1))))
 
-                                        Dim TotalBoth As Integer = GradientRed + GradientGreen + GradientBlue
-                                        TotalBoth = TotalBoth / 3
+                                            Dim TotalBoth As Integer = GradientRed + GradientGreen + GradientBlue
+                                            TotalBoth = TotalBoth / 3
 
-                                        TotalBoth = TotalBoth
-                                        If TotalBoth > 255 Then TotalBoth = 255
+                                            TotalBoth = TotalBoth
+                                            If TotalBoth > 255 Then TotalBoth = 255
 
-                                        Dim Total_Gradient_And_Opacity As Int16 = TotalBoth + (Brightness * 2.55)
-                                        Total_Gradient_And_Opacity = Total_Gradient_And_Opacity * (100 - Opacity) / 100
+                                            Dim Total_Gradient_And_Opacity As Int16 = TotalBoth + (Brightness * 2.55)
+                                            Total_Gradient_And_Opacity = Total_Gradient_And_Opacity * (100 - Opacity) / 100
 
-                                        ' The _Debugging flag, read through IsEnabled, sets the
-                                        ' direction here, since this method has no lighten
-                                        ' parameter.
-                                        If IsEnabled() = True Then
-                                            TotalBG_R = TotalBG_R + Total_Gradient_And_Opacity
-                                            TotalBG_G = TotalBG_G + Total_Gradient_And_Opacity
-                                            TotalBG_B = TotalBG_B + Total_Gradient_And_Opacity
-                                        Else
-                                            TotalBG_R = TotalBG_R - Total_Gradient_And_Opacity
-                                            TotalBG_G = TotalBG_G - Total_Gradient_And_Opacity
-                                            TotalBG_B = TotalBG_B - Total_Gradient_And_Opacity
-                                        End If
+                                            ' The _Debugging flag, read through IsEnabled, sets the
+                                            ' direction here, since this method has no lighten
+                                            ' parameter.
+                                            If IsEnabled() = True Then
+                                                TotalBG_R = TotalBG_R + Total_Gradient_And_Opacity
+                                                TotalBG_G = TotalBG_G + Total_Gradient_And_Opacity
+                                                TotalBG_B = TotalBG_B + Total_Gradient_And_Opacity
+                                            Else
+                                                TotalBG_R = TotalBG_R - Total_Gradient_And_Opacity
+                                                TotalBG_G = TotalBG_G - Total_Gradient_And_Opacity
+                                                TotalBG_B = TotalBG_B - Total_Gradient_And_Opacity
+                                            End If
 
-                                        ' Sanity checks
-                                        If TotalBG_R < 0 Then TotalBG_R = 0
-                                        If TotalBG_R > 255 Then TotalBG_R = 255
-                                        If TotalBG_G < 0 Then TotalBG_G = 0
-                                        If TotalBG_G > 255 Then TotalBG_G = 255
-                                        If TotalBG_B < 0 Then TotalBG_B = 0
-                                        If TotalBG_B > 255 Then TotalBG_B = 255
+                                            ' Sanity checks
+                                            If TotalBG_R < 0 Then TotalBG_R = 0
+                                            If TotalBG_R > 255 Then TotalBG_R = 255
+                                            If TotalBG_G < 0 Then TotalBG_G = 0
+                                            If TotalBG_G > 255 Then TotalBG_G = 255
+                                            If TotalBG_B < 0 Then TotalBG_B = 0
+                                            If TotalBG_B > 255 Then TotalBG_B = 255
 
-                                        colorBG = Color.FromArgb(colorBG.A, TotalBG_R, TotalBG_G, TotalBG_B)
-                                    Catch ex As Exception
-                                    End Try
+                                            colorBG = Color.FromArgb(colorBG.A, TotalBG_R, TotalBG_G, TotalBG_B)
+                                        Catch ex As Exception
+                                        End Try
 
-                                    bImg.SetPixel(x + column, y + row, colorBG)
+                                        bImg.SetPixel(x + column, y + row, colorBG)
+                                    End If
                                 End If
-                            End If
+                            Next
                         Next
-                    Next
-
-                    bAll.UnlockBits()
-                    bImg.UnlockBits()
+                    Finally
+                        bAll.UnlockBits()
+                        bImg.UnlockBits()
+                    End Try
                 Catch ex As Exception
                     qLogging(ex)
                 End Try
@@ -1789,7 +1792,7 @@ Partial Public NotInheritable Class Watermarker
                 Try
                     For row As Integer = 1 To destBitmap.Height - 2
                         For column As Integer = 1 To destBitmap.Width - 2
-                            If ((x + column) < srcBitmap.Width AndAlso (y + row) < srcBitmap.Height) Then
+                            If ((x + column) >= 0 AndAlso (y + row) >= 0 AndAlso (x + column) < srcBitmap.Width AndAlso (y + row) < srcBitmap.Height) Then
                                 Dim pixel As Color
                                 pixel = destBitmap.GetPixel(column, row)
                                 If (pixel.A <> 0) Then

@@ -100,6 +100,26 @@ Public Class WatermarkerTests
         Assert.True(SameColor(Color.FromArgb(102, 102, 102), photo.GetPixel(15, 15)))
     End Sub
 
+    <Theory>
+    <InlineData(False)>
+    <InlineData(True)>
+    Public Sub ReliefOverlayPartlyOffThePhotoBlendsThePartOnIt(ByVal smooth As Boolean)
+        ' A black stamp keyed on white is kept whole; moved 5 px past the left edge, its columns
+        ' left of the photo are skipped and the rest still gets the 51 of Brightness 20.
+        Dim place As Watermarker.watermarkLocation = At(Watermarker.watermarkPositionEnum.UpperLeft)
+        place.offsetX = -5
+        Dim photo As Bitmap
+        If smooth Then
+            photo = engine.OverlayAtLocationWithColorKey(Filled(60, 50, Color.FromArgb(120, 90, 60), PixelFormat.Format24bppRgb), Filled(30, 30, Color.Black), Color.White, 20, 0, place, False, False)
+        Else
+            photo = engine.OverlayAtLocationWithColorKeyTiled(Filled(60, 50, Color.FromArgb(120, 90, 60), PixelFormat.Format24bppRgb), Filled(30, 30, Color.Black), Color.White, 20, 0, place, False, False, True)
+        End If
+        Dim expected As Color = If(smooth, Color.FromArgb(69, 39, 9), Color.FromArgb(171, 141, 111))
+        Assert.True(SameColor(expected, photo.GetPixel(0, 5)))
+        Assert.True(SameColor(expected, photo.GetPixel(23, 20)))
+        Assert.True(SameColor(Color.FromArgb(120, 90, 60), photo.GetPixel(24, 20)))
+    End Sub
+
     <Fact>
     Public Sub ComputeWatermarkOffsetAddsOffsetsToTheAnchor()
         Dim place As Watermarker.watermarkLocation = At(Watermarker.watermarkPositionEnum.CenterCenter)
