@@ -45,10 +45,10 @@ Public NotInheritable Class ImageTools
                     doResize = False
                 End If
             Else
-                ' Without keepAspect, the output is exactly the limits, stretched or enlarged as
-                ' needed.
-                newWidth = maxWidth
-                newHeight = maxHeight
+                ' Without keepAspect, each side with a limit is exactly that limit, stretched or
+                ' enlarged as needed; a side with no limit keeps its size.
+                If maxWidth <> 100000 Then newWidth = maxWidth
+                If maxHeight <> 100000 Then newHeight = maxHeight
             End If
 
             If doResize Then
@@ -116,8 +116,8 @@ Public NotInheritable Class ImageTools
                     doResize = False
                 End If
             Else
-                newWidth = maxWidth
-                newHeight = maxHeight
+                If maxWidth <> 100000 Then newWidth = maxWidth
+                If maxHeight <> 100000 Then newHeight = maxHeight
             End If
 
             If doResize Then

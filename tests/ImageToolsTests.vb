@@ -31,6 +31,8 @@ Public Class ImageToolsTests
     Public Sub ResizeWithoutAspectStretchesToTheLimits()
         Dim result As Bitmap = tools.ResizeBitmap(Filled(400, 200, Color.Blue), 100, 100, False, False)
         Assert.Equal(New Size(100, 100), result.Size)
+        ' A limit of 0 is no limit: that side keeps its size.
+        Assert.Equal(New Size(100, 200), tools.ResizeBitmap(Filled(400, 200, Color.Blue), 100, 0, False, False).Size)
     End Sub
 
     <Fact>
