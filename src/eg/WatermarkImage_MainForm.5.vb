@@ -49,7 +49,9 @@ Partial Public Class WatermarkImage_MainForm
     End Sub
 
     Private Sub PromptInstallUpgrade()
-        Dim newFile As String = My.Computer.FileSystem.ReadAllText(My.Computer.FileSystem.SpecialDirectories.Temp & StringDecoder.ResolveString(512098887))
+        ' The server's name is cut to its file name, so the installer is looked for, and started,
+        ' only in the temp folder it was saved to.
+        Dim newFile As String = Path.GetFileName(My.Computer.FileSystem.ReadAllText(My.Computer.FileSystem.SpecialDirectories.Temp & StringDecoder.ResolveString(512098887)))
 
         If My.Computer.FileSystem.FileExists(My.Computer.FileSystem.SpecialDirectories.Temp & StringDecoder.ResolveString(512098925) & newFile & StringDecoder.ResolveString(512098833)) Then
             Dim _UpdateData As String = My.Computer.FileSystem.ReadAllText(GetDefaultFolder() & StringDecoder.ResolveString(512098820))
@@ -128,7 +130,7 @@ Partial Public Class WatermarkImage_MainForm
                 Dim newFile As String = My.Computer.FileSystem.ReadAllText(My.Computer.FileSystem.SpecialDirectories.Temp & StringDecoder.ResolveString(512098887))
 
                 If Not bThreaded Then HandleProgress(60)
-                nClient.DownloadFile(StringDecoder.ResolveString(512102370) & newFile.Trim & StringDecoder.ResolveString(512098833), My.Computer.FileSystem.SpecialDirectories.Temp & StringDecoder.ResolveString(512098925) & newFile & StringDecoder.ResolveString(512098833))
+                nClient.DownloadFile(StringDecoder.ResolveString(512102370) & newFile.Trim & StringDecoder.ResolveString(512098833), My.Computer.FileSystem.SpecialDirectories.Temp & StringDecoder.ResolveString(512098925) & Path.GetFileName(newFile) & StringDecoder.ResolveString(512098833))
                 If Not bThreaded Then HandleProgress(80)
 
                 If _hasCheckedExpiry Then
