@@ -118,7 +118,7 @@ Partial Public Class WatermarkImage_MainForm
             g.FillPolygon(myBrush, pointsReversed)
 
             Dim points As Point() = {New Point(0, 0), New Point(0 + intThickness, intThickness), New Point(0 + intThickness, CInt(ImageToPutTheBorderOn.Height - intThickness)), New Point(0, ImageToPutTheBorderOn.Height)}
-            myBrush = New LinearGradientBrush(rect, Color.Red, Color.Transparent, LinearGradientMode.Horizontal)
+            myBrush = New LinearGradientBrush(rect, penColor, Color.Transparent, LinearGradientMode.Horizontal)
             g.FillPolygon(myBrush, points)
 
 
