@@ -180,33 +180,36 @@ Partial Public Class WatermarkImage_MainForm
                         ' The box's previous image is disposed before the new bitmap is assigned.
                         ' From then on the box and bmpPreviewOfOriginalImage share one object,
                         ' which the next pass disposes through the box.
-                        Select Case getHKEYValueString(StringTable.Decode(1406979691))
+                        ' The boxes are UI controls, so they are changed on the UI thread.
+                        Me.Invoke(New MethodInvoker(Sub()
+                            Select Case getHKEYValueString(StringTable.Decode(1406979691))
 
-                            Case StringTable.Decode(1407016615)
-                                If Not Me.PictureBox1.Image Is Nothing Then
-                                    Me.PictureBox1.Image.Dispose()
-                                End If
-                                If Not Me.PictureBox1 Is Nothing Then
-                                    Me.PictureBox1.Image = CType(bmpPreviewOfOriginalImage, Image)
-                                End If
+                                Case StringTable.Decode(1407016615)
+                                    If Not Me.PictureBox1.Image Is Nothing Then
+                                        Me.PictureBox1.Image.Dispose()
+                                    End If
+                                    If Not Me.PictureBox1 Is Nothing Then
+                                        Me.PictureBox1.Image = CType(bmpPreviewOfOriginalImage, Image)
+                                    End If
 
-                            Case StringTable.Decode(1407016626)
-                                If Not Me.PictureBox3.Image Is Nothing Then
-                                    Me.PictureBox3.Image.Dispose()
-                                End If
-                                If Not Me.PictureBox3 Is Nothing Then
-                                    Me.PictureBox3.Image = CType(bmpPreviewOfOriginalImage, Image)
-                                End If
+                                Case StringTable.Decode(1407016626)
+                                    If Not Me.PictureBox3.Image Is Nothing Then
+                                        Me.PictureBox3.Image.Dispose()
+                                    End If
+                                    If Not Me.PictureBox3 Is Nothing Then
+                                        Me.PictureBox3.Image = CType(bmpPreviewOfOriginalImage, Image)
+                                    End If
 
-                            Case StringTable.Decode(1407016589)
-                                If Not Me.PictureBox2.Image Is Nothing Then
-                                    Me.PictureBox2.Image.Dispose()
-                                End If
-                                If Not Me.PictureBox2 Is Nothing Then
-                                    Me.PictureBox2.Image = CType(bmpPreviewOfOriginalImage, Image)
-                                End If
+                                Case StringTable.Decode(1407016589)
+                                    If Not Me.PictureBox2.Image Is Nothing Then
+                                        Me.PictureBox2.Image.Dispose()
+                                    End If
+                                    If Not Me.PictureBox2 Is Nothing Then
+                                        Me.PictureBox2.Image = CType(bmpPreviewOfOriginalImage, Image)
+                                    End If
 
-                        End Select
+                            End Select
+                        End Sub))
                     End If
                 End If
 
